@@ -1,0 +1,55 @@
+Partial Class FormPenjualan
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents LabelInfoBill6 As System.Windows.Forms.Label
+    Friend WithEvents LabelInfoBill5 As System.Windows.Forms.Label
+    Friend WithEvents LabelInfoBill4 As System.Windows.Forms.Label
+    Friend WithEvents LabelInfoBill3 As System.Windows.Forms.Label
+    Friend WithEvents ButtonBill7 As System.Windows.Forms.Button
+    Friend WithEvents ButtonBill6 As System.Windows.Forms.Button
+    Friend WithEvents ButtonBill5 As System.Windows.Forms.Button
+    Friend WithEvents ButtonBill4 As System.Windows.Forms.Button
+    Friend WithEvents LabelInfoBill2 As System.Windows.Forms.Label
+    Friend WithEvents ButtonUnGrup As System.Windows.Forms.Button
+    Friend WithEvents LabelInfoBill1 As System.Windows.Forms.Label
+    Friend WithEvents DataGridPembayaran As VelteVan.MyDataGrid
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents Label46 As System.Windows.Forms.Label
+    Friend WithEvents Label45 As System.Windows.Forms.Label
+    Friend WithEvents TextNotesBayar As System.Windows.Forms.TextBox
+    Friend WithEvents TextTotalBayar As System.Windows.Forms.TextBox
+    Friend WithEvents ButtonAddBayar As System.Windows.Forms.Button
+    Friend WithEvents ButtonVoidPembayaran As System.Windows.Forms.Button
+    Friend WithEvents TextPembayaranID As System.Windows.Forms.TextBox
+    Friend WithEvents ButtonEditBayar As System.Windows.Forms.Button
+    Friend WithEvents ButtonTanpaMeja As System.Windows.Forms.Button
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents TextAddress As System.Windows.Forms.TextBox
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents TextPhone As System.Windows.Forms.TextBox
+    Friend WithEvents PanelTable As System.Windows.Forms.Panel
+    Friend WithEvents ButtonKategori8 As System.Windows.Forms.Button
+    Friend WithEvents ButtonKategori7 As System.Windows.Forms.Button
+    Friend WithEvents ButtonKategori5 As System.Windows.Forms.Button
+    Friend WithEvents ButtonKategori6 As System.Windows.Forms.Button
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents ButtonFood29 As System.Windows.Forms.Button
+    Friend WithEvents ButtonFood28 As System.Windows.Forms.Button
+    Friend WithEvents ButtonFood26 As System.Windows.Forms.Button
+    Friend WithEvents ButtonFood27 As System.Windows.Forms.Button
+    Friend WithEvents ButtonFood24 As System.Windows.Forms.Button
+    Friend WithEvents ButtonFood23 As System.Windows.Forms.Button
+    Friend WithEvents ButtonFood21 As System.Windows.Forms.Button
+    Friend WithEvents ButtonFood22 As System.Windows.Forms.Button
+    Friend WithEvents ButtonLocation4 As System.Windows.Forms.Button
+    Friend WithEvents ButtonNum00 As System.Windows.Forms.Button
+    Friend WithEvents ButtonFood30 As System.Windows.Forms.Button
+    Friend WithEvents ButtonFood25 As System.Windows.Forms.Button
+    Friend WithEvents LabelNama As System.Windows.Forms.Label
+    Friend WithEvents LabelInfo30 As System.Windows.Forms.Label
+End Class

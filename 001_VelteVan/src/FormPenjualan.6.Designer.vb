@@ -1,0 +1,56 @@
+Partial Class FormPenjualan
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ButtonFood7 As System.Windows.Forms.Button
+    Friend WithEvents ButtonFood5 As System.Windows.Forms.Button
+    Friend WithEvents ButtonFood6 As System.Windows.Forms.Button
+    Friend WithEvents ButtonNextKategori As System.Windows.Forms.Button
+    Friend WithEvents ButtonNextLocation As System.Windows.Forms.Button
+    Friend WithEvents ButtonNextFood As System.Windows.Forms.Button
+    Friend WithEvents ButtonPrevFood As System.Windows.Forms.Button
+    Friend WithEvents PanelNumpad As System.Windows.Forms.Panel
+    Friend WithEvents ButtonNumDel As System.Windows.Forms.Button
+    Friend WithEvents ButtonBatal As System.Windows.Forms.Button
+    Friend WithEvents ButtonNum4 As System.Windows.Forms.Button
+    Friend WithEvents ButtonNum0 As System.Windows.Forms.Button
+    Friend WithEvents ButtonMasuk As System.Windows.Forms.Button
+    Friend WithEvents ButtonNum5 As System.Windows.Forms.Button
+    Friend WithEvents ButtonNum7 As System.Windows.Forms.Button
+    Friend WithEvents ButtonNum6 As System.Windows.Forms.Button
+    Friend WithEvents ButtonNum8 As System.Windows.Forms.Button
+    Friend WithEvents ButtonNum3 As System.Windows.Forms.Button
+    Friend WithEvents ButtonNum9 As System.Windows.Forms.Button
+    Friend WithEvents ButtonNum2 As System.Windows.Forms.Button
+    Friend WithEvents ButtonNum1 As System.Windows.Forms.Button
+    Friend WithEvents Panel7 As System.Windows.Forms.Panel
+    Friend WithEvents ButtonClose As System.Windows.Forms.Button
+    Friend WithEvents ButtonPrint As System.Windows.Forms.Button
+    Friend WithEvents TextTotalItem As System.Windows.Forms.TextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents TextTotalRupiah As System.Windows.Forms.TextBox
+    Friend WithEvents LabelHarga As System.Windows.Forms.Label
+    Friend WithEvents LabelPilihan As System.Windows.Forms.Label
+    Friend WithEvents ButtonVoid As System.Windows.Forms.Button
+    Friend WithEvents LabelDuration As System.Windows.Forms.Label
+    Friend WithEvents LabelStart As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents PanelLevel As System.Windows.Forms.Panel
+    Friend WithEvents ButtonLevelNext As System.Windows.Forms.Button
+    Friend WithEvents ButtonLevelPrev As System.Windows.Forms.Button
+    Friend WithEvents ButtonPasif As System.Windows.Forms.Button
+    Friend WithEvents PanelInfoBaru As System.Windows.Forms.Panel
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents ButtonAktif As System.Windows.Forms.Button
+    Friend WithEvents PanelKey As System.Windows.Forms.Panel
+    Friend WithEvents ButtonKeySpace As System.Windows.Forms.Button
+    Friend WithEvents ButtonKeyTab As System.Windows.Forms.Button
+    Friend WithEvents ButtonKeyM As System.Windows.Forms.Button
+    Friend WithEvents ButtonKeyN As System.Windows.Forms.Button
+    Friend WithEvents ButtonKeyB As System.Windows.Forms.Button
+    Friend WithEvents ButtonKeyV As System.Windows.Forms.Button
+    Friend WithEvents ButtonKeyC As System.Windows.Forms.Button
+    Friend WithEvents ButtonKeyX As System.Windows.Forms.Button
+    Friend WithEvents ButtonKeyZ As System.Windows.Forms.Button
+End Class

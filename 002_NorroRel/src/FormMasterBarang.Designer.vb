@@ -1,0 +1,65 @@
+Partial Class FormMasterBarang
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TextToleranceSupplier As System.Windows.Forms.TextBox
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents ButtonGrup As System.Windows.Forms.Button
+    Friend WithEvents PanelGrup As System.Windows.Forms.Panel
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents TextGrupOut As System.Windows.Forms.TextBox
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents DataGridGrup As NorroRel.MyDataGrid
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents ButtonWarnaIn As System.Windows.Forms.Button
+    Friend WithEvents TextWarnaIn As System.Windows.Forms.TextBox
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents ButtonBatalGrup As System.Windows.Forms.Button
+    Friend WithEvents ButtonTambahGrup As System.Windows.Forms.Button
+    Friend WithEvents ButtonSetGrup As System.Windows.Forms.Button
+    Friend WithEvents TextGrupIn As System.Windows.Forms.TextBox
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents Text2 As System.Windows.Forms.TextBox
+    Friend WithEvents Text1 As System.Windows.Forms.TextBox
+    Friend WithEvents TextWarnaAsal As System.Windows.Forms.TextBox
+    Friend WithEvents TextToleranceSupplierAsal As System.Windows.Forms.TextBox
+    Friend WithEvents TextTransaksiPointAsal As System.Windows.Forms.TextBox
+    Friend WithEvents TextPriceAsal As System.Windows.Forms.TextBox
+    Friend WithEvents CBJual As System.Windows.Forms.CheckBox
+    Friend WithEvents TextColor As System.Windows.Forms.TextBox
+    Friend WithEvents TextColorIn As System.Windows.Forms.TextBox
+    Friend WithEvents CBJualCari As System.Windows.Forms.CheckBox
+    Friend WithEvents CBResepCari As System.Windows.Forms.CheckBox
+    Friend WithEvents CBOpenCari As System.Windows.Forms.CheckBox
+    Friend WithEvents CBInventoryCari As System.Windows.Forms.CheckBox
+    Friend WithEvents CBAktifCari As System.Windows.Forms.CheckBox
+    Friend WithEvents CBPaketCari As System.Windows.Forms.CheckBox
+    Friend WithEvents TextIndukIDCari As System.Windows.Forms.TextBox
+    Friend WithEvents ComboItemCari As System.Windows.Forms.ComboBox
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents CBOutOfOrder As System.Windows.Forms.CheckBox
+    Friend WithEvents DataGridConversiBarang As NorroRel.MyDataGrid
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents CBOutOfOrderCari As System.Windows.Forms.CheckBox
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents ButtonRandom As System.Windows.Forms.Button
+    Friend WithEvents ButtonRandomGrup As System.Windows.Forms.Button
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+    Friend WithEvents Label47 As System.Windows.Forms.Label
+    Friend WithEvents PanelOpenItem As System.Windows.Forms.Panel
+    Friend WithEvents TextJumlah As System.Windows.Forms.TextBox
+    Friend WithEvents TextMBID As System.Windows.Forms.TextBox
+    Friend WithEvents TextItem As System.Windows.Forms.TextBox
+    Friend WithEvents TextItemAsal As System.Windows.Forms.TextBox
+    Friend WithEvents ComboItem As System.Windows.Forms.ComboBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents ComboPrinterName As System.Windows.Forms.ComboBox
+    Friend WithEvents TextPrinterName As System.Windows.Forms.TextBox
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents CBActive As System.Windows.Forms.ComboBox
+
+End Class

@@ -1,0 +1,52 @@
+Partial Class FormStokOpname
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TextKodeJadwal As System.Windows.Forms.TextBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents ButtonJadwal As System.Windows.Forms.Button
+    Friend WithEvents PanelJadwal As System.Windows.Forms.Panel
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents ComboLokasiJadwal As System.Windows.Forms.ComboBox
+    Friend WithEvents TextSelesai As System.Windows.Forms.TextBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents ButtonPrintJadwal As System.Windows.Forms.Button
+    Friend WithEvents ButtonFilterJadwal As System.Windows.Forms.Button
+    Friend WithEvents ButtonUlangJadwal As System.Windows.Forms.Button
+    Friend WithEvents ButtonMasukJadwal As System.Windows.Forms.Button
+    Friend WithEvents DataGridJadwal As NorroRel.MyDataGrid
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents DateTimeJadwal As System.Windows.Forms.DateTimePicker
+    Friend WithEvents TextIDJadwal As System.Windows.Forms.TextBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents ComboUrut As System.Windows.Forms.ComboBox
+    Friend WithEvents LabelJumlah As System.Windows.Forms.Label
+    Friend WithEvents DataGridPO As NorroRel.MyDataGrid
+    Friend WithEvents ButtonHapus As System.Windows.Forms.Button
+    Friend WithEvents ButtonMasuk As System.Windows.Forms.Button
+    Friend WithEvents ButtonBuat As System.Windows.Forms.Button
+    Friend WithEvents PanelLihat As System.Windows.Forms.Panel
+    Friend WithEvents TextPOID As System.Windows.Forms.TextBox
+    Friend WithEvents DataGridPODetail As System.Windows.Forms.DataGrid
+    Friend WithEvents ButtonLog As System.Windows.Forms.Button
+    Friend WithEvents ButtonCariPO As System.Windows.Forms.Button
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents panelbuat As System.Windows.Forms.Panel
+    Friend WithEvents DateSampai As System.Windows.Forms.DateTimePicker
+    Friend WithEvents DateDari As System.Windows.Forms.DateTimePicker
+    Friend WithEvents datagridpolihat As System.Windows.Forms.DataGrid
+    Friend WithEvents ButtonLihat As System.Windows.Forms.Button
+    Friend WithEvents ButtonFilter As System.Windows.Forms.Button
+    Friend WithEvents ButtonPrint As System.Windows.Forms.Button
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents ComboLokasi As System.Windows.Forms.ComboBox
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents TextKode As System.Windows.Forms.TextBox
+    Friend WithEvents ButtonCetakHasil As System.Windows.Forms.Button
+    Friend WithEvents ButtonCetak As System.Windows.Forms.Button
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents TextKodeCari As System.Windows.Forms.TextBox
+    Friend WithEvents DateTimeTanggal As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents ComboGudang As System.Windows.Forms.ComboBox
+End Class
