@@ -22,7 +22,7 @@ Partial Public Class FormPenjualan
     ''' </summary>
     Dim FProgress As New FormProgress(Me)
     Dim counterupdate As Integer = 0
-    Dim onupdate As Boolean = False
+    Friend onupdate As Boolean = False
 
     ''' <summary>
     ''' Every field initializer above runs when MyBase.New returns, so each new form gets its own

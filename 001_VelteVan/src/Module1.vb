@@ -7,6 +7,7 @@ Module Module1
     Public myConn As System.Data.SqlClient.SqlConnection
     Public StatusHO As Boolean = False
     Public IPServer, GID, NoMesin, gambarDirectory, HODirectory As String
+    Public LID As String
 
     Public Sub Set_Connection()
         Try
@@ -798,6 +799,21 @@ Module Module1
         s &= "COMMIT TRANSACTION; "
         conn.Execute(s)
     End Sub
+
+
+    Public Function Set_Supplier_ID(ByVal conn As ADODB.Connection, ByVal nama As String) As String
+        Dim cmd As New ADODB.Command
+        Dim rs As ADODB.Recordset
+        If nama Is Nothing Then nama = ""
+
+        cmd.ActiveConnection = conn
+        cmd.CommandText = "SELECT Supplier_ID FROM Supplier WHERE Nama = ? "
+        cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, Math.Max(1, nama.Length), nama))
+        rs = cmd.Execute()
+
+        If Not rs.EOF Then Return IP(rs.Fields(0).Value)
+        Return ""
+    End Function
 
 
 End Module

@@ -2,10 +2,6 @@ Imports ADODB
 Partial Public Class FormPrint
     Inherits System.Windows.Forms.Form
 
-    Private Function SqlText(ByVal value As Object) As String
-        Return Convert.ToString(value).Replace("'", "''")
-    End Function
-
     Sub Payment(ByVal dari As Date, ByVal sampai As Date, ByVal tp As String, ByVal detail As Boolean)
         query = "DELETE FROM Print"
         conn_temp.Execute(query)

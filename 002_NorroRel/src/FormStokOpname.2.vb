@@ -215,6 +215,8 @@ Partial Public Class FormStokOpname
             tCust.Columns.Add(c4)
             Dim c5 As New DataColumn("Jumlah3")
             tCust.Columns.Add(c5)
+            tCust.Columns.Add("Size")
+            tCust.Columns.Add("Harga")
             DataSet.Tables.Add(tCust)
             .SetDataBinding(DataSet, "PurchaseOrder")
 

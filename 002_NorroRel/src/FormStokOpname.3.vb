@@ -413,7 +413,7 @@ Partial Public Class FormStokOpname
         DateTimeTanggal.Value = rs.Fields("Tanggal").Value
 
         'tampilkan data detail pada data grid
-        query = "SELECT Kode, Barang, Size, SUM(P.Jumlah) Lok1, SUM(P.Jumlah2) Lok2, SUM(P.Jumlah3) Lok3, Format(HargaJual,0) Harga, Kategori_ID FROM StokOpnameTempdetail AS P LEFT JOIN barang AS B ON " &
+        query = "SELECT Kode, Barang, Size, SUM(P.Jumlah) Lok1, SUM(P.Jumlah2) Lok2, SUM(P.Jumlah3) Lok3, Format(HargaJual,0) Harga, Grup_ID FROM StokOpnameTempdetail AS P LEFT JOIN barang AS B ON " &
         "P.Barang_ID = B.Barang_ID WHERE StokOpnameTemp_ID = '" & Replace(TextTempID.Text, "'", "''") & "' GROUP BY Kode, Barang ORDER BY StokOpnameTempDetail_ID "
 
         SQLCommand(conn, rs, query)
