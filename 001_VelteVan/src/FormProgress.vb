@@ -21,13 +21,13 @@ Public Class FormProgress
         Try
             Dim sContent As String
             Dim reader As System.IO.StreamReader
-            Dim request As System.Net.HttpWebRequest = HttpWebRequest.Create("https://updates.example/Permission.txt")
+            Dim request As System.Net.HttpWebRequest = HttpWebRequest.Create(My.Settings.UpdateSite & "Permission.txt")
             Dim response As System.Net.HttpWebResponse = request.GetResponse
             reader = New System.IO.StreamReader(response.GetResponseStream)
             sContent = reader.ReadToEnd
 
             If sContent.ToUpper.IndexOf(" " & GID.ToUpper & " ") >= 0 Then
-                request = HttpWebRequest.Create("https://updates.example/Version.txt")
+                request = HttpWebRequest.Create(My.Settings.UpdateSite & "Version.txt")
                 response = request.GetResponse
                 reader = New System.IO.StreamReader(response.GetResponseStream)
                 Dim sContentVer As String = reader.ReadToEnd
@@ -54,7 +54,7 @@ Public Class FormProgress
             Dim client As New WebClient
             AddHandler client.DownloadProgressChanged, AddressOf client_ProgressChanged
             AddHandler client.DownloadFileCompleted, AddressOf client_DownloadFileCompleted
-            client.DownloadFileAsync(New Uri("https://updates.example/settleUP.rar"), Application.StartupPath & "\up.osn")
+            client.DownloadFileAsync(New Uri(My.Settings.UpdateSite & "settleUP.rar"), Application.StartupPath & "\up.osn")
         Catch ex As Exception
             formMain.onupdate = False
             Me.Visible = False
@@ -75,7 +75,7 @@ Public Class FormProgress
 
     Public Sub client_DownloadFileCompleted(ByVal sender As Object, ByVal e As AsyncCompletedEventArgs)
         Try
-            Dim request As System.Net.HttpWebRequest = HttpWebRequest.Create("https://updates.example/Build.txt")
+            Dim request As System.Net.HttpWebRequest = HttpWebRequest.Create(My.Settings.UpdateSite & "Build.txt")
             Dim response As System.Net.HttpWebResponse = request.GetResponse
             Dim reader As System.IO.StreamReader
             reader = New System.IO.StreamReader(response.GetResponseStream)
@@ -105,7 +105,7 @@ Public Class FormProgress
             Dim client As New WebClient
             AddHandler client.DownloadProgressChanged, AddressOf db_ProgressChanged
             AddHandler client.DownloadFileCompleted, AddressOf db_DownloadFileCompleted
-            client.DownloadFileAsync(New Uri("https://updates.example/SU.osn"), Application.StartupPath & "\SU.osn")
+            client.DownloadFileAsync(New Uri(My.Settings.UpdateSite & "SU.osn"), Application.StartupPath & "\SU.osn")
         Catch ex As Exception
             formMain.onupdate = False
             Me.Visible = False

@@ -3,6 +3,12 @@ Imports System.Windows.Forms
 Public Class MyDataGrid
     Inherits DataGrid
 
+    Public Sub New()
+        ' FormPenjualan_Load widens the vertical scroll bar through Controls(1). On Windows the
+        ' grid holds its two scroll bars there; on Mono they are kept apart, so they are added.
+        If Not Controls.Contains(VertScrollBar) Then Controls.AddRange(New Control() {HorizScrollBar, VertScrollBar})
+    End Sub
+
     Public Sub ScrollToRow(ByVal row As Integer)
         ' With no data source there are no rows to scroll.
         If Not (Me.DataSource Is Nothing) Then

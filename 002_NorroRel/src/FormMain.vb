@@ -41,9 +41,10 @@ Public Class FormMain
             cmdLevel.Parameters.Append(cmdLevel.CreateParameter("", DataTypeEnum.adVarWChar, ParameterDirectionEnum.adParamInput, Math.Max(1, frmLogin.level.Length), frmLogin.level))
             rs = cmdLevel.Execute()
         End If
+        ' Cancel has already called Application.Exit, which disposes this form; End stops the
+        ' program before the form is shown.
         If frmLogin.level Is Nothing OrElse rs.EOF Then
-            Application.Exit()
-            Exit Sub
+            End
         End If
         userLevel.InputValue(rs)
         userLevel.SetNama(frmLogin.KaryawanID, frmLogin.nama, frmLogin.user)

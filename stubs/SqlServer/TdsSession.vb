@@ -16,6 +16,7 @@ Public Class TdsSession
 
     Public Sub New(client As TcpClient, id As Integer)
         Me.client = client : Me.id = id : stream = client.GetStream()
+        client.NoDelay = True
     End Sub
 
     Public Sub Run()
@@ -199,6 +200,14 @@ Public Class TdsSession
                 If t = &HE7 OrElse t = &HEF Then Return Encoding.Unicode.GetString(data.ToArray())
                 If t = &HA7 OrElse t = &HAF Then Return Encoding.Latin1.GetString(data.ToArray())
                 Return data.ToArray()
+            Case &H63, &H23, &H22 ' NTEXT, TEXT, IMAGE (SqlClient sends a statement over 4000 characters as NTEXT)
+                p += If(t = &H22, 4, 9) ' max length, collation
+                Dim n = BitConverter.ToInt32(m, p) : p += 4
+                If n = -1 Then Return DBNull.Value
+                p += n
+                If t = &H63 Then Return Encoding.Unicode.GetString(m, p - n, n)
+                If t = &H23 Then Return Encoding.Latin1.GetString(m, p - n, n)
+                Return m.Skip(p - n).Take(n).ToArray()
         End Select
         Throw New NotSupportedException("Unsupported parameter type 0x" & t.ToString("X2"))
     End Function
@@ -206,7 +215,7 @@ Public Class TdsSession
     ' Runs one batch statement by statement, as SQL Server does: a failing statement sends its error and the batch goes on.
     Private Sub Execute(sql As String, params As List(Of (String, Object)), inProc As Boolean)
         Dim tok = If(inProc, &HFF, &HFD)
-        Log($"[{id}] {dbName}: {Shorten(sql)}{String.Concat(params.Select(Function(x) $" {x.Item1}={Shorten(Convert.ToString(x.Item2, CultureInfo.InvariantCulture))}"))}")
+        Log($"[{id}] {dbName}: {Shorten(sql)}{String.Concat(params.Select(Function(x) $" {x.Item1}={Shorten(Convert.ToString(x.Item2, CultureInfo.InvariantCulture), 60)}"))}")
         Dim stmts As List(Of String)
         Try
             stmts = Split(Dialect.Translate(sql))
@@ -346,8 +355,8 @@ Public Class TdsSession
         Return list
     End Function
 
-    Private Shared Function Shorten(s As String) As String
+    Private Shared Function Shorten(s As String, Optional max As Integer = 300) As String
         s = Regex.Replace(If(s, ""), "\s+", " ").Trim()
-        Return If(s.Length > 300, s.Substring(0, 300) & "...", s)
+        Return If(s.Length > max, s.Substring(0, max) & "...", s)
     End Function
 End Class

@@ -49,9 +49,8 @@ Public Class TdsWriter
         Do
             Dim n = Math.Min(packetSize - 8, data.Length - pos)
             Dim last = pos + n >= data.Length
-            Dim hdr = New Byte() {4, CByte(If(last, 1, 0)), CByte((n + 8) >> 8), CByte((n + 8) And 255), 0, 0, CByte(id And 255), 0}
-            stream.Write(hdr)
-            stream.Write(data, pos, n)
+            Dim packet = New Byte() {4, CByte(If(last, 1, 0)), CByte((n + 8) >> 8), CByte((n + 8) And 255), 0, 0, CByte(id And 255), 0}.Concat(data.Skip(pos).Take(n)).ToArray()
+            stream.Write(packet)
             pos += n : id += 1
             If last Then Exit Do
         Loop

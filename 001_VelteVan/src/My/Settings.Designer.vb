@@ -65,6 +65,15 @@ Namespace My
                 Return CType(Me("OTempConnectionString"),String)
             End Get
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://updates.example/")>  _
+        Public ReadOnly Property UpdateSite() As String
+            Get
+                Return CType(Me("UpdateSite"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 

@@ -1,0 +1,75 @@
+Imports System.Net.Sockets
+Imports System.Reflection
+Imports System.Xml.Linq
+
+' J46, the automatic update check: FormPenjualan.CheckForUpdates -> FormProgress.Cek_Application asks the
+' update site (setting UpdateSite, here the stand-in stubs/UpdateSite) for Permission.txt. The store's GID
+' is not on that list, so the check stops there: no Version.txt, no download, FormProgress stays hidden.
+<Collection("db")>
+Public Class UpdateTests
+    Public Sub New(db As Db)
+    End Sub
+
+    <Fact>
+    Public Sub UpdateCheckStopsWhenPermissionListLacksTheStore()
+        ' Mono's settings provider reads <entry assembly>.config, and the test host has no entry assembly, so the
+        ' test gives VelteVan the address the shipped VelteVan.exe.config names.
+        Dim shipped = XDocument.Load(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "VelteVan.exe.config"))
+        VelteVan.My.MySettings.Default("UpdateSite") = shipped.Descendants("setting").First(Function(s) s.Attribute("name").Value = "UpdateSite").Element("value").Value
+        Dim site = New Uri(VelteVan.My.MySettings.Default.UpdateSite)
+        Assert.Equal("127.0.0.1", site.Host)
+        ' whatever the served folder holds, the stand-in's own Permission.txt names no store
+        Dim folder = Db.RunFolder & "-site"
+        Directory.CreateDirectory(folder)
+        File.WriteAllText(Path.Combine(folder, "Permission.txt"), " " & VelteVan.Module1.GID & " ")
+        File.WriteAllText(Path.Combine(folder, "Version.txt"), "0")
+        Dim asked As New List(Of String)
+        Dim server = Process.Start(New ProcessStartInfo("dotnet", """" & SiteDll() & """ """ & folder & """ " & site.Port) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        AddHandler server.OutputDataReceived, Sub(s, e)
+                                                  If e.Data IsNot Nothing Then SyncLock asked : asked.Add(e.Data) : End SyncLock
+                                              End Sub
+        server.BeginOutputReadLine()
+        Try
+            Dim until = Date.Now.AddSeconds(20)
+            While Not Listening(site.Port) AndAlso Date.Now < until
+                Threading.Thread.Sleep(200)
+            End While
+            Dim form As New VelteVan.FormPenjualan
+            Dim progress = CType(GetType(VelteVan.FormPenjualan).GetField("FProgress", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form), VelteVan.FormProgress)
+            form.onupdate = True
+            form.CheckForUpdates()
+            Assert.False(form.onupdate)
+            Assert.False(progress.Visible)
+            Threading.Thread.Sleep(500)
+            SyncLock asked
+                Assert.Contains(asked, Function(l) l.StartsWith("GET /Permission.txt 200"))
+                Assert.DoesNotContain(asked, Function(l) l.Contains("Version.txt"))
+                Assert.Equal(1, asked.FindAll(Function(l) l.StartsWith("GET ")).Count)
+            End SyncLock
+            form.Dispose()
+        Finally
+            server.Kill()
+        End Try
+    End Sub
+
+    ' The stand-in's build output: beside this test's own (--artifacts-path), or the project's bin folder.
+    Private Shared Function SiteDll() As String
+        For Each f In {Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../UpdateSite/debug/UpdateSite.dll"),
+                       Path.Combine(Db.Root, "stubs/UpdateSite/bin/Debug/net10.0/UpdateSite.dll")}
+            If File.Exists(f) Then Return Path.GetFullPath(f)
+        Next
+        Dim output = Db.RunFolder & "-site-bin"
+        Process.Start("dotnet", "build """ & Path.Combine(Db.Root, "stubs/UpdateSite/UpdateSite.vbproj") & """ -o """ & output & """").WaitForExit()
+        Return Path.Combine(output, "UpdateSite.dll")
+    End Function
+
+    Private Shared Function Listening(port As Integer) As Boolean
+        Try
+            Using c As New TcpClient("127.0.0.1", port)
+                Return True
+            End Using
+        Catch ex As SocketException
+            Return False
+        End Try
+    End Function
+End Class
