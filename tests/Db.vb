@@ -36,12 +36,8 @@ Public Class Db
         End Try
     End Function
 
-    Private Shared Function FindRoot() As String
-        Dim d = New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        While Not File.Exists(Path.Combine(d.FullName, "settleUP.sln"))
-            d = d.Parent
-        End While
-        Return d.FullName
+    Private Shared Function FindRoot(<Runtime.CompilerServices.CallerFilePath> Optional here As String = "") As String
+        Return Path.GetDirectoryName(Path.GetDirectoryName(here))
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose

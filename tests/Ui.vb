@@ -1,0 +1,39 @@
+Imports System.Reflection
+
+' Test helper: drives a form as a person would. Click raises a control's Click; Answering runs an action
+' and answers each modal dialog it opens (message forms are recorded in Said and answered yes/no, a PIN
+' form gets the PIN typed, any other dialog goes to the caller's own answer).
+Public Class Ui
+    Public Shared ReadOnly Said As New List(Of String)
+
+    Public Shared Sub Click(form As Object, name As String)
+        Dim c As Control = CallByName(form, name, CallType.Get)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+    End Sub
+
+    Public Shared Sub Answering(action As Action, Optional yes As Boolean = True, Optional pin As String = Nothing, Optional other As Action(Of Form) = Nothing)
+        Dim t As New Timer With {.Interval = 50}
+        AddHandler t.Tick,
+            Sub()
+                For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal AndAlso x.Visible).ToList()
+                    If f.GetType().GetProperty("TextKeterangan", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public) IsNot Nothing Then
+                        Said.Add(CallByName(f, "TextKeterangan", CallType.Get).Text)
+                        CallByName(f, "Answer", CallType.Let, yes)
+                        f.Close()
+                    ElseIf pin IsNot Nothing AndAlso f.GetType().Name = "FormPassword" Then
+                        CallByName(f, "TextPassword", CallType.Get).Text = pin
+                        Click(f, "ButtonMasuk")
+                    ElseIf other IsNot Nothing Then
+                        other(f)
+                    End If
+                Next
+            End Sub
+        t.Start()
+        Try
+            action()
+        Finally
+            t.Stop()
+            t.Dispose()
+        End Try
+    End Sub
+End Class
