@@ -12,28 +12,33 @@ Public Class UpdateTests
 
     <Fact>
     Public Sub UpdateCheckStopsWhenPermissionListLacksTheStore()
-        ' Mono's settings provider reads <entry assembly>.config, and the test host has no entry assembly, so the
-        ' test gives VelteVan the address the shipped VelteVan.exe.config names.
+        ' The shipped VelteVan.exe.config points the site at this machine. Mono's settings provider reads
+        ' <entry assembly>.config and the test host has none, so the test gives VelteVan the address itself,
+        ' on a free port of its own so that a site already running for the program cannot answer.
         Dim shipped = XDocument.Load(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "VelteVan.exe.config"))
-        VelteVan.My.MySettings.Default("UpdateSite") = shipped.Descendants("setting").First(Function(s) s.Attribute("name").Value = "UpdateSite").Element("value").Value
-        Dim site = New Uri(VelteVan.My.MySettings.Default.UpdateSite)
-        Assert.Equal("127.0.0.1", site.Host)
+        Assert.Equal("127.0.0.1", New Uri(shipped.Descendants("setting").First(Function(s) s.Attribute("name").Value = "UpdateSite").Element("value").Value).Host)
+        Dim free As New TcpListener(Net.IPAddress.Loopback, 0)
+        free.Start()
+        Dim port = CType(free.LocalEndpoint, Net.IPEndPoint).Port
+        free.Stop()
+        VelteVan.My.MySettings.Default("UpdateSite") = "http://127.0.0.1:" & port & "/"
         ' whatever the served folder holds, the stand-in's own Permission.txt names no store
         Dim folder = Db.RunFolder & "-site"
         Directory.CreateDirectory(folder)
         File.WriteAllText(Path.Combine(folder, "Permission.txt"), " " & VelteVan.Module1.GID & " ")
         File.WriteAllText(Path.Combine(folder, "Version.txt"), "0")
         Dim asked As New List(Of String)
-        Dim server = Process.Start(New ProcessStartInfo("dotnet", """" & SiteDll() & """ """ & folder & """ " & site.Port) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim server = Process.Start(New ProcessStartInfo("dotnet", """" & SiteDll() & """ """ & folder & """ " & port) With {.UseShellExecute = False, .RedirectStandardOutput = True})
         AddHandler server.OutputDataReceived, Sub(s, e)
                                                   If e.Data IsNot Nothing Then SyncLock asked : asked.Add(e.Data) : End SyncLock
                                               End Sub
         server.BeginOutputReadLine()
         Try
             Dim until = Date.Now.AddSeconds(20)
-            While Not Listening(site.Port) AndAlso Date.Now < until
+            While Not Listening(port) AndAlso Date.Now < until
                 Threading.Thread.Sleep(200)
             End While
+            Assert.False(server.HasExited, "the update site stand-in did not start")
             Dim form As New VelteVan.FormPenjualan
             Dim progress = CType(GetType(VelteVan.FormPenjualan).GetField("FProgress", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form), VelteVan.FormProgress)
             form.onupdate = True
@@ -59,8 +64,8 @@ Public Class UpdateTests
             If File.Exists(f) Then Return Path.GetFullPath(f)
         Next
         Dim output = Db.RunFolder & "-site-bin"
-        Process.Start("dotnet", "build """ & Path.Combine(Db.Root, "stubs/UpdateSite/UpdateSite.vbproj") & """ -o """ & output & """").WaitForExit()
-        Return Path.Combine(output, "UpdateSite.dll")
+        Process.Start("dotnet", "build """ & Path.Combine(Db.Root, "stubs/UpdateSite/UpdateSite.vbproj") & """ --artifacts-path """ & output & """").WaitForExit()
+        Return Path.Combine(output, "bin/UpdateSite/debug/UpdateSite.dll")
     End Function
 
     Private Shared Function Listening(port As Integer) As Boolean

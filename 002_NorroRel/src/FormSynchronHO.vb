@@ -96,13 +96,13 @@ Public Class FormSynchronHO
             ' Always written, even when Master is unchecked. It holds milliseconds since midnight,
             ' e.g. 14:05:09.5 gives 50709500. The value falls back to near zero at midnight, so it
             ' does not order exports across days.
-            Using outfileBuild As System.IO.StreamWriter = New System.IO.StreamWriter(Application.StartupPath & "\Build.txt")
+            Using outfileBuild As System.IO.StreamWriter = New System.IO.StreamWriter("Build.txt")
                 outfileBuild.WriteLine(Now.TimeOfDay.TotalMilliseconds)
             End Using
             ' Master
             If CBMaster.Checked Then
                 descItem += "Master"
-                Using outfileMaster As System.IO.StreamWriter = New System.IO.StreamWriter(Application.StartupPath & "\Master.txt")
+                Using outfileMaster As System.IO.StreamWriter = New System.IO.StreamWriter("Master.txt")
                     ' Each header must list the columns in the same order as the Format call
                     ' below. Text fields are wrapped in single quotes and numbers are not.
                     outfileMaster.WriteLine("Nama,Grup,SubGrup,Barcode,Satuan,HargaJual,Warna,StatusPaket,StatusAktif,StatusInventory,StatusOpenItem,StatusResep,StatusJual,StatusOutOfOrder,StatusPosisiStok,OpenItem,JumlahOpen")
@@ -119,7 +119,7 @@ Public Class FormSynchronHO
                     End While
                 End Using
 
-                Using outfileConversion As System.IO.StreamWriter = New System.IO.StreamWriter(Application.StartupPath & "\Conversion.txt")
+                Using outfileConversion As System.IO.StreamWriter = New System.IO.StreamWriter("Conversion.txt")
                     outfileConversion.WriteLine("Nama,Jumlah1,Unit1,Jumlah2,Unit2,Harga,StatusJual")
                     ' A conversion row with no matching item is still written, with Nama as ''.
                     query = "select M.Nama, Jumlah1, Unit1, Jumlah2, Unit2, C.Harga, C.StatusJual FROM ConversiBarang C LEFT JOIN MasterBarang M ON C.MasterBarang_ID = M.MasterBarang_ID order by M.nama "
@@ -135,7 +135,7 @@ Public Class FormSynchronHO
             If CBPaket.Checked Then
                 If descItem.Length > 0 Then descItem += ", "
                 descItem += "Bundle"
-                Using outfileBundle As System.IO.StreamWriter = New System.IO.StreamWriter(Application.StartupPath & "\Paket.txt")
+                Using outfileBundle As System.IO.StreamWriter = New System.IO.StreamWriter("Paket.txt")
                     outfileBundle.WriteLine("Nama")
                     query = "select M.Nama FROM Paket P LEFT JOIN MasterBarang M ON P.MasterBarang_ID = M.MasterBarang_ID order by M.nama "
                     SQLCommand(conn, rs, query)
@@ -145,7 +145,7 @@ Public Class FormSynchronHO
                     End While
                 End Using
 
-                Using outfileBundleDetail As System.IO.StreamWriter = New System.IO.StreamWriter(Application.StartupPath & "\PaketDetail.txt")
+                Using outfileBundleDetail As System.IO.StreamWriter = New System.IO.StreamWriter("PaketDetail.txt")
                     outfileBundleDetail.WriteLine("Nama,Jumlah,StatusVisible,StatusChange,StatusMain,Unit,Paket")
                     ' Sorted by the bundle's own name (U), so the detail rows of one bundle sit
                     ' together. The Paket column carries that name, not an ID.
@@ -162,7 +162,7 @@ Public Class FormSynchronHO
             If CBResep.Checked Then
                 If descItem.Length > 0 Then descItem += ", "
                 descItem += "Recipe"
-                Using outfileRecipe As System.IO.StreamWriter = New System.IO.StreamWriter(Application.StartupPath & "\Resep.txt")
+                Using outfileRecipe As System.IO.StreamWriter = New System.IO.StreamWriter("Resep.txt")
                     outfileRecipe.WriteLine("Nama")
                     query = "select M.Nama FROM Resep P LEFT JOIN MasterBarang M ON P.MasterBarang_ID = M.MasterBarang_ID order by M.nama "
                     SQLCommand(conn, rs, query)
@@ -172,7 +172,7 @@ Public Class FormSynchronHO
                     End While
                 End Using
 
-                Using outfileRecipeDetail As System.IO.StreamWriter = New System.IO.StreamWriter(Application.StartupPath & "\ResepDetail.txt")
+                Using outfileRecipeDetail As System.IO.StreamWriter = New System.IO.StreamWriter("ResepDetail.txt")
                     outfileRecipeDetail.WriteLine("Nama,Type,Jumlah,Unit,Rasio,Resep")
                     ' Same shape as the bundle detail. Rows are grouped by the recipe's item name,
                     ' which goes out in the Resep column.
@@ -189,7 +189,7 @@ Public Class FormSynchronHO
             If CBDiscount.Checked Then
                 If descItem.Length > 0 Then descItem += ", "
                 descItem += "Promotion"
-                Using outfilePromotion As System.IO.StreamWriter = New System.IO.StreamWriter(Application.StartupPath & "\Diskon.txt")
+                Using outfilePromotion As System.IO.StreamWriter = New System.IO.StreamWriter("Diskon.txt")
                     outfilePromotion.WriteLine("Program,TanggalMulai,TanggalSelesai,StatusSelesai,StatusOtorisasi")
                     query = "select Program, TanggalMulai, TanggalSelesai, StatusSelesai, StatusOtorisasi FROM ProgramDiscount order by Program "
                     SQLCommand(conn, rs, query)
@@ -199,7 +199,7 @@ Public Class FormSynchronHO
                     End While
                 End Using
 
-                Using outfilePromotionDetail As System.IO.StreamWriter = New System.IO.StreamWriter(Application.StartupPath & "\DiskonDetail.txt")
+                Using outfilePromotionDetail As System.IO.StreamWriter = New System.IO.StreamWriter("DiskonDetail.txt")
                     outfilePromotionDetail.WriteLine("Tipe,Deskripsi,Diskon,Program")
                     ' Ordered by the program name so the details of one promotion stay together.
                     query = "select Tipe, Deskripsi, Diskon, M.Program FROM ProgramDiscountDetail P LEFT JOIN ProgramDiscount M ON P.ProgramDiscount_ID = M.ProgramDiscount_ID order by M.Program "
@@ -215,7 +215,7 @@ Public Class FormSynchronHO
             If CBPembayaran.Checked Then
                 If descItem.Length > 0 Then descItem += ", "
                 descItem += "Payment"
-                Using outfilePayment As System.IO.StreamWriter = New System.IO.StreamWriter(Application.StartupPath & "\Pembayaran.txt")
+                Using outfilePayment As System.IO.StreamWriter = New System.IO.StreamWriter("Pembayaran.txt")
                     outfilePayment.WriteLine("TipePembayaran,Charge,Company,Catatan,StatusAktif")
                     query = "select TipePembayaran, Charge, Company, Catatan, StatusAktif FROM TipePembayaran order by TipePembayaran "
                     SQLCommand(conn, rs, query)
@@ -230,7 +230,7 @@ Public Class FormSynchronHO
             If CBMember.Checked Then
                 If descItem.Length > 0 Then descItem += ", "
                 descItem += "Member"
-                Using outfileMember As System.IO.StreamWriter = New System.IO.StreamWriter(Application.StartupPath & "\Member.txt")
+                Using outfileMember As System.IO.StreamWriter = New System.IO.StreamWriter("Member.txt")
                     outfileMember.WriteLine("Nomor,Nama,Grup,Alamat1,Alamat2,Alamat3,Kota,KodePos,Telepon,HP,Pin,Fax,Email,TanggalLahir,JumlahPoint,ExpiredDate,StatusAktif")
                     query = "select Nomor,Nama,Grup,Alamat1,Alamat2,Alamat3,Kota,KodePos,Telepon,HP,Pin,Fax,Email,TanggalLahir,JumlahPoint,ExpiredDate,StatusAktif FROM Member order by Nama "
                     SQLCommand(conn, rs, query)
@@ -283,6 +283,7 @@ Public Class FormSynchronHO
             If System.IO.File.Exists("Pembayaran.txt") Then System.IO.File.Delete("Pembayaran.txt")
             If System.IO.File.Exists("Member.txt") Then System.IO.File.Delete("Member.txt")
             If System.IO.File.Exists("SU.osn") Then System.IO.File.Delete("SU.osn")
+            Insert_Log(conn, descItem, frmMain.userLevel.nama, "HO", Now.Date)
 
 
             ShowMsgBox("DONE!")
