@@ -149,7 +149,7 @@ Public Class Pos
 
     Public Shared Function Button(f As FormPenjualan, prefix As String, count As Integer, text As String) As Button
         For i = 1 To count
-            Dim b As Button = CallByName(f, prefix & i, CallType.Get)
+            Dim b = CType(Ui.Part(f, prefix & i), Button)
             If b.Visible AndAlso b.Text = text Then Return b
         Next
         Throw New InvalidOperationException("no " & prefix & " shows " & text)

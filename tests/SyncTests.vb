@@ -2,7 +2,7 @@ Imports System.Data.SqlClient
 Imports Ionic.Zip
 Imports NPOI.HSSF.UserModel
 
-' NorroRel's sync jobs: FormSynchron (a date's sales to d-m-yyyy.xls, logged as SYNCHRON, then the folder
+' NorroRel's sync jobs, opened from FormMain's menu: FormSynchron (a date's sales to d-m-yyyy.xls, logged as SYNCHRON, then the folder
 ' opened in Explorer or the file mailed through Thunderbird) and FormSynchronHO (master data zipped into
 ' SU.osn and copied to the head-office folder, logged as HO). Explorer and Thunderbird are the stand-ins
 ' of stubs/Explorer and stubs/Thunderbird, found on PATH; they write explorer.txt / thunderbird.txt.
@@ -19,8 +19,7 @@ Public Class SyncTests
     Public Sub Synchron_lists_past_sends()
         Dim day = SyncData.FreeDay()
         VelteVan.Module1.Insert_Log(main.conn, "listed " & day.Ticks, "TESTER", "SYNCHRON", "x")
-        Using f As New NorroRel.FormSynchron(main)
-            f.Show()
+        Using f = SyncData.FromMenu(Of NorroRel.FormSynchron)(main.MenuSynchron)
             Dim grid = CType(f.DataGridLog.DataSource, DataSet).Tables("LOG")
             Assert.InRange(grid.Rows.Count, 1, 30)
             Assert.Contains(grid.Rows.Cast(Of DataRow), Function(r) CStr(r("Activity")) = "listed " & day.Ticks)
@@ -33,8 +32,7 @@ Public Class SyncTests
         Dim sale = SyncData.AddSale(day)
         Dim file = day.Day & "-" & day.Month & "-" & day.Year & ".xls"
         Dim seen As List(Of String)
-        Using f As New NorroRel.FormSynchron(main)
-            f.Show()
+        Using f = SyncData.FromMenu(Of NorroRel.FormSynchron)(main.MenuSynchron)
             f.DateDari.Value = day
             f.DateSampai.Value = day
             seen = SyncData.Answering({True}, Sub() f.ButtonSend.PerformClick())
@@ -58,8 +56,7 @@ Public Class SyncTests
         Dim sale = SyncData.AddSale(day)
         Dim folder = Directory.CreateDirectory(Path.Combine(Directory.GetCurrentDirectory(), "export-" & day.Ticks)).FullName
         Dim seen As List(Of String)
-        Using f As New NorroRel.FormSynchron(main)
-            f.Show()
+        Using f = SyncData.FromMenu(Of NorroRel.FormSynchron)(main.MenuSynchron)
             f.DateDari.Value = day
             f.DateSampai.Value = day
             f.FolderBrowserDialog1.SelectedPath = folder
@@ -78,8 +75,7 @@ Public Class SyncTests
         Dim ho = Directory.CreateDirectory(Path.Combine(Directory.GetCurrentDirectory(), "ho-" & day.Ticks)).FullName
         VelteVan.Module1.HODirectory = ho
         Dim seen As List(Of String)
-        Using f As New NorroRel.FormSynchronHO(main)
-            f.Show()
+        Using f = SyncData.FromMenu(Of NorroRel.FormSynchronHO)(main.MenuSynchronHO)
             seen = SyncData.Answering({True, True}, Sub() f.ButtonSend.PerformClick())
             Dim grid = CType(f.DataGridLog.DataSource, DataSet).Tables("LOG")
             Assert.Equal("Master, Bundle, Recipe, Promotion, Payment, Member", CStr(grid.Rows(0)("Activity")))
@@ -176,8 +172,8 @@ Friend Module SyncData
                 build.WaitForExit()
             End If
         Next
-        Dim path = Environment.GetEnvironmentVariable("PATH")
-        If Not path.Contains(bins(0)) Then Environment.SetEnvironmentVariable("PATH", String.Join(IO.Path.PathSeparator, bins) & IO.Path.PathSeparator & path)
+        Dim search = Environment.GetEnvironmentVariable("PATH")
+        If Not search.Contains(bins(0)) Then Environment.SetEnvironmentVariable("PATH", String.Join(Path.PathSeparator, bins) & Path.PathSeparator & search)
     End Sub
 
     ' NorroRel's FormMain (the default instance, which FormSynchron reads the user from), with the
@@ -191,6 +187,13 @@ Friend Module SyncData
             m.userLevel.SetNama("B-001", "TESTER", "ADMIN")
         End If
         Return m
+    End Function
+
+    ' Opens a form the way the user does, from FormMain's menu, and returns it.
+    Function FromMenu(Of T As Form)(item As ToolStripMenuItem) As T
+        item.PerformClick()
+        Application.DoEvents()
+        Return Application.OpenForms.OfType(Of T)().Last()
     End Function
 
     ' Runs act; every FormWarning it shows is answered from a timer with the next answer (True = OK),

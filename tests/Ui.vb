@@ -7,9 +7,14 @@ Public Class Ui
     Public Shared ReadOnly Said As New List(Of String)
 
     Public Shared Sub Click(form As Object, name As String)
-        Dim c As Control = CallByName(form, name, CallType.Get)
+        Dim c As Control = Part(form, name)
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
     End Sub
+
+    ' A form's control by name; the designer declares them Friend, which late binding does not reach.
+    Public Shared Function Part(form As Object, name As String) As Control
+        Return CType(form.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(form), Control)
+    End Function
 
     Public Shared Sub Answering(action As Action, Optional yes As Boolean = True, Optional pin As String = Nothing, Optional other As Action(Of Form) = Nothing)
         Dim t As New Timer With {.Interval = 50}
@@ -17,11 +22,11 @@ Public Class Ui
             Sub()
                 For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal AndAlso x.Visible).ToList()
                     If f.GetType().GetProperty("TextKeterangan", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public) IsNot Nothing Then
-                        Said.Add(CallByName(f, "TextKeterangan", CallType.Get).Text)
+                        Said.Add(Part(f, "TextKeterangan").Text)
                         CallByName(f, "Answer", CallType.Let, yes)
                         f.Close()
                     ElseIf pin IsNot Nothing AndAlso f.GetType().Name = "FormPassword" Then
-                        CallByName(f, "TextPassword", CallType.Get).Text = pin
+                        Part(f, "TextPassword").Text = pin
                         Click(f, "ButtonMasuk")
                     ElseIf other IsNot Nothing Then
                         other(f)

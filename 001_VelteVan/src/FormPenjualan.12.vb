@@ -131,7 +131,7 @@ Partial Public Class FormPenjualan
         gridOrderList.GridColumnStyles.Add(colOrderNo)
 
         Dim colOrderCategory As New FormattableTextBoxColumn
-        Set_FormattableTextBoxColumn(colOrderCategory, "Category", "", 0, 1)
+        Set_FormattableTextBoxColumn(colOrderCategory, "Kategori", "", 0, 1)
         colOrderCategory.ReadOnly() = True
         gridOrderList.GridColumnStyles.Add(colOrderCategory)
 

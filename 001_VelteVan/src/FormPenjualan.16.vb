@@ -241,9 +241,9 @@ Partial Public Class FormPenjualan
 
     Private Sub Delete_KeyPad()
         If PanelInfoBaru.Visible Then
-            If TextNamaBaru.Text.Length > 0 Then
-                TextNamaBaru.Text = TextNamaBaru.Text.Remove(TextNamaBaru.Text.Length - 1, 1)
-            End If
+            For Each t As TextBox In {TextNamaBaru, TextPhone, TextAddress}
+                If t.BackColor = Color.Lavender AndAlso t.Text.Length > 0 Then t.Text = t.Text.Remove(t.Text.Length - 1, 1)
+            Next
         ElseIf PanelMenu.Visible Then
             If PanelNotes.Visible Then
                 If TextNotes.Text.Length > 0 Then
@@ -315,10 +315,13 @@ Partial Public Class FormPenjualan
 
     Private Sub EscKeyPad()
         If PanelInfoBaru.Visible Then
-            If TextNamaBaru.Text = "" Then
+            Dim typed As TextBox = TextNamaBaru
+            If TextPhone.BackColor = Color.Lavender Then typed = TextPhone
+            If TextAddress.BackColor = Color.Lavender Then typed = TextAddress
+            If typed.Text = "" Then
                 PanelKey.Visible = False
             Else
-                TextNamaBaru.Text = ""
+                typed.Text = ""
             End If
         ElseIf PanelMenu.Visible Then
             If PanelNotes.Visible Then

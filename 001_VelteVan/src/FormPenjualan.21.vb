@@ -287,8 +287,8 @@ Partial Public Class FormPenjualan
         query = "select nama, statusinventory, statusresep from masterbarang where masterbarang_id = '" & MBID & "' "
         Call SQLCommand(conn, rs, query)
         If rs.Fields("statusinventory").Value = 1 Then
+            ' Only recorded here: the kitchen print (PrintBon) already booked the ingredient's stock.
             Ingre = New Barang(rs.Fields("nama").Value, conn, False)
-            Ingre.AddPenjualan(Jml, Now.Date)
             query = "INSERT INTO transaksiresepdetail (" & AN(conn, "transaksiresepdetail") & ") VALUES ('" & Ingre.Barang_ID & "'," & Jml & ",'" & ResepID & "','" & IP(TextIDPrint.Text) & "')"
             conn.Execute(query)
         ElseIf rs.Fields("statusresep").Value = 1 Then

@@ -196,7 +196,7 @@ Partial Public Class FormPenjualan
             Do While rs.EOF = False
                 Call Create_Promo(rs, i)
 
-                If TextPromo.Text = rs.Fields("program").Value Then
+                If TextPromoPilih.Text = rs.Fields("program").Value Then
                     j = i
                 End If
 

@@ -364,7 +364,7 @@ Partial Public Class FormPenjualan
         "where transaksi_id = '" & Replace(TextIDC.Text, "'", "''") & "' "
         ExecuteQuery(conn, query)
 
-        ' At this point grid still refers to the order grid's CurrencyManager.
-        DataGridTransaksi.ScrollToRow(grid.Count)
+        ' grid is the order grid's CurrencyManager.
+        DataGridOrder.ScrollToRow(grid.Count - 1)
     End Sub
 End Class

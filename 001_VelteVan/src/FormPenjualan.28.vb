@@ -145,8 +145,11 @@ Partial Public Class FormPenjualan
         TextNotesBayar.BackColor = Color.White
     End Sub
     Private Sub TextTotalBayar_Click(ByVal sender As Object, ByVal e As EventArgs) Handles TextTotalBayar.Click
+        Display_Default_Bayar()
     End Sub
     Private Sub TextNotesBayar_Click(ByVal sender As Object, ByVal e As EventArgs) Handles TextNotesBayar.Click
+        Display_Default_Bayar()
+        TextNotesBayar.BackColor = Color.Lavender
     End Sub
 
     Private Sub DataGridPembayaran_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DataGridPembayaran.Click

@@ -45,6 +45,6 @@ Partial Public Class FormPenjualan
             End If
         End If
         PrintBon(TextIDC.Text, True)
-        PrintBill(TextIDC.Text, IA(TextBayar.Text))
+        PrintBill(TextIDC.Text, TextBayar.Text)
     End Sub
 End Class

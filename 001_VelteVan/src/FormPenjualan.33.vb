@@ -787,7 +787,7 @@ Partial Public Class FormPenjualan
             query = "SELECT 'NET SIZE [R]' GRUP FROM OpenItem LEFT JOIN MasterBarang O ON OpenItem.IndukBarang_ID = O.MasterBarang_ID " & _
                     " WHERE OpenItem.MasterBarang_ID = '" & reader1.Item("MASTERBARANG_ID").ToString.Replace("'", "''") & "' " & _
                     "AND O.NAMA like '%\[R%' escape '\' AND O.NAMA like '%R\]' escape '\' "
-            SQLCommand2(conn2, reader2, query)
+            SQLCommand2(conn3, reader2, query)
             If reader2.Read Then
                 query = "SELECT * FROM PRINT WHERE FIELD20 = 2 AND FIELD01 = '" & reader2.Item("GRUP") & "' "
                 SQLCommand(conn_temp, rs2, query)
@@ -805,7 +805,7 @@ Partial Public Class FormPenjualan
             query = "SELECT 'NET SIZE [L]' GRUP FROM OpenItem LEFT JOIN MasterBarang O ON OpenItem.IndukBarang_ID = O.MasterBarang_ID " & _
                     " WHERE OpenItem.MasterBarang_ID = '" & reader1.Item("MASTERBARANG_ID").ToString.Replace("'", "''") & "' " & _
                     "AND O.NAMA like '%\[L%' escape '\' AND O.NAMA like '%L\]' escape '\' "
-            SQLCommand2(conn2, reader2, query)
+            SQLCommand2(conn3, reader2, query)
             If reader2.Read Then
                 query = "SELECT * FROM PRINT WHERE FIELD20 = 2 AND FIELD01 = '" & reader2.Item("GRUP") & "' "
                 SQLCommand(conn_temp, rs2, query)

@@ -190,6 +190,8 @@ Partial Public Class FormPenjualan
             End If
         End If
 
+        ' Each login shows the cashier button again; the order paths hide it for a user without the cashier right.
+        ButtonKasir.Visible = True
         Set_Password = True
 
     End Function

@@ -942,7 +942,7 @@ Partial Public Class FormPO
                 TextNomorPO.Text = TextPOID.Text
                 ComboDari.Text = rs1("Nama").Value
 
-                DateTanggal.Text = rs1("Tanggal").Value
+                DateTanggal.Value = rs1("Tanggal").Value
                 TextCatatan.Text = rs1("Keterangan").Value
 
                 Fill_Datagrid_Edit(TextPOID.Text)
@@ -1110,6 +1110,7 @@ Partial Public Class FormPO
 
         Cetak_Panel()
 
+        CRViewer2.Set_Connection(conn, id, "PO", cc)
         CRViewer2.ReportSource = cc
         CRViewer2.Zoom(1)
         Me.Cursor = Cursors.Default
@@ -1155,16 +1156,20 @@ Partial Public Class FormPO
         Dim paperIndex As Integer
         Dim paperkind As Integer
 
-        For paperIndex = 0 To pd.PrinterSettings.PaperSizes.Count - 1
-            ' The printer's paper sizes are searched for one named "A4 1/2", and its private kind
-            ' field is read by reflection. If no size has that name, paperkind stays 0.
-            If pd.PrinterSettings.PaperSizes(paperIndex).PaperName = "A4 1/2" Then
-                'OK, the printer has the custom size set up
-                'Now determine its internal type number
-                paperkind = pd.PrinterSettings.PaperSizes(paperIndex).GetType().GetField("kind", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic).GetValue(pd.PrinterSettings.PaperSizes(paperIndex))
-                Exit For
-            End If
-        Next
+        ' With no printer installed the paper list cannot be read, and paperkind stays 0.
+        Try
+            For paperIndex = 0 To pd.PrinterSettings.PaperSizes.Count - 1
+                ' The printer's paper sizes are searched for one named "A4 1/2", and its raw kind
+                ' is taken. If no size has that name, paperkind stays 0.
+                If pd.PrinterSettings.PaperSizes(paperIndex).PaperName = "A4 1/2" Then
+                    'OK, the printer has the custom size set up
+                    'Now determine its internal type number
+                    paperkind = pd.PrinterSettings.PaperSizes(paperIndex).RawKind
+                    Exit For
+                End If
+            Next
+        Catch ex As InvalidPrinterException
+        End Try
 
         ' cc is a ReportPO only after Print has run. Until then it is a plain Object, and this
         ' late-bound call has no report to act on.

@@ -99,7 +99,7 @@ Partial Public Class FormPembelian
         End If
 
         TextNomorPenerimaan.Text = rs("Penerimaan_ID").Value
-        DateTimeTanggal.Text = rs("TANGGAL").Value
+        DateTimeTanggal.Value = rs("TANGGAL").Value
         TextNoSuratJalan.Text = rs("NOSURATJALAN").Value
         TextNoID.Text = rs("PO_ID").Value
         TextKeterangan.Text = rs("KETERANGAN").Value
@@ -238,7 +238,7 @@ Partial Public Class FormPembelian
         While Not rs.EOF
             ' Values are positional and must follow the Print table's column order: name, unit,
             ' barcode, blank text fields, then the numbers with HargaBeli and Jumlah near the end.
-            query = "INSERT INTO Print VALUES ('" & SqlText(IP(rs("Nama").Value)) & "','" & SqlText(IP(rs("Satuan").Value)) & "','" & SqlText(IP(rs("Barcode").Value)) & "','','','','','','','','','','',0,0,"
+            query = "INSERT INTO Print VALUES ('" & SqlText(IP(rs("Nama").Value)) & "','" & SqlText(IP(rs("Satuan").Value)) & "','" & SqlText(IP(rs("Barcode").Value)) & "','','','','','','','','','','','',0,0,"
             query &= "0," & IA(rs("HargaBeli").Value) & "," & IA(rs("Jumlah").Value) & ",0)"
             conn_temp.Execute(query)
             rs.Move(1)
@@ -281,6 +281,7 @@ Partial Public Class FormPembelian
         cc.DataDefinition.ParameterFields("Keterangan").ApplyCurrentValues(_pValues)
 
         Cetak_Panel()
+        CRViewer2.Set_Connection(conn, id, "Penerimaan", cc)
         CRViewer2.ReportSource = cc
         CRViewer2.Zoom(1)
 
@@ -292,16 +293,20 @@ Partial Public Class FormPembelian
         Dim papersizetoSet As CrystalDecisions.Shared.PaperSize
 
         Dim i As Integer = 0
-        While i <= doc.PrinterSettings.PaperSizes.Count - 1
-            If doc.PrinterSettings.PaperSizes(i).PaperName = "A4 1/2" Then
-                ' The public Kind property reports driver-defined sizes only as Custom, so the raw
-                ' kind value is read from the private field for Crystal's PaperSize.
-                papersizetoSet = doc.PrinterSettings.PaperSizes(i).GetType.GetField("kind", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(doc.PrinterSettings.PaperSizes(i))
-                Exit While
-            Else
-                i += 1
-            End If
-        End While
+        ' With no printer installed the paper list cannot be read, and the paper size stays 0.
+        Try
+            While i <= doc.PrinterSettings.PaperSizes.Count - 1
+                If doc.PrinterSettings.PaperSizes(i).PaperName = "A4 1/2" Then
+                    ' The public Kind property reports driver-defined sizes only as Custom, so the
+                    ' raw kind value is taken for Crystal's PaperSize.
+                    papersizetoSet = doc.PrinterSettings.PaperSizes(i).RawKind
+                    Exit While
+                Else
+                    i += 1
+                End If
+            End While
+        Catch ex As System.Drawing.Printing.InvalidPrinterException
+        End Try
 
         ' cc is assigned only in Print, so a report must have been shown before this button is
         ' used.

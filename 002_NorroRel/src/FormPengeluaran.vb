@@ -1153,7 +1153,7 @@ Public Class FormPengeluaran
         TextGudang.Text = rs.Fields("Gudang_ID").Value
         ' Keeps the stored number; ButtonUbah_Click deletes and rewrites the transfer under it.
         TextNomorTransfer.Text = rs.Fields("Pengeluaran_ID").Value
-        DateTimeTanggal.Text = rs.Fields("TANGGAL").Value
+        DateTimeTanggal.Value = rs.Fields("TANGGAL").Value
         TextNoSuratJalan.Text = rs.Fields("NOSURATJALAN").Value
         TextKeterangan.Text = rs.Fields("KETERANGAN").Value
 
@@ -1366,6 +1366,7 @@ Public Class FormPengeluaran
         cc.DataDefinition.ParameterFields("Keterangan").ApplyCurrentValues(paramField)
 
         Cetak_Panel()
+        CRViewer2.Set_Connection(conn, id, "Transfer", cc)
         CRViewer2.ReportSource = cc
         CRViewer2.Zoom(1)
 
@@ -1377,17 +1378,20 @@ Public Class FormPengeluaran
         Dim pdoc As New System.Drawing.Printing.PrintDocument
         Dim i, ukur As Integer
 
-        ' Finds the printer paper named "A4 1/2" and reads its private kind field by reflection.
-        ' If no paper has that name, ukur stays 0.
-        For i = 0 To pdoc.PrinterSettings.PaperSizes.Count - 1
-            If Not pdoc.PrinterSettings.PaperSizes.Item(i).PaperName = "A4 1/2" Then
-                Continue For
-            End If
+        ' Finds the printer paper named "A4 1/2" and takes its raw kind. If no paper has that
+        ' name, or no printer is installed to list papers, ukur stays 0.
+        Try
+            For i = 0 To pdoc.PrinterSettings.PaperSizes.Count - 1
+                If Not pdoc.PrinterSettings.PaperSizes.Item(i).PaperName = "A4 1/2" Then
+                    Continue For
+                End If
 
-            ukur = pdoc.PrinterSettings.PaperSizes.Item(i).GetType.GetField("kind", System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance).GetValue(pdoc.PrinterSettings.PaperSizes(i))
+                ukur = pdoc.PrinterSettings.PaperSizes.Item(i).RawKind
 
-            Exit For
-        Next
+                Exit For
+            Next
+        Catch ex As System.Drawing.Printing.InvalidPrinterException
+        End Try
 
         cc.PrintOptions.PaperSize = ukur
         ' One copy, no collation; pages 0 to 0 ask for all pages.

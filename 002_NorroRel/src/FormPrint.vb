@@ -222,7 +222,7 @@ Partial Public Class FormPrint
         Me.Cursor = Cursors.WaitCursor
         Dim Report As New ReportStokRusak
 
-        query = "select stokrusak.*, nama from stokrusak " _
+        query = "select stokrusak.*, gudang.gudang nama from stokrusak " _
                 & "left join gudang on stokrusak.gudang_id = gudang.gudang_id " _
                 & "where stokRusak_id = '" & Replace(id, "'", "''") & "' "
         SQLCommand(conn, rs, query)

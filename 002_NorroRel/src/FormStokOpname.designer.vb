@@ -54,6 +54,7 @@ Partial Class FormStokOpname
     'It can be modified using the Windows Form Designer.
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FormStokOpname))
         Me.ButtonBuat = New System.Windows.Forms.Button
         Me.ButtonTemp = New System.Windows.Forms.Button
         Me.ButtonLihat = New System.Windows.Forms.Button
@@ -156,7 +157,7 @@ Partial Class FormStokOpname
         Me.ButtonBuat.ForeColor = System.Drawing.Color.Silver
         Me.ButtonBuat.Location = New System.Drawing.Point(8, 24)
         Me.ButtonBuat.Name = "ButtonBuat"
-        Me.ButtonBuat.Size = New System.Drawing.Size(120, 32)
+        Me.ButtonBuat.Size = New System.Drawing.Size(116, 32)
         Me.ButtonBuat.TabIndex = 100
         Me.ButtonBuat.Text = "Input (F1)"
         Me.ButtonBuat.TextAlign = System.Drawing.ContentAlignment.BottomRight
@@ -168,9 +169,9 @@ Partial Class FormStokOpname
         Me.ButtonTemp.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.ButtonTemp.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Bold)
         Me.ButtonTemp.ForeColor = System.Drawing.Color.White
-        Me.ButtonTemp.Location = New System.Drawing.Point(128, 24)
+        Me.ButtonTemp.Location = New System.Drawing.Point(124, 24)
         Me.ButtonTemp.Name = "ButtonTemp"
-        Me.ButtonTemp.Size = New System.Drawing.Size(120, 32)
+        Me.ButtonTemp.Size = New System.Drawing.Size(116, 32)
         Me.ButtonTemp.TabIndex = 101
         Me.ButtonTemp.Text = "Temp"
         Me.ButtonTemp.TextAlign = System.Drawing.ContentAlignment.BottomRight
@@ -182,9 +183,9 @@ Partial Class FormStokOpname
         Me.ButtonLihat.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.ButtonLihat.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Bold)
         Me.ButtonLihat.ForeColor = System.Drawing.Color.White
-        Me.ButtonLihat.Location = New System.Drawing.Point(248, 24)
+        Me.ButtonLihat.Location = New System.Drawing.Point(240, 24)
         Me.ButtonLihat.Name = "ButtonLihat"
-        Me.ButtonLihat.Size = New System.Drawing.Size(120, 32)
+        Me.ButtonLihat.Size = New System.Drawing.Size(116, 32)
         Me.ButtonLihat.TabIndex = 102
         Me.ButtonLihat.Text = "Lihat (F2)"
         Me.ButtonLihat.TextAlign = System.Drawing.ContentAlignment.BottomRight
@@ -196,9 +197,9 @@ Partial Class FormStokOpname
         Me.ButtonMenuCetak.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.ButtonMenuCetak.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Bold)
         Me.ButtonMenuCetak.ForeColor = System.Drawing.Color.White
-        Me.ButtonMenuCetak.Location = New System.Drawing.Point(368, 24)
+        Me.ButtonMenuCetak.Location = New System.Drawing.Point(356, 24)
         Me.ButtonMenuCetak.Name = "ButtonMenuCetak"
-        Me.ButtonMenuCetak.Size = New System.Drawing.Size(120, 32)
+        Me.ButtonMenuCetak.Size = New System.Drawing.Size(116, 32)
         Me.ButtonMenuCetak.TabIndex = 103
         Me.ButtonMenuCetak.Text = "Cetak (F5)"
         Me.ButtonMenuCetak.TextAlign = System.Drawing.ContentAlignment.BottomRight
@@ -210,9 +211,9 @@ Partial Class FormStokOpname
         Me.ButtonJadwal.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.ButtonJadwal.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Bold)
         Me.ButtonJadwal.ForeColor = System.Drawing.Color.White
-        Me.ButtonJadwal.Location = New System.Drawing.Point(488, 24)
+        Me.ButtonJadwal.Location = New System.Drawing.Point(472, 24)
         Me.ButtonJadwal.Name = "ButtonJadwal"
-        Me.ButtonJadwal.Size = New System.Drawing.Size(120, 32)
+        Me.ButtonJadwal.Size = New System.Drawing.Size(116, 32)
         Me.ButtonJadwal.TabIndex = 104
         Me.ButtonJadwal.Text = "Jadwal"
         Me.ButtonJadwal.TextAlign = System.Drawing.ContentAlignment.BottomRight
@@ -410,7 +411,7 @@ Partial Class FormStokOpname
         Me.ButtonPrint.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.ButtonPrint.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Bold)
         Me.ButtonPrint.ForeColor = System.Drawing.Color.White
-        Me.ButtonPrint.Location = New System.Drawing.Point(584, 352)
+        Me.ButtonPrint.Location = New System.Drawing.Point(584, 348)
         Me.ButtonPrint.Name = "ButtonPrint"
         Me.ButtonPrint.Size = New System.Drawing.Size(112, 32)
         Me.ButtonPrint.TabIndex = 9
@@ -424,7 +425,7 @@ Partial Class FormStokOpname
         Me.ButtonMasuk.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.ButtonMasuk.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Bold)
         Me.ButtonMasuk.ForeColor = System.Drawing.Color.White
-        Me.ButtonMasuk.Location = New System.Drawing.Point(704, 352)
+        Me.ButtonMasuk.Location = New System.Drawing.Point(704, 348)
         Me.ButtonMasuk.Name = "ButtonMasuk"
         Me.ButtonMasuk.Size = New System.Drawing.Size(112, 32)
         Me.ButtonMasuk.TabIndex = 7
@@ -453,7 +454,7 @@ Partial Class FormStokOpname
         Me.ButtonUpdate.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.ButtonUpdate.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Bold)
         Me.ButtonUpdate.ForeColor = System.Drawing.Color.White
-        Me.ButtonUpdate.Location = New System.Drawing.Point(704, 352)
+        Me.ButtonUpdate.Location = New System.Drawing.Point(704, 348)
         Me.ButtonUpdate.Name = "ButtonUpdate"
         Me.ButtonUpdate.Size = New System.Drawing.Size(112, 32)
         Me.ButtonUpdate.TabIndex = 10
@@ -577,7 +578,7 @@ Partial Class FormStokOpname
         Me.ButtonCetakTemp.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.ButtonCetakTemp.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Bold)
         Me.ButtonCetakTemp.ForeColor = System.Drawing.Color.White
-        Me.ButtonCetakTemp.Location = New System.Drawing.Point(728, 72)
+        Me.ButtonCetakTemp.Location = New System.Drawing.Point(728, 76)
         Me.ButtonCetakTemp.Name = "ButtonCetakTemp"
         Me.ButtonCetakTemp.Size = New System.Drawing.Size(88, 32)
         Me.ButtonCetakTemp.TabIndex = 4
@@ -591,7 +592,7 @@ Partial Class FormStokOpname
         Me.ButtonHapusTemp.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.ButtonHapusTemp.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Bold)
         Me.ButtonHapusTemp.ForeColor = System.Drawing.Color.White
-        Me.ButtonHapusTemp.Location = New System.Drawing.Point(728, 104)
+        Me.ButtonHapusTemp.Location = New System.Drawing.Point(728, 112)
         Me.ButtonHapusTemp.Name = "ButtonHapusTemp"
         Me.ButtonHapusTemp.Size = New System.Drawing.Size(88, 32)
         Me.ButtonHapusTemp.TabIndex = 5
@@ -605,7 +606,7 @@ Partial Class FormStokOpname
         Me.ButtonSave.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.ButtonSave.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Bold)
         Me.ButtonSave.ForeColor = System.Drawing.Color.White
-        Me.ButtonSave.Location = New System.Drawing.Point(728, 152)
+        Me.ButtonSave.Location = New System.Drawing.Point(728, 192)
         Me.ButtonSave.Name = "ButtonSave"
         Me.ButtonSave.Size = New System.Drawing.Size(88, 32)
         Me.ButtonSave.TabIndex = 6
@@ -835,7 +836,7 @@ Partial Class FormStokOpname
         Me.ButtonCetak.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.ButtonCetak.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Bold)
         Me.ButtonCetak.ForeColor = System.Drawing.Color.White
-        Me.ButtonCetak.Location = New System.Drawing.Point(728, 120)
+        Me.ButtonCetak.Location = New System.Drawing.Point(728, 124)
         Me.ButtonCetak.Name = "ButtonCetak"
         Me.ButtonCetak.Size = New System.Drawing.Size(88, 32)
         Me.ButtonCetak.TabIndex = 12
@@ -849,7 +850,7 @@ Partial Class FormStokOpname
         Me.ButtonBatal.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.ButtonBatal.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Bold)
         Me.ButtonBatal.ForeColor = System.Drawing.Color.White
-        Me.ButtonBatal.Location = New System.Drawing.Point(728, 152)
+        Me.ButtonBatal.Location = New System.Drawing.Point(728, 160)
         Me.ButtonBatal.Name = "ButtonBatal"
         Me.ButtonBatal.Size = New System.Drawing.Size(88, 32)
         Me.ButtonBatal.TabIndex = 13
@@ -863,7 +864,7 @@ Partial Class FormStokOpname
         Me.ButtonDeleteSemua.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.ButtonDeleteSemua.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Bold)
         Me.ButtonDeleteSemua.ForeColor = System.Drawing.Color.White
-        Me.ButtonDeleteSemua.Location = New System.Drawing.Point(728, 184)
+        Me.ButtonDeleteSemua.Location = New System.Drawing.Point(728, 196)
         Me.ButtonDeleteSemua.Name = "ButtonDeleteSemua"
         Me.ButtonDeleteSemua.Size = New System.Drawing.Size(88, 32)
         Me.ButtonDeleteSemua.TabIndex = 14
@@ -1078,6 +1079,7 @@ Partial Class FormStokOpname
         '
         Me.DateTimeJadwal.CalendarTitleBackColor = System.Drawing.Color.CornflowerBlue
         Me.DateTimeJadwal.Font = New System.Drawing.Font("Tahoma", 9.0!)
+        Me.DateTimeJadwal.Format = System.Windows.Forms.DateTimePickerFormat.Short
         Me.DateTimeJadwal.Location = New System.Drawing.Point(8, 8)
         Me.DateTimeJadwal.Name = "DateTimeJadwal"
         Me.DateTimeJadwal.Size = New System.Drawing.Size(200, 22)
@@ -1188,9 +1190,9 @@ Partial Class FormStokOpname
         Me.Label47.Font = New System.Drawing.Font("Arial Narrow", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label47.ForeColor = System.Drawing.Color.White
         Me.Label47.ImageAlign = System.Drawing.ContentAlignment.TopLeft
-        Me.Label47.Location = New System.Drawing.Point(609, 8)
+        Me.Label47.Location = New System.Drawing.Point(593, 8)
         Me.Label47.Name = "Label47"
-        Me.Label47.Size = New System.Drawing.Size(224, 40)
+        Me.Label47.Size = New System.Drawing.Size(240, 40)
         Me.Label47.TabIndex = 1047
         Me.Label47.Text = "settle UP"
         Me.Label47.TextAlign = System.Drawing.ContentAlignment.BottomLeft
@@ -1200,9 +1202,9 @@ Partial Class FormStokOpname
         Me.Label39.BackColor = System.Drawing.Color.White
         Me.Label39.Font = New System.Drawing.Font("Verdana", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label39.ForeColor = System.Drawing.Color.Black
-        Me.Label39.Location = New System.Drawing.Point(665, 16)
+        Me.Label39.Location = New System.Drawing.Point(689, 16)
         Me.Label39.Name = "Label39"
-        Me.Label39.Size = New System.Drawing.Size(160, 24)
+        Me.Label39.Size = New System.Drawing.Size(144, 24)
         Me.Label39.TabIndex = 1048
         Me.Label39.Text = "Stok Opname"
         Me.Label39.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -1226,6 +1228,7 @@ Partial Class FormStokOpname
         Me.Controls.Add(Me.PanelJadwal)
         Me.Font = New System.Drawing.Font("Tahoma", 9.0!)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedToolWindow
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.MaximizeBox = False
         Me.Name = "FormStokOpname"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen

@@ -302,7 +302,7 @@ Public Class FormStokRusak
             If DataGridStokRusak.CurrentCell.ColumnNumber = 1 And IP(dv(cm.Position).Row(0).ToString) <> "" Then
 
 
-                query = "SELECT Nama, Satuan FROM MasterBarang WHERE (Kode = ? " & _
+                query = "SELECT Nama, Satuan FROM MasterBarang WHERE (MasterBarang_ID = ? " & _
                         "OR Barcode = ?) "
                 Open_Query(rs, query, dv(cm.Position).Row(0).ToString, dv(cm.Position).Row(0).ToString)
 
@@ -326,7 +326,7 @@ Public Class FormStokRusak
                     namabrg = namabrg.Substring(0, namabrg.IndexOf(" :> "))
                 End If
 
-                query = "SELECT Kode, Satuan FROM MasterBarang WHERE Nama = ? "
+                query = "SELECT Barcode Kode, Satuan FROM MasterBarang WHERE Nama = ? "
                 Open_Query(rs, query, namabrg)
 
                 If Not rs.EOF Then
@@ -437,9 +437,9 @@ Public Class FormStokRusak
 
             End If
 
-            query = "SELECT Barang_ID FROM Barang B LEFT JOIN Gudang G ON B.Gudang_ID = G.Gudang_ID " & _
-                    "WHERE B.Nama = ? " & _
-                    "AND G.Nama = ? "
+            query = "SELECT Barang_ID FROM Barang B LEFT JOIN MasterBarang M ON B.MasterBarang_ID = M.MasterBarang_ID " & _
+                    "WHERE M.Nama = ? " & _
+                    "AND B.Gudang_ID IN ('', (SELECT Gudang_ID FROM Gudang WHERE Gudang = ?)) "
             Open_Query(rs, query, namabarang, ComboGudang.Text)
 
             If rs.EOF Then
@@ -496,7 +496,7 @@ Public Class FormStokRusak
         savetime = xx.Substring(n + 1)
         noGudang = ""
 
-        query = "SELECT Gudang_ID FROM Gudang WHERE Nama = ? "
+        query = "SELECT Gudang_ID FROM Gudang WHERE Gudang = ? "
         Open_Query(rs, query, ComboGudang.Text)
         If rs.EOF = False Then
             noGudang = rs.Fields(0).Value
@@ -519,13 +519,13 @@ Public Class FormStokRusak
 
             If banyaknya > 0 Then
 
-                query = "SELECT Barang_ID, Jumlah, Pembelian_ID FROM Barang WHERE Nama = ? AND Gudang_ID = ? AND Jumlah > 0 ORDER BY Pembelian_ID, Barang_ID "
+                query = "SELECT Barang_ID, B.Jumlah FROM Barang B LEFT JOIN MasterBarang M ON B.MasterBarang_ID = M.MasterBarang_ID WHERE M.Nama = ? AND B.Gudang_ID IN ('', ?) AND B.Jumlah > 0 ORDER BY Barang_ID "
                 Open_Query(rs, query, namabarang, noGudang)
                 If rs.EOF = False Then
 
                     Do While banyaknya > 0 And rs.EOF = False
 
-                        b1 = New Barang(conn, rs.Fields("Barang_ID").Value)
+                        b1 = New Barang(conn, rs.Fields("Barang_ID").Value, 0)
 
                         If IA(rs.Fields("Jumlah").Value) < banyaknya Then
 
@@ -533,7 +533,7 @@ Public Class FormStokRusak
                             b1.AddPenjualan(IA(rs.Fields("Jumlah").Value), DateTimeTanggal.Value)
 
                             'INSERT Penjualan-Detail sejumlah banyaknya'
-                            query = "INSERT INTO StokRusakDetail (" & ANN(conn, "StokRusakDetail") & ") VALUES ('" & b1.Barang_ID & "'," & IA(rs.Fields("Jumlah").Value) & ",'" & TextNoStokRusak.Text & "')"
+                            query = "INSERT INTO StokRusakDetail (" & AN(conn, "StokRusakDetail") & ") VALUES ('" & b1.Barang_ID & "'," & IA(rs.Fields("Jumlah").Value) & ",'" & TextNoStokRusak.Text & "')"
                             conn.Execute(query)
 
                             banyaknya = banyaknya - IA(rs.Fields("Jumlah").Value)
@@ -544,7 +544,7 @@ Public Class FormStokRusak
                             b1.AddPenjualan(banyaknya, DateTimeTanggal.Value)
 
                             'INSERT Penjualan-Detail sejumlah banyaknya'
-                            query = "INSERT INTO StokRusakDetail (" & ANN(conn, "StokRusakDetail") & ") VALUES ('" & b1.Barang_ID & "'," & banyaknya & ",'" & TextNoStokRusak.Text & "')"
+                            query = "INSERT INTO StokRusakDetail (" & AN(conn, "StokRusakDetail") & ") VALUES ('" & b1.Barang_ID & "'," & banyaknya & ",'" & TextNoStokRusak.Text & "')"
                             conn.Execute(query)
 
                             banyaknya = 0
@@ -561,17 +561,17 @@ Public Class FormStokRusak
 
             If banyaknya > 0 And sisabanyaknya <> 0 Or sisabanyaknya = 0 Then
 
-                query = "SELECT TOP 1 Barang_ID, Jumlah, Pembelian_ID FROM Barang WHERE Nama = ? AND Gudang_ID = ? ORDER BY CAST(SUBSTRING(Barang_ID,3) AS DECIMAL) DESC "
+                query = "SELECT TOP 1 Barang_ID, B.Jumlah FROM Barang B LEFT JOIN MasterBarang M ON B.MasterBarang_ID = M.MasterBarang_ID WHERE M.Nama = ? AND B.Gudang_ID IN ('', ?) ORDER BY CAST(SUBSTRING(Barang_ID,3,20) AS DECIMAL) DESC "
                 Open_Query(rs, query, namabarang, noGudang)
                 If rs.EOF = False Then
 
-                    b1 = New Barang(conn, rs.Fields("Barang_ID").Value)
+                    b1 = New Barang(conn, rs.Fields("Barang_ID").Value, 0)
 
                     'INSERT PENJUALAN sejumlah banyaknya'
                     b1.AddPenjualan(banyaknya, DateTimeTanggal.Value)
 
                     'INSERT Penjualan-Detail sejumlah banyaknya'
-                    query = "INSERT INTO StokRusakDetail (" & ANN(conn, "StokRusakDetail") & ") VALUES ('" & b1.Barang_ID & "'," & banyaknya & ",'" & TextNoStokRusak.Text & "')"
+                    query = "INSERT INTO StokRusakDetail (" & AN(conn, "StokRusakDetail") & ") VALUES ('" & b1.Barang_ID & "'," & banyaknya & ",'" & TextNoStokRusak.Text & "')"
                     conn.Execute(query)
 
                     banyaknya = 0
@@ -607,12 +607,12 @@ Public Class FormStokRusak
         DataGridLihat.DataSource = ds
         DataGridDetail.DataSource = dsDetail
 
-        query = "SELECT DISTINCT StokRusak_ID AS ID, DATE(Tanggal) Tanggal, TIME(Tanggal) Jam, G.Nama Lokasi, Keterangan " & _
+        query = "SELECT DISTINCT StokRusak_ID AS ID, CONVERT(VARCHAR(10),Tanggal,20) Tanggal, CONVERT(VARCHAR(8),Tanggal,108) Jam, G.Gudang Lokasi, Keterangan " & _
                 "FROM StokRusak AS P LEFT JOIN Gudang AS G ON P.Gudang_ID = G.Gudang_ID " & _
                 "WHERE StokRusak_ID='???????????'"
         Display_DataGrid()
 
-        query = "SELECT Kode, Nama, P.Jumlah, Satuan FROM StokRusakDetail AS P LEFT JOIN Barang AS B ON P.Barang_ID = B.Barang_ID WHERE StokRusak_ID='????????' "
+        query = "SELECT Barcode Kode, Nama, P.Jumlah, Satuan FROM StokRusakDetail AS P LEFT JOIN Barang AS B ON P.Barang_ID = B.Barang_ID LEFT JOIN MasterBarang AS M ON B.MasterBarang_ID = M.MasterBarang_ID WHERE StokRusak_ID='????????' "
         Display_DataGridDetail()
 
     End Sub
@@ -628,11 +628,11 @@ Public Class FormStokRusak
         DataGridDetail.DataSource.Clear()
         DataGridDetail.TableStyles.Clear()
 
-        query = "SELECT DISTINCT StokRusak_ID AS ID, DATE(Tanggal) Tanggal, TIME(Tanggal) Jam, G.Nama Lokasi, Keterangan " & _
+        query = "SELECT DISTINCT StokRusak_ID AS ID, CONVERT(VARCHAR(10),Tanggal,20) Tanggal, CONVERT(VARCHAR(8),Tanggal,108) Jam, G.Gudang Lokasi, Keterangan " & _
                 "FROM StokRusak AS P LEFT JOIN Gudang AS G ON P.Gudang_ID = G.Gudang_ID " & _
-                "WHERE DATE(Tanggal) >= DATE('" & Format_Date(DateDari.Value) & "') " & _
-                "AND DATE(Tanggal) <= DATE('" & Format_Date(DateSampai.Value) & "') " & _
-                "AND G.Nama = '" & IP(ComboLokasi.Text) & "' "
+                "WHERE CONVERT(VARCHAR(10),P.Tanggal,20) >= '" & Format_Date(DateDari.Value) & "' " & _
+                "AND CONVERT(VARCHAR(10),P.Tanggal,20) <= '" & Format_Date(DateSampai.Value) & "' " & _
+                "AND G.Gudang = '" & IP(ComboLokasi.Text) & "' "
 
         If ComboKategoriLihat.Text <> "" Then
             query = query & _
@@ -672,7 +672,7 @@ Public Class FormStokRusak
         If cm.Count = 0 Then Exit Sub
         Rv = dv(cm.Position).Row
         TextStokRusakID.Text = Rv.Item(0).ToString
-        query = "SELECT Kode, Nama, SUM(P.Jumlah) Jumlah, Satuan FROM StokRusakDetail AS P LEFT JOIN Barang AS B ON P.Barang_ID = B.Barang_ID WHERE StokRusak_ID = '" & TextStokRusakID.Text & "' GROUP BY Kode, Nama, Satuan "
+        query = "SELECT Barcode Kode, Nama, SUM(P.Jumlah) Jumlah, Satuan FROM StokRusakDetail AS P LEFT JOIN Barang AS B ON P.Barang_ID = B.Barang_ID LEFT JOIN MasterBarang AS M ON B.MasterBarang_ID = M.MasterBarang_ID WHERE StokRusak_ID = '" & TextStokRusakID.Text & "' GROUP BY Barcode, Nama, Satuan "
         Display_DataGridDetail()
         DataGridDetail.CaptionText = "Stok Rusak Detail Items : " & TextStokRusakID.Text
 
@@ -801,8 +801,8 @@ Public Class FormStokRusak
             ComboGudang.Text = rs1.Fields(0).Value
         End If
 
-        query = "SELECT Kode, Nama, SUM(P.Jumlah) Jumlah, Satuan FROM StokRusakDetail AS P LEFT JOIN Barang AS B ON P.Barang_ID = B.Barang_ID WHERE StokRusak_ID = '" & rs.Fields("StokRusak_ID").Value & "' " & _
-                "GROUP BY Kode, Nama, Satuan "
+        query = "SELECT Barcode Kode, Nama, SUM(P.Jumlah) Jumlah, Satuan FROM StokRusakDetail AS P LEFT JOIN Barang AS B ON P.Barang_ID = B.Barang_ID LEFT JOIN MasterBarang AS M ON B.MasterBarang_ID = M.MasterBarang_ID WHERE StokRusak_ID = '" & rs.Fields("StokRusak_ID").Value & "' " & _
+                "GROUP BY Barcode, Nama, Satuan "
         SQLCommand(conn, rs, query)
 
         While rs.EOF = False
@@ -916,7 +916,7 @@ Public Class FormStokRusak
 
         Do While Not rs.EOF
 
-            b1 = New Barang(conn, rs.Fields("Barang_ID").Value)
+            b1 = New Barang(conn, rs.Fields("Barang_ID").Value, 0)
             b1.AddPenjualan(-1 * IA(rs.Fields("Jumlah").Value), rs.Fields("Tanggal").Value)
             rs.Move(1)
 
@@ -936,10 +936,10 @@ Public Class FormStokRusak
             Exit Sub
         End If
 
-        query = "select b.kode, b.nama, b.Satuan, sum(sd.jumlah) jumlah " & _
-                "from stokRusakdetail sd left join barang b on sd.barang_id = b.barang_id " & _
+        query = "select m.barcode kode, m.nama, m.Satuan, sum(sd.jumlah) jumlah " & _
+                "from stokRusakdetail sd left join barang b on sd.barang_id = b.barang_id left join masterbarang m on b.masterbarang_id = m.masterbarang_id " & _
                 "where stokRusak_id = '" & IP(TextStokRusakID.Text) & "' " & _
-                "group by b.kode, b.nama, b.Satuan "
+                "group by m.barcode, m.nama, m.Satuan "
         SQLCommand(conn, rs, query)
 
         Do While Not rs.EOF
@@ -981,13 +981,13 @@ Public Class FormStokRusak
 
         conn_temp.Execute(query)
 
-        query = "SELECT SD.StokRusak_ID, SUM(SD.Jumlah) Jumlah, Tanggal, Kode, B.Nama, Satuan, Modal, Harga " & _
-                "FROM StokRusakDetail SD LEFT JOIN Barang B ON SD.Barang_ID = B.Barang_ID " & _
+        query = "SELECT SD.StokRusak_ID, SUM(SD.Jumlah) Jumlah, Tanggal, Barcode Kode, M.Nama, Satuan, HargaBeli Modal, HargaJual Harga " & _
+                "FROM StokRusakDetail SD LEFT JOIN Barang B ON SD.Barang_ID = B.Barang_ID LEFT JOIN MasterBarang M ON B.MasterBarang_ID = M.MasterBarang_ID " & _
                 "LEFT JOIN StokRusak S ON SD.StokRusak_ID = S.StokRusak_ID " & _
                 "LEFT JOIN Gudang G ON S.Gudang_ID = G.Gudang_ID " & _
-                "WHERE DATE(TANGGAL) >= DATE('" & Format_Date(DateDari.Value) & "') " & _
-                "AND DATE(TANGGAL) <= DATE('" & Format_Date(DateSampai.Value) & "') " & _
-                "AND G.Nama = '" & IP(ComboLokasi.Text) & "' "
+                "WHERE CONVERT(VARCHAR(10),TANGGAL,20) >= '" & Format_Date(DateDari.Value) & "' " & _
+                "AND CONVERT(VARCHAR(10),TANGGAL,20) <= '" & Format_Date(DateSampai.Value) & "' " & _
+                "AND G.Gudang = '" & IP(ComboLokasi.Text) & "' "
 
         If ComboKategoriLihat.Text <> "" Then
             query = query & _
@@ -995,9 +995,9 @@ Public Class FormStokRusak
         End If
 
         query = query & _
-                "GROUP BY SD.StokRusak_ID, Tanggal, Kode, B.Nama, Modal, Harga " & _
+                "GROUP BY SD.StokRusak_ID, Tanggal, Barcode, M.Nama, Satuan, HargaBeli, HargaJual " & _
                 "HAVING SUM(SD.Jumlah) <> 0 " & _
-                "ORDER BY TANGGAL, StokRusakDetail_ID "
+                "ORDER BY TANGGAL, MIN(StokRusakDetail_ID) "
         SQLCommand(conn, rs, query)
 
         Do While rs.EOF = False

@@ -4,7 +4,8 @@ Imports System.Windows.Forms
 Public Class MyDataGrid
     Inherits DataGrid
     Public Sub ScrollToRow(ByVal row As Integer)
-        If Not (MyBase.DataSource Is Nothing) Then
+        ' An empty grid gives row -1, which Mono's grid takes as its first visible row and fails on.
+        If Not (MyBase.DataSource Is Nothing) AndAlso row >= 0 Then
             ' The grid's own scroll handler is called with the target row as the new value. This
             ' needs a data source.
             Me.GridVScrolled(Me, New ScrollEventArgs(ScrollEventType.LargeIncrement, row))

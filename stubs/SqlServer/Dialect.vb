@@ -14,6 +14,9 @@ Public Module Dialect
     ' Tables with an IDENTITY column -> their other columns, for INSERTs that leave the identity out.
     Private ReadOnly IdentityTables As New ConcurrentDictionary(Of String, String())(StringComparer.OrdinalIgnoreCase)
 
+    ' Column names of a number type in every table that has them (True), or of a text type somewhere (False).
+    Private ReadOnly NumericColumns As New ConcurrentDictionary(Of String, Boolean)(StringComparer.OrdinalIgnoreCase)
+
     ' Words that end or start a clause: never a column, an alias's left side or an operand of +.
     Private ReadOnly Keywords As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase) From {
         "SELECT", "FROM", "WHERE", "AND", "OR", "NOT", "LIKE", "IN", "IS", "CASE", "WHEN", "THEN", "ELSE",
@@ -343,6 +346,7 @@ Public Module Dialect
                 Convert_(ts, i)
             End If
         Next
+        EmptyAsZero(ts)
         Top(ts)
         Aliases(ts)
         Plus(ts)
@@ -499,6 +503,15 @@ Public Module Dialect
         Return s
     End Function
 
+    ' number_column = '' (or <>, or SET number_column = ''): SQL Server reads the '' as 0
+    Private Sub EmptyAsZero(ts As List(Of Tok))
+        Dim numeric As Boolean
+        For i = 2 To ts.Count - 1
+            If ts(i).K = "s"c AndAlso ts(i).T = "" AndAlso ts(i - 1).Is_("=", "<>", "!=") AndAlso (ts(i - 2).K = "i"c OrElse ts(i - 2).K = "q"c) AndAlso
+               NumericColumns.TryGetValue(ts(i - 2).T, numeric) AndAlso numeric Then ts(i) = New Tok("n"c, "0", ts(i).Sp)
+        Next
+    End Sub
+
     ' (SELECT ...) UNION ALL (SELECT ...): SQLite takes no parentheses around UNION operands
     Private Sub UnionParens(ts As List(Of Tok))
         Dim i = 0
@@ -580,6 +593,30 @@ Public Module Dialect
                 End While
             End Using
             For Each kv In cols : IdentityTables(kv.Key) = kv.Value.ToArray() : Next
+        End Using
+        ' SQL Server stores '' written into a number column as 0, SQLite keeps the text: each table's own
+        ' triggers (on this connection only) turn it into 0 after every INSERT and UPDATE
+        Dim numeric As New Dictionary(Of String, List(Of String))
+        Using cmd = cn.CreateCommand()
+            cmd.CommandText = "SELECT m.name, p.name, upper(p.type), p.pk FROM sqlite_master m, pragma_table_info(m.name) p WHERE m.type = 'table' AND m.name NOT LIKE 'sqlite%'"
+            Using r = cmd.ExecuteReader()
+                While r.Read()
+                    Dim typ = r.GetString(2), isNum = {"INT", "FLOAT", "REAL", "DOUBLE", "MONEY", "DEC", "NUMERIC", "BIT"}.Any(Function(w) typ.Contains(w))
+                    NumericColumns.AddOrUpdate(r.GetString(1), isNum, Function(k, was) was AndAlso isNum)
+                    If Not isNum OrElse r.GetInt64(3) <> 0 Then Continue While
+                    If Not numeric.ContainsKey(r.GetString(0)) Then numeric(r.GetString(0)) = New List(Of String)
+                    numeric(r.GetString(0)).Add(Emit({New Tok("q"c, r.GetString(1))}))
+                End While
+            End Using
+            For Each kv In numeric
+                Dim table = Emit({New Tok("q"c, kv.Key)})
+                For Each ev In {"INSERT", "UPDATE"}
+                    cmd.CommandText = "CREATE TEMP TRIGGER IF NOT EXISTS " & Emit({New Tok("q"c, "tsql_zero_" & ev & "_" & kv.Key)}) & " AFTER " & ev & " ON " & table &
+                        " WHEN '' IN (" & String.Join(", ", kv.Value.Select(Function(c) "new." & c)) & ") BEGIN UPDATE " & table & " SET " &
+                        String.Join(", ", kv.Value.Select(Function(c) c & " = CASE WHEN " & c & " = '' THEN 0 ELSE " & c & " END")) & " WHERE rowid = new.rowid; END"
+                    cmd.ExecuteNonQuery()
+                Next
+            Next
         End Using
     End Sub
 

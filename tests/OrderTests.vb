@@ -1,0 +1,283 @@
+Imports VelteVan
+
+' The order jobs, table map to kitchen (J05-J23), through FormPenjualan's own handlers. Tables 91 and 92 and
+' the items come from tests/Pos.vb.
+<Collection("db")>
+Public Class OrderTests
+    Implements IDisposable
+
+    Private ReadOnly f As FormPenjualan
+
+    Public Sub New(db As Db)
+        f = Pos.Open()
+        Pos.FreeTable(Pos.Table1)
+        Pos.FreeTable(Pos.Table2)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        f.Dispose()
+    End Sub
+
+    Private Sub Keys(text As String)
+        For Each c In text
+            Ui.Click(f, If(c = " "c, "ButtonKeySpace", "ButtonKey" & c))
+        Next
+    End Sub
+
+    Private Function Lines(tid As String) As DataTable
+        Return Pos.Rows("SELECT td.*, m.Nama FROM TransaksiDetail td LEFT JOIN Barang b ON td.Barang_ID = b.Barang_ID LEFT JOIN MasterBarang m ON b.MasterBarang_ID = m.MasterBarang_ID WHERE td.Transaksi_ID = @p1 ORDER BY td.TransaksiDetail_ID", tid)
+    End Function
+
+    Private Function Order(nomor As String) As DataTable
+        Return Pos.Rows("SELECT t.* FROM Transaksi t LEFT JOIN Meja m ON t.Meja_ID = m.Meja_ID WHERE m.Nomor = @p1 AND t.StatusSelesai = 0", nomor)
+    End Function
+
+    ' Makes the grid row of an order line current and clicks the grid, as DataGridTransaksi_MouseUp does.
+    Private Sub SelectLine(id As String)
+        Dim cm = CType(f.BindingContext(f.DataGridTransaksi.DataSource, f.DataGridTransaksi.DataMember), CurrencyManager)
+        Dim view = CType(cm.List, DataView)
+        For i = 0 To view.Count - 1
+            If view(i).Row(6).ToString = id Then cm.Position = i
+        Next
+        Ui.Click(f, "DataGridTransaksi")
+    End Sub
+
+    Private Function Stock(id As String) As Double
+        Return CDbl(Pos.Rows("SELECT Jumlah FROM Barang WHERE Barang_ID = @p1", id).Rows(0)(0))
+    End Function
+
+    Private Function Printed(printer As String) As String()
+        Dim folder = Path.Combine(Db.RunFolder, "printers", printer)
+        If Not Directory.Exists(folder) Then Return {}
+        Return Directory.GetFiles(folder).OrderBy(Function(x) File.GetLastWriteTime(x)).Select(Function(x) File.ReadAllText(x)).ToArray()
+    End Function
+
+    ' J05: a free table, guest name, phone and address typed on the on-screen keyboard, pax on the numpad.
+    ' Delete and ESC act on the field being typed (G17).
+    <Fact>
+    Public Sub NewOrderOnFreeTableKeepsGuestInfo()
+        Pos.Login(f)
+        Pos.Press(Pos.TableButton(f, Pos.Table1))
+        Assert.True(f.PanelInfoBaru.Visible)
+        Assert.Equal("4", f.TextJumlahBaru.Text)
+        Keys("ANI")
+        Ui.Click(f, "TextPhone")
+        Keys("0812")
+        Ui.Click(f, "ButtonKeyDel")
+        Ui.Click(f, "TextAddress")
+        Keys("XX")
+        Ui.Click(f, "ButtonKeyESC")
+        Keys("JL MAWAR")
+        Ui.Click(f, "TextJumlahBaru")
+        Ui.Click(f, "ButtonNumDel")
+        Ui.Click(f, "ButtonNum3")
+        Assert.Equal("ANI", f.TextNamaBaru.Text)
+        Assert.Equal("081", f.TextPhone.Text)
+        Ui.Click(f, "ButtonOKBaru")
+        Assert.True(f.PanelMenu.Visible)
+        Dim t = Order(Pos.Table1).Rows(0)
+        Assert.Equal(f.TextIDC.Text, t("Transaksi_ID"))
+        Assert.Equal({"ANI", "081", "JL MAWAR", "3", "1", "B-991"}, {t("Name"), t("Phone"), t("Address"), t("JumlahOrang").ToString, t("StatusDineIn").ToString, t("Meja_ID")})
+    End Sub
+
+    ' J06: take away, no table; the order screen opens on the new table-less order.
+    <Fact>
+    Public Sub TakeAwayOrderHasNoTable()
+        Pos.Login(f)
+        Ui.Click(f, "ButtonTanpaMeja")
+        Keys("BUDI TA")
+        Ui.Click(f, "ButtonOKBaru")
+        Assert.True(f.PanelMenu.Visible)
+        Dim t = Pos.Rows("SELECT Meja_ID, StatusDineIn, Name FROM Transaksi WHERE Transaksi_ID = @p1", f.TextIDC.Text).Rows(0)
+        Assert.Equal({"", "0", "BUDI TA"}, {t(0).ToString, t(1).ToString, t(2).ToString})
+    End Sub
+
+    ' J07 and J23: close the order screen (logs out), then the occupied table resumes the same order.
+    <Fact>
+    Public Sub OccupiedTableResumesItsOrder()
+        Dim tid = Pos.OpenTable(f, Pos.Table1, "CICI")
+        Pos.AddItem(f, Pos.Food1)
+        Ui.Click(f, "ButtonClose")
+        Assert.True(f.PanelLevel.Visible)
+        Assert.Equal("", f.TextPassword.Text)
+        Ui.Answering(Sub() Pos.Press(Pos.TableButton(f, Pos.Table1)))
+        Assert.False(f.PanelMenu.Visible)
+        Pos.Login(f)
+        Pos.Press(Pos.TableButton(f, Pos.Table1))
+        Assert.True(f.PanelMenu.Visible)
+        Assert.Equal(tid, f.TextIDC.Text)
+        Assert.Equal("CICI", f.LabelNama.Text)
+        Assert.Equal(1, CType(f.DataGridTransaksi.DataSource, DataSet).Tables(0).Rows.Count)
+    End Sub
+
+    ' J08: the info strip edits the guest and moves the order to table 92, which must be free.
+    <Fact>
+    Public Sub OrderMovesToAFreeTable()
+        Pos.OpenTable(f, Pos.Table2, "OTHER")
+        Ui.Click(f, "ButtonClose")
+        Dim tid = Pos.OpenTable(f, Pos.Table1, "DEDI")
+        Ui.Click(f, "ButtonClose")
+        Pos.Login(f)
+        Pos.Press(Pos.InfoStrip(f, Pos.Table1))
+        Assert.Equal("DEDI", f.TextNamaBaru.Text)
+        Ui.Click(f, "TextNamaBaru")
+        Keys(" S")
+        f.ComboMejaBaru.Text = Pos.Table2
+        Ui.Answering(Sub() Ui.Click(f, "ButtonOKBaru"))
+        Assert.Contains("Table 92 is already been used", Ui.Said)
+        Pos.FreeTable(Pos.Table2)
+        Ui.Click(f, "ButtonOKBaru")
+        Dim t = Pos.Rows("SELECT Meja_ID, Name FROM Transaksi WHERE Transaksi_ID = @p1", tid).Rows(0)
+        Assert.Equal({"B-992", "DEDI S"}, {t(0), t(1)})
+        Assert.True(f.PanelLevel.Visible)
+    End Sub
+
+    ' J09: an unprinted order is deleted with its lines; once a line is printed it is refused.
+    <Fact>
+    Public Sub OnlyAnUnprintedOrderIsDeleted()
+        Dim tid = Pos.OpenTable(f, Pos.Table1, "EKO")
+        Pos.AddItem(f, Pos.Food2)
+        Ui.Click(f, "ButtonClose")
+        Pos.Login(f)
+        Pos.Press(Pos.InfoStrip(f, Pos.Table1))
+        Ui.Click(f, "ButtonDeleteTable")
+        Assert.Equal(0, Pos.Rows("SELECT Transaksi_ID FROM Transaksi WHERE Transaksi_ID = @p1", tid).Rows.Count)
+        Assert.Equal(0, Lines(tid).Rows.Count)
+
+        tid = Pos.OpenTable(f, Pos.Table1, "EKO")
+        Pos.AddItem(f, Pos.Food2)
+        Ui.Click(f, "ButtonPrint")
+        Ui.Click(f, "ButtonClose")
+        Pos.Login(f)
+        Pos.Press(Pos.InfoStrip(f, Pos.Table1))
+        Ui.Answering(Sub() Ui.Click(f, "ButtonDeleteTable"))
+        Assert.Contains("Data can not be deleted", Ui.Said)
+        Assert.Equal(1, Lines(tid).Rows.Count)
+    End Sub
+
+    ' J10, J11: a category shows only its items; a search by name finds one item across categories.
+    <Fact>
+    Public Sub MenuShowsACategoryOrASearch()
+        Pos.OpenTable(f, Pos.Table1, "FINA")
+        Ui.Click(f, Pos.Button(f, "ButtonKategori", 8, Pos.DrinkGroup).Name)
+        Dim shown = Enumerable.Range(1, 30).Select(Function(i) CType(Ui.Part(f, "ButtonFood" & i), Button)).Where(Function(b) b.Visible).Select(Function(b) b.Text).ToList()
+        Assert.Equal({Pos.Drink, Pos.DrinkJug}, shown)
+        Ui.Click(f, "TextCari")
+        Keys("MIE AY")
+        Ui.Click(f, "ButtonKeyEnter")
+        Assert.Equal(Pos.Food2, f.TextFoodPilih.Text)
+        Assert.True(f.ButtonFood1.Visible)
+        Assert.False(f.ButtonFood2.Visible)
+        Assert.Equal(Pos.Food2, f.ButtonFood1.Text)
+    End Sub
+
+    ' J13-J16: an item goes in at its price, a two-digit quantity, then a note; a unit of the item (*JUG)
+    ' goes in at the unit's price.
+    <Fact>
+    Public Sub LineTakesQuantityAndNote()
+        Dim tid = Pos.OpenTable(f, Pos.Table1, "GITA")
+        Pos.AddItem(f, Pos.Food1)
+        Assert.True(f.PanelNumpad.Visible)
+        Ui.Click(f, "Button2Digit")
+        Ui.Click(f, "ButtonNum1")
+        Ui.Click(f, "ButtonNum2")
+        Ui.Click(f, "ButtonNotes")
+        Keys("PEDAS")
+        Ui.Click(f, "ButtonKeyEnter")
+        Pos.AddItem(f, Pos.DrinkJug)
+        Dim l = Lines(tid)
+        Assert.Equal({"12", "25000", "PEDAS"}, {l.Rows(0)("Jumlah").ToString, l.Rows(0)("Harga").ToString, l.Rows(0)("Catatan").ToString})
+        Assert.Equal(Pos.Drink, l.Rows(1)("Nama"))
+        Assert.Equal(28000.0, CDbl(l.Rows(1)("Harga")))
+        SelectLine(l.Rows(0)("TransaksiDetail_ID"))
+        Assert.Equal(l.Rows(0)("TransaksiDetail_ID"), f.TextID.Text)
+        Assert.True(f.PanelNumpad.Visible)
+    End Sub
+
+    ' J17: a package line opens the package panel with its components; the main dish is swapped for
+    ' another of its group.
+    <Fact>
+    Public Sub PackageMainDishIsSwapped()
+        Dim tid = Pos.OpenTable(f, Pos.Table1, "HANA")
+        Pos.AddItem(f, Pos.Package)
+        Assert.True(f.PanelPaket.Visible)
+        Dim parts = Pos.Rows("SELECT Barang_ID, StatusMain FROM TransaksiPaketDetail WHERE Transaksi_ID = @p1 ORDER BY StatusMain DESC", tid)
+        Assert.Equal({"B-901", "B-903"}, parts.Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString))
+        Dim other = {f.ButtonUtama1, f.ButtonUtama2}.First(Function(b) b.Visible AndAlso b.Text = Pos.Food2)
+        Ui.Click(f, other.Name)
+        Assert.Equal("B-902", Pos.Rows("SELECT Barang_ID FROM TransaksiPaketDetail WHERE Transaksi_ID = @p1 AND StatusMain = 1", tid).Rows(0)(0))
+    End Sub
+
+    ' J18: the guest's name on the order screen is typed anew.
+    <Fact>
+    Public Sub GuestIsRenamed()
+        Dim tid = Pos.OpenTable(f, Pos.Table1, "IKA")
+        Ui.Click(f, "LabelNama")
+        Keys(" NUR")
+        Ui.Click(f, "ButtonKeyEnter")
+        Assert.Equal("IKA NUR", Pos.Rows("SELECT Name FROM Transaksi WHERE Transaksi_ID = @p1", tid).Rows(0)(0))
+    End Sub
+
+    ' J22 and J19: printing sends food to the kitchen ticket, drinks to the label printer, the captain
+    ' order to the default printer, and books the stock; an unprinted line is voided, a printed one refunded.
+    <Fact>
+    Public Sub PrintGoesToKitchenAndBarThenRefunds()
+        Dim tid = Pos.OpenTable(f, Pos.Table1, "JOKO")
+        Dim food = Stock("B-901"), drink = Stock("B-903"), raw = Stock("B-906")
+        Dim kitchen = Printed(Pos.Kitchen).Length, label = Printed(Pos.Label).Length, captain = Printed("default").Length
+        Pos.AddItem(f, Pos.Food1)
+        Pos.AddItem(f, Pos.Drink)
+        Pos.AddItem(f, Pos.Recipe)
+        Pos.Exec("UPDATE Master SET PrintCaptainOrder = 1")
+        Try
+            Ui.Click(f, "ButtonPrint")
+        Finally
+            Pos.Exec("UPDATE Master SET PrintCaptainOrder = 0")
+        End Try
+        Assert.All(Lines(tid).Rows.Cast(Of DataRow), Sub(r) Assert.Equal(1, CInt(r("StatusCetak"))))
+        Assert.Equal({food - 1, drink - 1, raw - 0.2}, {Stock("B-901"), Stock("B-903"), Math.Round(Stock("B-906"), 3)})
+        Dim ticket = Printed(Pos.Kitchen).Skip(kitchen).Single()
+        Assert.Contains("ReportOrder", ticket)
+        Assert.Contains(Pos.Food1, ticket)
+        Assert.DoesNotContain(Pos.Drink, ticket)
+        Assert.Contains(Pos.Drink, Printed(Pos.Label).Skip(label).Single())
+        Assert.Contains("ReportCaptainOrder", Printed("default").Skip(captain).Last())
+
+        Pos.AddItem(f, Pos.Food2)
+        Dim l = Lines(tid)
+        SelectLine(l.Rows(3)("TransaksiDetail_ID"))
+        Ui.Click(f, "ButtonVoid")
+        SelectLine(l.Rows(0)("TransaksiDetail_ID"))
+        Ui.Answering(Sub() Ui.Click(f, "ButtonVoid"))
+        l = Lines(tid)
+        Assert.Equal(4, l.Rows.Count)
+        Assert.Equal({Pos.Food1, "-1"}, {l.Rows(3)("Nama"), l.Rows(3)("Jumlah").ToString})
+        Assert.Equal(food, Stock("B-901"))
+    End Sub
+
+    ' J20: free of charge needs a supervisor's PIN; a wrong PIN leaves the line charged.
+    <Fact>
+    Public Sub FreeOfChargeNeedsSupervisor()
+        Dim tid = Pos.OpenTable(f, Pos.Table1, "KIKI")
+        Pos.AddItem(f, Pos.Food1)
+        Ui.Answering(Sub() Ui.Click(f, "ButtonFOC"), pin:="9999", other:=Sub(x) x.Close())
+        Assert.Equal(0, CInt(Lines(tid).Rows(0)("StatusFOC")))
+        Ui.Answering(Sub() Ui.Click(f, "ButtonFOC"), pin:=Pos.Pin)
+        Assert.Equal(1, CInt(Lines(tid).Rows(0)("StatusFOC")))
+    End Sub
+
+    ' J21: clear drops the selection; refresh reloads the order's lines.
+    <Fact>
+    Public Sub ClearAndRefresh()
+        Dim tid = Pos.OpenTable(f, Pos.Table1, "LALA")
+        Pos.AddItem(f, Pos.Food1)
+        Assert.NotEqual("", f.TextID.Text)
+        Ui.Click(f, "ButtonBatal")
+        Assert.Equal("", f.TextID.Text)
+        Ui.Click(f, "ButtonVoid")
+        Assert.Equal(1, Lines(tid).Rows.Count)
+        CType(f.DataGridTransaksi.DataSource, DataSet).Tables(0).Rows.Clear()
+        Ui.Click(f, "ButtonRefresh")
+        Assert.Equal(1, CType(f.DataGridTransaksi.DataSource, DataSet).Tables(0).Rows.Count)
+    End Sub
+End Class
