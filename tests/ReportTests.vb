@@ -153,24 +153,41 @@ Public Class ReportTests
         Pos.Exec("UPDATE Barang SET Jumlah = 10 WHERE Barang_ID = 'B-951'")
         Ui.Click(f, "ButtonZ")
         Assert.True(f.PanelZ.Visible)
-        ' A click on the item's count cell: the row becomes current and TextPos follows it.
+        Count(7)
+        Dim z = Report("ButtonPrintZ")
+        Assert.Equal("Z-Report ", z("Text1"))
+        Assert.Equal("1", z("Stock"))
+        Assert.InRange(CDbl(z("ItemSales")), 1, Double.MaxValue)
+        Assert.Equal(CStr(Now.Date), z("TextTanggal"))
+        Assert.Equal({7.0, 3.0}, TodaysCount())
+        Assert.Equal(7.0, CDbl(Value("SELECT Jumlah FROM Barang WHERE Barang_ID = 'B-951'")))
+        ' A second count the same day replaces the first: its booking is undone before the new one.
+        Ui.Click(f, "ButtonCloseBon")
+        Ui.Click(f, "ButtonZ")
+        Count(6)
+        Report("ButtonPrintZ")
+        Assert.Equal({6.0, 4.0}, TodaysCount())
+        Assert.Equal(6.0, CDbl(Value("SELECT Jumlah FROM Barang WHERE Barang_ID = 'B-951'")))
+    End Sub
+
+    ' Clicks the counted item's cell in the stock-count grid (the row becomes current and TextPos
+    ' follows it) and types the count on the numpad.
+    Private Sub Count(n As Integer)
         Dim cm = CType(f.BindingContext(f.DataGridZ.DataSource, f.DataGridZ.DataMember), CurrencyManager)
         Dim rows = CType(cm.List, DataView)
         Dim row = Enumerable.Range(0, rows.Count).First(Function(i) CStr(rows(i)("Item")) = Counted)
         cm.Position = row
         f.DataGridZ.CurrentCell = New DataGridCell(row, 2)
         Assert.Equal(CStr(row), f.TextPos.Text)
-        Ui.Click(f, "ButtonNum7")
-        Dim z = Report("ButtonPrintZ")
-        Assert.Equal("Z-Report ", z("Text1"))
-        Assert.Equal("1", z("Stock"))
-        Assert.InRange(CDbl(z("ItemSales")), 1, Double.MaxValue)
-        Assert.Equal(CStr(Now.Date), z("TextTanggal"))
-        Dim count = Pos.Rows("SELECT d.Jumlah, d.Beda FROM StokOpnameDetail d LEFT JOIN StokOpname s ON d.StokOpname_ID = s.StokOpname_ID WHERE d.Barang_ID = 'B-951' AND CONVERT(VARCHAR(10), s.Tanggal, 20) = @p1", Now.ToString("yyyy-MM-dd")).Rows
-        Assert.Equal(1, count.Count)
-        Assert.Equal({7.0, 3.0}, {CDbl(count(0)(0)), CDbl(count(0)(1))})
-        Assert.Equal(7.0, CDbl(Value("SELECT Jumlah FROM Barang WHERE Barang_ID = 'B-951'")))
+        Ui.Click(f, "ButtonNum" & n)
     End Sub
+
+    ' Today's count of the counted item: {count, difference}, one row only.
+    Private Shared Function TodaysCount() As Double()
+        Dim rows = Pos.Rows("SELECT d.Jumlah, d.Beda FROM StokOpnameDetail d LEFT JOIN StokOpname s ON d.StokOpname_ID = s.StokOpname_ID WHERE d.Barang_ID = 'B-951' AND CONVERT(VARCHAR(10), s.Tanggal, 20) = @p1", Now.ToString("yyyy-MM-dd")).Rows
+        Assert.Equal(1, rows.Count)
+        Return {CDbl(rows(0)(0)), CDbl(rows(0)(1))}
+    End Function
 
     ' J42: after the Z report the day goes by mail: Branch.Info3's addresses, the day's figures in the
     ' body, d-m-yyyy.xls with the day's sales and UnSold.pdf attached, the run logged as SYNCHRON.
@@ -203,6 +220,32 @@ Public Class ReportTests
         Assert.StartsWith("Report_UnsoldItems", unsold)
         Assert.Contains("ID = " & Format(Now.Date, "d"), unsold)
         Assert.NotNull(Value("SELECT Modul FROM [LOG] WHERE Modul = 'SYNCHRON' AND Activity = @p1", CStr(Now.Date)))
+    End Sub
+
+    ' J42's early exits: with no recipients in Branch.Info3 nothing is asked; when the cashier declines,
+    ' no workbook is written and nothing goes to Thunderbird.
+    <Fact>
+    Public Sub EndOfDayMailStopsWithoutRecipientsOrWhenDeclined()
+        Dim file = Now.Day & "-" & Now.Month & "-" & Now.Year & ".xls"
+        If IO.File.Exists(file) Then IO.File.Delete(file)
+        Dim before = Value("SELECT Info3 FROM BRANCH")
+        Try
+            Pos.Exec("UPDATE BRANCH SET Info3 = ''")
+            OpenMenu()
+            Ui.Click(f, "ButtonZ")
+            Ui.Said.Clear()
+            Report("ButtonPrintZ")
+            Assert.Empty(Ui.Said)
+            Pos.Exec("UPDATE BRANCH SET Info3 = @p1", "rep-declined@example.com")
+            Ui.Click(f, "ButtonCloseBon")
+            Ui.Click(f, "ButtonZ")
+            Report("ButtonPrintZ", yes:=False)
+            Assert.Equal({"Do you want to send it to email?"}, Ui.Said)
+        Finally
+            Pos.Exec("UPDATE BRANCH SET Info3 = @p1", If(before Is Nothing OrElse IsDBNull(before), "", before))
+        End Try
+        Assert.False(IO.File.Exists(file))
+        Assert.DoesNotContain("rep-declined@example.com", If(IO.File.Exists("thunderbird.txt"), IO.File.ReadAllText("thunderbird.txt"), ""))
     End Sub
 
     ' The mail's second open-item pass (NET SIZE) looks up each sold open item's size while the list of
