@@ -100,7 +100,8 @@ CREATE TABLE Gudang (
 CREATE TABLE Grup (
     Grup VARCHAR(255) NOT NULL,
     Warna VARCHAR(255),
-    PrinterName_ID INT NOT NULL DEFAULT 0
+    PrinterName_ID INT NOT NULL DEFAULT 0,
+    Grup_ID VARCHAR(50)
 );
 
 CREATE TABLE PrinterName (
@@ -141,7 +142,14 @@ CREATE TABLE Barang (
     Barang_ID VARCHAR(50) NOT NULL,
     MasterBarang_ID VARCHAR(50),
     Jumlah FLOAT NOT NULL DEFAULT 0,
-    Gudang_ID VARCHAR(50)
+    Gudang_ID VARCHAR(50),
+    Kode VARCHAR(255),
+    Barang VARCHAR(255),
+    Size VARCHAR(255) NOT NULL DEFAULT '',
+    Lokasi_ID VARCHAR(50),
+    Kategori_ID VARCHAR(50),
+    Grup_ID VARCHAR(50) NOT NULL DEFAULT '',
+    Modal FLOAT NOT NULL DEFAULT 0
 );
 
 CREATE TABLE ConversiBarang (
@@ -537,6 +545,8 @@ INSERT INTO UserLevel (Level, Transaksi, Refund, Void, Kasir, SPV, BuatPembelian
 INSERT INTO [User] (Nama, Password, NoID, Level, Karyawan_ID) VALUES ('ADMIN', '1234', '1111', 'ADMIN', 'B-001');
 
 INSERT INTO Gudang (Gudang_ID, Gudang) VALUES ('B', 'OUTLET');
+
+INSERT INTO Lokasi (Lokasi_ID, Lokasi) VALUES ('B', 'OUTLET');
 
 INSERT INTO TipePembayaran (TipePembayaran_ID, TipePembayaran, Charge, Company, Catatan, StatusAktif) VALUES ('B-001', 'CASH', 0, '', '', 1);
 

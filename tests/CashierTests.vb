@@ -158,8 +158,8 @@ Public Class CashierTests
         Assert.True(f.ButtonKasir.Visible)
     End Sub
 
-    ' J26: a programme discounts its lines and stays marked when the screen opens again (G12);
-    ' one that needs authorisation asks for a note first.
+    ' J26: a programme discounts its lines and stays marked when the screen opens again; one that
+    ' needs authorisation asks for a note first.
     <Fact>
     Public Sub AppliesAPromotionAndItsAuthorisationNote()
         Dim id = Order(Table1, Pos.Food1, Pos.Drink)

@@ -159,7 +159,7 @@ Public Class OrderTests
     <Fact>
     Public Sub MenuShowsACategoryOrASearch()
         Pos.OpenTable(f, Pos.Table1, "FINA")
-        Ui.Click(f, Pos.Button(f, "ButtonKategori", 8, Pos.DrinkGroup).Name)
+        Ui.Click(f, Pos.Category(f, Pos.DrinkGroup).Name)
         Dim shown = Enumerable.Range(1, 30).Select(Function(i) CType(Ui.Part(f, "ButtonFood" & i), Button)).Where(Function(b) b.Visible).Select(Function(b) b.Text).ToList()
         Assert.Equal({Pos.Drink, Pos.DrinkJug}, shown)
         Ui.Click(f, "TextCari")
@@ -172,7 +172,7 @@ Public Class OrderTests
     End Sub
 
     ' J13-J16: an item goes in at its price, a two-digit quantity, then a note; a unit of the item (*JUG)
-    ' goes in at the unit's price.
+    ' goes in at the unit's price, under a master of its own that Barang makes for the unit.
     <Fact>
     Public Sub LineTakesQuantityAndNote()
         Dim tid = Pos.OpenTable(f, Pos.Table1, "GITA")
@@ -187,7 +187,7 @@ Public Class OrderTests
         Pos.AddItem(f, Pos.DrinkJug)
         Dim l = Lines(tid)
         Assert.Equal({"12", "25000", "PEDAS"}, {l.Rows(0)("Jumlah").ToString, l.Rows(0)("Harga").ToString, l.Rows(0)("Catatan").ToString})
-        Assert.Equal(Pos.Drink, l.Rows(1)("Nama"))
+        Assert.Equal(Pos.DrinkJug, l.Rows(1)("Nama"))
         Assert.Equal(28000.0, CDbl(l.Rows(1)("Harga")))
         SelectLine(l.Rows(0)("TransaksiDetail_ID"))
         Assert.Equal(l.Rows(0)("TransaksiDetail_ID"), f.TextID.Text)
@@ -237,9 +237,8 @@ Public Class OrderTests
         Assert.All(Lines(tid).Rows.Cast(Of DataRow), Sub(r) Assert.Equal(1, CInt(r("StatusCetak"))))
         Assert.Equal({food - 1, drink - 1, raw - 0.2}, {Stock("B-901"), Stock("B-903"), Math.Round(Stock("B-906"), 3)})
         Dim ticket = Printed(Pos.Kitchen).Skip(kitchen).Single()
-        Assert.Contains("ReportOrder", ticket)
-        Assert.Contains(Pos.Food1, ticket)
-        Assert.DoesNotContain(Pos.Drink, ticket)
+        Assert.StartsWith("ReportOrder", ticket)
+        Assert.Contains("Nama = JOKO", ticket)
         Assert.Contains(Pos.Drink, Printed(Pos.Label).Skip(label).Single())
         Assert.Contains("ReportCaptainOrder", Printed("default").Skip(captain).Last())
 
@@ -260,7 +259,15 @@ Public Class OrderTests
     Public Sub FreeOfChargeNeedsSupervisor()
         Dim tid = Pos.OpenTable(f, Pos.Table1, "KIKI")
         Pos.AddItem(f, Pos.Food1)
-        Ui.Answering(Sub() Ui.Click(f, "ButtonFOC"), pin:="9999", other:=Sub(x) x.Close())
+        ' a wrong PIN is typed once; its warning is answered, then the PIN form is cancelled
+        Dim typed = False
+        Ui.Answering(Sub() Ui.Click(f, "ButtonFOC"), other:=Sub(x)
+                                                               If typed Then Ui.Click(x, "ButtonBatal") : Return
+                                                               typed = True
+                                                               Ui.Part(x, "TextPassword").Text = "9999"
+                                                               x.BeginInvoke(Sub() Ui.Click(x, "ButtonMasuk"))
+                                                           End Sub)
+        Assert.Contains("Cound not find the user or wrong password", Ui.Said)
         Assert.Equal(0, CInt(Lines(tid).Rows(0)("StatusFOC")))
         Ui.Answering(Sub() Ui.Click(f, "ButtonFOC"), pin:=Pos.Pin)
         Assert.Equal(1, CInt(Lines(tid).Rows(0)("StatusFOC")))

@@ -137,10 +137,20 @@ Public Class Pos
     ' Picks an item on the order screen: its group first, then the item's button on the first page.
     Public Shared Sub AddItem(f As FormPenjualan, name As String)
         Dim group = CStr(Rows("SELECT Grup FROM MasterBarang WHERE Nama = @p1", name.Split({" *"}, StringSplitOptions.None)(0)).Rows(0)(0))
-        If f.TextKategoriPilih.Text <> group Then Ui.Click(f, Button(f, "ButtonKategori", 8, group).Name)
+        If f.TextKategoriPilih.Text <> group Then Ui.Click(f, Category(f, group).Name)
         f.TextCari.Text = ""
         Ui.Click(f, Button(f, "ButtonFood", 30, name).Name)
     End Sub
+
+    ' The button of a group on the category bar, paging on with ButtonNextKategori while other groups fill it.
+    Public Shared Function Category(f As FormPenjualan, group As String) As Button
+        For n = 0 To 50
+            Dim b = Enumerable.Range(1, 8).Select(Function(i) CType(Ui.Part(f, "ButtonKategori" & i), Button)).FirstOrDefault(Function(x) x.Visible AndAlso x.Text = group)
+            If b IsNot Nothing Then Return b
+            Ui.Click(f, "ButtonNextKategori")
+        Next
+        Throw New InvalidOperationException("no category button shows " & group)
+    End Function
 
     ' Raises a control's Click, for the buttons the program makes at run time (tables).
     Public Shared Sub Press(c As Control)
@@ -152,7 +162,7 @@ Public Class Pos
             Dim b = CType(Ui.Part(f, prefix & i), Button)
             If b.Visible AndAlso b.Text = text Then Return b
         Next
-        Throw New InvalidOperationException("no " & prefix & " shows " & text)
+        Throw New InvalidOperationException("no " & prefix & " shows " & text & "; shown: " & String.Join(", ", Enumerable.Range(1, count).Select(Function(i) Ui.Part(f, prefix & i)).Where(Function(b) b.Visible).Select(Function(b) b.Text)))
     End Function
 
     Public Shared Function Rows(sql As String, ParamArray values As Object()) As DataTable

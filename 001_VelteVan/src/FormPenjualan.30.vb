@@ -268,7 +268,7 @@ Partial Public Class FormPenjualan
 
         ' Payments are grouped by type and only positive amounts are counted. A type paid more
         ' than once shows its count, e.g. "X   [2]". Unlike the item query, an empty NoSplit
-        ' matches only payments whose nosplit is empty.
+        ' matches only payments with nosplit 0 (SQL Server reads '' as 0), those taken on All or Un-Grup.
         query = "select TipePembayaran, SUM(JumlahBayar) as JumlahBayar, COUNT(*) as jml from Pembayaran where transaksi_id = '" & Replace(NoID, "'", "''") & "' and nosplit = '" & Replace(NoSplit, "'", "''") & "' and jumlahbayar > 0 group by tipepembayaran "
         SQLCommand(conn, rs1, query)
         temp = ""

@@ -24,6 +24,7 @@ Module Module1
             NoMesin = s.ReadLine
             gambarDirectory = s.ReadLine
             HODirectory = s.ReadLine
+            LID = s.ReadLine
 
             If HODirectory <> "" Then
                 StatusHO = True

@@ -25,7 +25,7 @@ Public Class CReport : Inherits CrystalReportViewer
             Dim SSQL As String
             Dim RPrint As New ADODB.Recordset
             Dim ln As Double = 0
-            SSQL = "SELECT * FROM [PRINT] WHERE ID = '" & IP(modulID) & "' " & _
+            SSQL = "SELECT * FROM PRINT WHERE ID = '" & IP(modulID) & "' " & _
             "AND MODUL = '" & IP(modul) & "' "
             SQLCommand(conn, RPrint, SSQL)
             ' ln is the number of the coming print. No row means the first print. JUMLAH 2 gives
@@ -55,17 +55,17 @@ Public Class CReport : Inherits CrystalReportViewer
         Dim SSQL As String
         Dim RPrint As New ADODB.Recordset
         If modul <> "XXX" Then
-            SSQL = "SELECT * FROM [PRINT] WHERE ID = '" & IP(modulID) & "' " & _
+            SSQL = "SELECT * FROM PRINT WHERE ID = '" & IP(modulID) & "' " & _
             "AND MODUL = '" & IP(modul) & "' "
             SQLCommand(conn, RPrint, SSQL)
             ' A first print stores count 1. Later prints add one to the row found, keyed by its
             ' first field.
             If RPrint.EOF Then
-                SSQL = "INSERT INTO [PRINT] (" & AN(conn, "PRINT") & ") VALUES ('" & _
+                SSQL = "INSERT INTO PRINT (" & ANN(conn, "PRINT") & ") VALUES ('" & _
                                IP(modulID) & "','" & IP(modul) & "',1)"
                 conn.Execute(SSQL)
             Else
-                SSQL = "UPDATE [PRINT] SET JUMLAH = JUMLAH + 1 WHERE PRINT_ID = " & _
+                SSQL = "UPDATE PRINT SET JUMLAH = JUMLAH + 1 WHERE PRINT_ID = " & _
                        RPrint.Fields(0).Value
                 conn.Execute(SSQL)
             End If
@@ -79,15 +79,15 @@ Public Class CReport : Inherits CrystalReportViewer
         Dim SSQL As String
         Dim RPrint As New ADODB.Recordset
         If modul <> "XXX" Then
-            SSQL = "SELECT * FROM [PRINT] WHERE ID = '" & IP(modulID) & "' " & _
+            SSQL = "SELECT * FROM PRINT WHERE ID = '" & IP(modulID) & "' " & _
             "AND MODUL = '" & IP(modul) & "' "
             SQLCommand(conn, RPrint, SSQL)
             If RPrint.EOF Then
-                SSQL = "INSERT INTO [PRINT] (" & AN(conn, "PRINT") & ") VALUES ('" & _
+                SSQL = "INSERT INTO PRINT (" & ANN(conn, "PRINT") & ") VALUES ('" & _
                                IP(modulID) & "','" & IP(modul) & "',1)"
                 conn.Execute(SSQL)
             Else
-                SSQL = "UPDATE [PRINT] SET JUMLAH = JUMLAH + 1 WHERE PRINT_ID = " & _
+                SSQL = "UPDATE PRINT SET JUMLAH = JUMLAH + 1 WHERE PRINT_ID = " & _
                        RPrint.Fields(0).Value
                 conn.Execute(SSQL)
             End If

@@ -37,6 +37,20 @@ Partial Public Class FormMain
     Friend WithEvents MenuFileSynchron As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuSynchron As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuSynchronHO As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuFileReport As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuOmsetPerHari As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuMenuTerlaris As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuKaryawan As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuZReport As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuKartuStok As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuStokKategori As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuHasilStokOpname As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItemSales As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItemSalesDetail As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuChartIncome As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuVoucher As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuPayment As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuUnsoldItems As System.Windows.Forms.ToolStripMenuItem
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip
         Me.MenuFileMaster = New System.Windows.Forms.ToolStripMenuItem
@@ -58,12 +72,26 @@ Partial Public Class FormMain
         Me.MenuFileSynchron = New System.Windows.Forms.ToolStripMenuItem
         Me.MenuSynchron = New System.Windows.Forms.ToolStripMenuItem
         Me.MenuSynchronHO = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuFileReport = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuOmsetPerHari = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuMenuTerlaris = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuKaryawan = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuZReport = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuKartuStok = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuStokKategori = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuHasilStokOpname = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuItemSales = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuItemSalesDetail = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuChartIncome = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuVoucher = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuPayment = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuUnsoldItems = New System.Windows.Forms.ToolStripMenuItem
         Me.MenuStrip1.SuspendLayout()
         Me.SuspendLayout()
         '
         'MenuStrip1
         '
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuFileMaster, Me.MenuFileStok, Me.MenuFileSynchron})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuFileMaster, Me.MenuFileStok, Me.MenuFileReport, Me.MenuFileSynchron})
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.MenuStrip1.Size = New System.Drawing.Size(792, 24)
@@ -151,6 +179,77 @@ Partial Public Class FormMain
         '
         Me.MenuStokRusak.Name = "MenuStokRusak"
         Me.MenuStokRusak.Text = "Pengurangan Stok"
+        '
+        'MenuFileReport
+        '
+        Me.MenuFileReport.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuOmsetPerHari, Me.MenuMenuTerlaris, Me.MenuKaryawan, Me.MenuZReport, Me.MenuKartuStok, Me.MenuStokKategori, Me.MenuHasilStokOpname, Me.MenuItemSales, Me.MenuItemSalesDetail, Me.MenuChartIncome, Me.MenuVoucher, Me.MenuPayment, Me.MenuUnsoldItems})
+        Me.MenuFileReport.Name = "MenuFileReport"
+        Me.MenuFileReport.Text = "Report"
+        '
+        'MenuOmsetPerHari
+        '
+        Me.MenuOmsetPerHari.Name = "MenuOmsetPerHari"
+        Me.MenuOmsetPerHari.Text = "Daily Turnover"
+        '
+        'MenuMenuTerlaris
+        '
+        Me.MenuMenuTerlaris.Name = "MenuMenuTerlaris"
+        Me.MenuMenuTerlaris.Text = "Best-Selling Menu"
+        '
+        'MenuKaryawan
+        '
+        Me.MenuKaryawan.Name = "MenuKaryawan"
+        Me.MenuKaryawan.Text = "Bills per Waiter"
+        '
+        'MenuZReport
+        '
+        Me.MenuZReport.Name = "MenuZReport"
+        Me.MenuZReport.Text = "X / Y / Z Report"
+        '
+        'MenuKartuStok
+        '
+        Me.MenuKartuStok.Name = "MenuKartuStok"
+        Me.MenuKartuStok.Text = "Stock Card"
+        '
+        'MenuStokKategori
+        '
+        Me.MenuStokKategori.Name = "MenuStokKategori"
+        Me.MenuStokKategori.Text = "Stock by Category"
+        '
+        'MenuHasilStokOpname
+        '
+        Me.MenuHasilStokOpname.Name = "MenuHasilStokOpname"
+        Me.MenuHasilStokOpname.Text = "Stock Count Results"
+        '
+        'MenuItemSales
+        '
+        Me.MenuItemSales.Name = "MenuItemSales"
+        Me.MenuItemSales.Text = "Item Sales"
+        '
+        'MenuItemSalesDetail
+        '
+        Me.MenuItemSalesDetail.Name = "MenuItemSalesDetail"
+        Me.MenuItemSalesDetail.Text = "Item Sales Detail"
+        '
+        'MenuChartIncome
+        '
+        Me.MenuChartIncome.Name = "MenuChartIncome"
+        Me.MenuChartIncome.Text = "Daily Income Chart"
+        '
+        'MenuVoucher
+        '
+        Me.MenuVoucher.Name = "MenuVoucher"
+        Me.MenuVoucher.Text = "Vouchers"
+        '
+        'MenuPayment
+        '
+        Me.MenuPayment.Name = "MenuPayment"
+        Me.MenuPayment.Text = "Payments"
+        '
+        'MenuUnsoldItems
+        '
+        Me.MenuUnsoldItems.Name = "MenuUnsoldItems"
+        Me.MenuUnsoldItems.Text = "Unsold Items"
         '
         'MenuFileSynchron
         '

@@ -824,7 +824,7 @@ Partial Public Class FormPrint
         End While
 
         ' Two connections are used because a SqlConnection carries one open SqlDataReader at a
-        ' time unless MARS is enabled. In the first open-item loop, rsS stays open on cn while rsn
+        ' time unless MARS is enabled. In both open-item loops, rsS stays open on cn while rsn
         ' reads on cn_open.
         Dim cn As New SqlConnection("Data Source=" & IPServer & "\SQLEXPRESS;Initial Catalog=settleUP;User Id=<user>;Password=<password>;")
         Dim cn_open As New SqlConnection("Data Source=" & IPServer & "\SQLEXPRESS;Initial Catalog=settleUP;User Id=<user>;Password=<password>;")
@@ -991,7 +991,7 @@ Partial Public Class FormPrint
             query = "SELECT 'NET SIZE [R]' GRUP FROM OpenItem LEFT JOIN MasterBarang O ON OpenItem.IndukBarang_ID = O.MasterBarang_ID  WHERE OpenItem.MasterBarang_ID = '" & sqlText(rsS("MASTERBARANG_ID")) & "' " & _
                     "AND O.NAMA like '%\[R%' escape '\' AND O.NAMA like '%R\]' escape '\' "
 
-            SQLCommand2(cn, rsn, query)
+            SQLCommand2(cn_open, rsn, query)
             If rsn.Read Then
                 query = "SELECT * FROM PRINT WHERE FIELD20 = 2 AND FIELD01 = '" & sqlText(rsn("GRUP")) & "' "
                 SQLCommand(conn_temp, rs1, query)
@@ -1011,7 +1011,7 @@ Partial Public Class FormPrint
             query = "SELECT 'NET SIZE [L]' GRUP FROM OpenItem LEFT JOIN MasterBarang O ON OpenItem.IndukBarang_ID = O.MasterBarang_ID  WHERE OpenItem.MasterBarang_ID = '" & sqlText(rsS("MASTERBARANG_ID")) & "' " & _
                     "AND O.NAMA like '%\[L%' escape '\' AND O.NAMA like '%L\]' escape '\' "
 
-            SQLCommand2(cn, rsn, query)
+            SQLCommand2(cn_open, rsn, query)
             If rsn.Read Then
                 query = "SELECT * FROM PRINT WHERE FIELD20 = 2 AND FIELD01 = '" & sqlText(rsn("GRUP")) & "' "
                 SQLCommand(conn_temp, rs1, query)

@@ -54,7 +54,7 @@ Partial Public Class FormStokOpname
         ' and the log entry.
         nomor_baru = Generate_Nomor(conn, DateTimeTanggal.Value, "STOKOPNAME", "S")
 
-        query = "INSERT INTO STOKOPNAME VALUES ('" + nomor_baru + "','" + del_tanggal + " " + waktu + "','')"
+        query = "INSERT INTO STOKOPNAME VALUES ('" + nomor_baru + "','" + del_tanggal + " " + waktu + "','" + GID + "')"
         conn.Execute(query)
 
         cm = Me.BindingContext(DataGridPO.DataSource, DataGridPO.DataMember)
@@ -217,7 +217,7 @@ Partial Public Class FormStokOpname
         TextTempID.Text = row(0).ToString
 
         query = "SELECT Kode, Barang, Size, SUM(P.Jumlah) Jumlah, Format(HargaJual,0) Harga " &
-            "FROM StokOpnameTempDetail AS P LEFT JOIN barang AS B ON P.Barang_ID = B.Barang_ID WHERE StokOpnameTemp_ID = '" & Replace(TextTempID.Text, "'", "''") &
+            "FROM StokOpnameTempDetail AS P LEFT JOIN barang AS B ON P.Barang_ID = B.Barang_ID LEFT JOIN MasterBarang M ON B.MasterBarang_ID = M.MasterBarang_ID WHERE StokOpnameTemp_ID = '" & Replace(TextTempID.Text, "'", "''") &
             "' GROUP BY Kode, Barang ORDER BY StokOpnameTempDetail_ID "
 
         dsTempDetail.Clear()
@@ -320,9 +320,9 @@ Partial Public Class FormStokOpname
             Exit Sub
         End If
 
-        query = "select lokasi_id, b.kode, Barang, Size, b.HargaJual, sum(sd.jumlah) jumlah, jumlah2, jumlah3 from stokopnametempdetail sd " &
-            "left join barang b on sd.barang_id = b.barang_id where stokopnametemp_id = '" & IP(TextTempID.Text) & "' " &
-            "group by lokasi_id, barang, b.kode, size, b.hargajual "
+        query = "select lokasi_id, b.kode, Barang, Size, m.HargaJual, sum(sd.jumlah) jumlah, jumlah2, jumlah3 from stokopnametempdetail sd " &
+            "left join barang b on sd.barang_id = b.barang_id left join masterbarang m on b.masterbarang_id = m.masterbarang_id where stokopnametemp_id = '" & IP(TextTempID.Text) & "' " &
+            "group by lokasi_id, barang, b.kode, size, m.hargajual "
         SQLCommand(conn, rs, query)
 
         While Not rs.EOF
@@ -414,7 +414,7 @@ Partial Public Class FormStokOpname
 
         'tampilkan data detail pada data grid
         query = "SELECT Kode, Barang, Size, SUM(P.Jumlah) Lok1, SUM(P.Jumlah2) Lok2, SUM(P.Jumlah3) Lok3, Format(HargaJual,0) Harga, Grup_ID FROM StokOpnameTempdetail AS P LEFT JOIN barang AS B ON " &
-        "P.Barang_ID = B.Barang_ID WHERE StokOpnameTemp_ID = '" & Replace(TextTempID.Text, "'", "''") & "' GROUP BY Kode, Barang ORDER BY StokOpnameTempDetail_ID "
+        "P.Barang_ID = B.Barang_ID LEFT JOIN MasterBarang M ON B.MasterBarang_ID = M.MasterBarang_ID WHERE StokOpnameTemp_ID = '" & Replace(TextTempID.Text, "'", "''") & "' GROUP BY Kode, Barang ORDER BY StokOpnameTempDetail_ID "
 
         SQLCommand(conn, rs, query)
         While Not rs.EOF

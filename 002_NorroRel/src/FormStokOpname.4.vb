@@ -112,7 +112,7 @@ Partial Public Class FormStokOpname
                     ' stay after this reset, or the reset overwrites it.
                     query = "update barang set jumlah = " & stok & " where barang_id = '" & SqlText(barang_id) & "' "
                     conn.Execute(query)
-                    Dim barang As New Barang(conn, barang_id)
+                    Dim barang As New Barang(conn, barang_id, 0)
                     barang.AddPenjualan(-selisih, Me.DateTimeTanggal.Value)
 
                     query = "update barang set jumlah = jumlah + " & selisih2 & " where barang_id = '" & SqlText(barang_id) & "' "
@@ -132,7 +132,7 @@ Partial Public Class FormStokOpname
 
 
                 query = "INSERT INTO StokOpnameDetail (" & AN(conn, "StokOpnameDetail") & ") VALUES ('" & _
-                        SqlText(barang_id) & "'," & IA(fis) & "," & IA(fis2) & "," & IA(fis3) & "," & selisih & ",'" & Id & "')"
+                        SqlText(barang_id) & "'," & IA(fis + fis2 + fis3) & "," & selisih & ",'" & Id & "')"
 
                 conn.Execute(query)
 

@@ -262,10 +262,10 @@ Partial Public Class FormStokOpname
             conn.Execute(query)
         End If
 
-        query = "select sd.barang_id, sum(beda) jumlah, tanggal from stokopnamedetail sd left join stokopname s on sd.stokopname_id = s.stokopname_id left join barang b on sd.barang_id = b.barang_id where sd.stokopname_id = '" & SqlQuote(TextPOID.Text) & "' group by barang_id, tanggal "
+        query = "select sd.barang_id, sum(beda) jumlah, tanggal from stokopnamedetail sd left join stokopname s on sd.stokopname_id = s.stokopname_id left join barang b on sd.barang_id = b.barang_id where sd.stokopname_id = '" & SqlQuote(TextPOID.Text) & "' group by sd.barang_id, tanggal "
         Call SQLCommand(conn, rs, query)
         While Not rs.EOF
-            Barang = New Barang(conn, rs.Fields("barang_id").Value)
+            Barang = New Barang(conn, rs.Fields("barang_id").Value, 0)
             Barang.AddPenjualan(IA(rs.Fields("jumlah").Value), rs.Fields("tanggal").Value)
             rs.Move(1)
         End While
@@ -275,7 +275,7 @@ Partial Public Class FormStokOpname
         While Not rs.EOF
             ' The values go in as BARANG_ID, JUMLAH, JUMLAH2, JUMLAH3 and then the temp ID. AN
             ' must list the columns in that same order.
-            query = "INSERT INTO STOKOPNAMETEMPDETAIL (" & AN(conn, "STOKOPNAMETEMPDETAIL") & ") VALUES ('" & rs.Fields("BARANG_ID").Value & "'," & IA(rs.Fields("JUMLAH").Value) & "," & IA(rs.Fields("JUMLAH2").Value) & "," & IA(rs.Fields("JUMLAH3").Value) & "," & id & ")"
+            query = "INSERT INTO STOKOPNAMETEMPDETAIL (" & AN(conn, "STOKOPNAMETEMPDETAIL") & ") VALUES ('" & rs.Fields("BARANG_ID").Value & "'," & IA(rs.Fields("JUMLAH").Value) & ",0,0," & id & ")"
             conn.Execute(query)
             rs.Move(1)
         End While
@@ -318,7 +318,7 @@ Partial Public Class FormStokOpname
         query = "select sd.barang_id, sum(beda) jumlah, tanggal from stokopnamedetail sd left join stokopname s on sd.stokopname_id = s.stokopname_id left join barang b on sd.barang_id = b.barang_id left join masterbarang on b.masterbarang_id = masterbarang.masterbarang_id where nama = '" & SqlQuote(TextBarang.Text) & "' and sd.stokopname_id = '" & SqlQuote(TextPOID.Text) & "' group by sd.barang_id, tanggal "
         Call SQLCommand(conn, rs, query)
         While Not rs.EOF
-            Barang = New Barang(conn, rs.Fields("barang_id").Value)
+            Barang = New Barang(conn, rs.Fields("barang_id").Value, 0)
             Barang.AddPenjualan(IA(rs.Fields("jumlah").Value), rs.Fields("tanggal").Value)
             rs.Move(1)
         End While

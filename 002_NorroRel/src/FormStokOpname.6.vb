@@ -83,11 +83,11 @@ Partial Public Class FormStokOpname
         Dim s_Lokasi As String
         Dim l_Price As Double
 
-        query = "SELECT StokOpnameDetail_ID, (SD.Jumlah + SD.Jumlah2 + SD.Jumlah3) Jumlah, Beda, Tanggal, " & _
+        query = "SELECT StokOpnameDetail_ID, SD.Jumlah Jumlah, Beda, Tanggal, " & _
                 "Kode, Barang, Modal, HargaJual FROM StokOpnameDetail SD " & _
-                "LEFT JOIN Barang B ON SD.Barang_ID = B.Barang_ID " & _
+                "LEFT JOIN Barang B ON SD.Barang_ID = B.Barang_ID LEFT JOIN MasterBarang M ON B.MasterBarang_ID = M.MasterBarang_ID " & _
                 "LEFT JOIN StokOpname S ON SD.StokOpname_ID = S.StokOpname_ID " & _
-                "LEFT JOIN Lokasi G ON S.Lokasi_ID = G.Lokasi_ID " & _
+                "LEFT JOIN Lokasi G ON S.Gudang_ID = G.Lokasi_ID " & _
                 "WHERE DATE(TANGGAL) >= DATE('" & Format_Date(DateDari.Value) & "') " & _
                 "AND DATE(TANGGAL) <= DATE('" & Format_Date(DateSampai.Value) & "') " & _
                 "AND G.Lokasi = '" & IP(ComboLokasi.Text) & "' " & _
@@ -126,6 +126,18 @@ Partial Public Class FormStokOpname
         SQLCommand(conn_temp, rs, query)
 
         s_Lokasi = "[" & IP(ComboLokasi.Text) & "] " & Format(DateDari.Value, "d") & " - " & Format(DateSampai.Value, "d")
+
+        Try
+            FormMain.frmPrint.Visible = True
+            FormMain.frmPrint.Focus()
+            FormMain.frmPrint.Print_HasilStokOpname(s_Lokasi)
+        Catch ex As Exception
+            If Err.Number = 5 Then
+                FormMain.frmPrint = New FormPrint(FormMain)
+                FormMain.frmPrint.Show()
+                FormMain.frmPrint.Print_HasilStokOpname(s_Lokasi)
+            End If
+        End Try
     End Sub
 
     Public Sub Print_StokOpname(ByVal id As String, ByVal JadwalID As String)

@@ -106,7 +106,7 @@ Partial Public Class FormStokOpname
         conn_temp.Execute(query)
 
         query = "select jd.JadwalStokOpname_id id, kode, Barang, HargaJual from JadwalStokOpnameDetail jd " & _
-                "left join JadwalStokOpname j on jd.JadwalStokOpname_id = j.JadwalStokOpname_id left join barang on jd.barang_id = barang.barang_id " & _
+                "left join JadwalStokOpname j on jd.JadwalStokOpname_id = j.JadwalStokOpname_id left join barang on jd.barang_id = barang.barang_id left join masterbarang on barang.masterbarang_id = masterbarang.masterbarang_id " & _
                 "left join Lokasi on j.Lokasi_ID = Lokasi.Lokasi_ID " & _
                 "where tanggal = '" & Format_Date(DateTimeJadwal.Value) & "' " & _
                 "and Lokasi = '" & IP(ComboLokasiJadwal.Text) & "' "
@@ -130,6 +130,17 @@ Partial Public Class FormStokOpname
         query = "SELECT TOP 1 Field01 FROM Print"
         SQLCommand(conn_temp, rs, query)
 
+        Try
+            FormMain.frmPrint.Visible = True
+            FormMain.frmPrint.Focus()
+            FormMain.frmPrint.Print_JadwalStokOpname(IP(ComboLokasiJadwal.Text), DateTimeJadwal.Value)
+        Catch ex As Exception
+            If Err.Number = 5 Then
+                FormMain.frmPrint = New FormPrint(FormMain)
+                FormMain.frmPrint.Show()
+                FormMain.frmPrint.Print_JadwalStokOpname(IP(ComboLokasiJadwal.Text), DateTimeJadwal.Value)
+            End If
+        End Try
     End Sub
 
     Private Sub ButtonDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonDelete.Click

@@ -533,7 +533,7 @@ Public Class FormStokRusak
                             b1.AddPenjualan(IA(rs.Fields("Jumlah").Value), DateTimeTanggal.Value)
 
                             'INSERT Penjualan-Detail sejumlah banyaknya'
-                            query = "INSERT INTO StokRusakDetail (" & AN(conn, "StokRusakDetail") & ") VALUES ('" & b1.Barang_ID & "'," & IA(rs.Fields("Jumlah").Value) & ",'" & TextNoStokRusak.Text & "')"
+                            query = "INSERT INTO StokRusakDetail (" & ANN(conn, "StokRusakDetail") & ") VALUES ('" & b1.Barang_ID & "'," & IA(rs.Fields("Jumlah").Value) & ",'" & TextNoStokRusak.Text & "')"
                             conn.Execute(query)
 
                             banyaknya = banyaknya - IA(rs.Fields("Jumlah").Value)
@@ -544,7 +544,7 @@ Public Class FormStokRusak
                             b1.AddPenjualan(banyaknya, DateTimeTanggal.Value)
 
                             'INSERT Penjualan-Detail sejumlah banyaknya'
-                            query = "INSERT INTO StokRusakDetail (" & AN(conn, "StokRusakDetail") & ") VALUES ('" & b1.Barang_ID & "'," & banyaknya & ",'" & TextNoStokRusak.Text & "')"
+                            query = "INSERT INTO StokRusakDetail (" & ANN(conn, "StokRusakDetail") & ") VALUES ('" & b1.Barang_ID & "'," & banyaknya & ",'" & TextNoStokRusak.Text & "')"
                             conn.Execute(query)
 
                             banyaknya = 0
@@ -561,7 +561,7 @@ Public Class FormStokRusak
 
             If banyaknya > 0 And sisabanyaknya <> 0 Or sisabanyaknya = 0 Then
 
-                query = "SELECT TOP 1 Barang_ID, B.Jumlah FROM Barang B LEFT JOIN MasterBarang M ON B.MasterBarang_ID = M.MasterBarang_ID WHERE M.Nama = ? AND B.Gudang_ID IN ('', ?) ORDER BY CAST(SUBSTRING(Barang_ID,3,20) AS DECIMAL) DESC "
+                query = "SELECT TOP 1 Barang_ID, B.Jumlah FROM Barang B LEFT JOIN MasterBarang M ON B.MasterBarang_ID = M.MasterBarang_ID WHERE M.Nama = ? AND B.Gudang_ID IN ('', ?) ORDER BY CAST(SUBSTRING(Barang_ID,3) AS DECIMAL) DESC "
                 Open_Query(rs, query, namabarang, noGudang)
                 If rs.EOF = False Then
 
@@ -571,7 +571,7 @@ Public Class FormStokRusak
                     b1.AddPenjualan(banyaknya, DateTimeTanggal.Value)
 
                     'INSERT Penjualan-Detail sejumlah banyaknya'
-                    query = "INSERT INTO StokRusakDetail (" & AN(conn, "StokRusakDetail") & ") VALUES ('" & b1.Barang_ID & "'," & banyaknya & ",'" & TextNoStokRusak.Text & "')"
+                    query = "INSERT INTO StokRusakDetail (" & ANN(conn, "StokRusakDetail") & ") VALUES ('" & b1.Barang_ID & "'," & banyaknya & ",'" & TextNoStokRusak.Text & "')"
                     conn.Execute(query)
 
                     banyaknya = 0
@@ -607,7 +607,7 @@ Public Class FormStokRusak
         DataGridLihat.DataSource = ds
         DataGridDetail.DataSource = dsDetail
 
-        query = "SELECT DISTINCT StokRusak_ID AS ID, CONVERT(VARCHAR(10),Tanggal,20) Tanggal, CONVERT(VARCHAR(8),Tanggal,108) Jam, G.Gudang Lokasi, Keterangan " & _
+        query = "SELECT DISTINCT StokRusak_ID AS ID, DATE(Tanggal) Tanggal, TIME(Tanggal) Jam, G.Gudang Lokasi, Keterangan " & _
                 "FROM StokRusak AS P LEFT JOIN Gudang AS G ON P.Gudang_ID = G.Gudang_ID " & _
                 "WHERE StokRusak_ID='???????????'"
         Display_DataGrid()
@@ -628,10 +628,10 @@ Public Class FormStokRusak
         DataGridDetail.DataSource.Clear()
         DataGridDetail.TableStyles.Clear()
 
-        query = "SELECT DISTINCT StokRusak_ID AS ID, CONVERT(VARCHAR(10),Tanggal,20) Tanggal, CONVERT(VARCHAR(8),Tanggal,108) Jam, G.Gudang Lokasi, Keterangan " & _
+        query = "SELECT DISTINCT StokRusak_ID AS ID, DATE(Tanggal) Tanggal, TIME(Tanggal) Jam, G.Gudang Lokasi, Keterangan " & _
                 "FROM StokRusak AS P LEFT JOIN Gudang AS G ON P.Gudang_ID = G.Gudang_ID " & _
-                "WHERE CONVERT(VARCHAR(10),P.Tanggal,20) >= '" & Format_Date(DateDari.Value) & "' " & _
-                "AND CONVERT(VARCHAR(10),P.Tanggal,20) <= '" & Format_Date(DateSampai.Value) & "' " & _
+                "WHERE DATE(Tanggal) >= DATE('" & Format_Date(DateDari.Value) & "') " & _
+                "AND DATE(Tanggal) <= DATE('" & Format_Date(DateSampai.Value) & "') " & _
                 "AND G.Gudang = '" & IP(ComboLokasi.Text) & "' "
 
         If ComboKategoriLihat.Text <> "" Then
@@ -985,8 +985,8 @@ Public Class FormStokRusak
                 "FROM StokRusakDetail SD LEFT JOIN Barang B ON SD.Barang_ID = B.Barang_ID LEFT JOIN MasterBarang M ON B.MasterBarang_ID = M.MasterBarang_ID " & _
                 "LEFT JOIN StokRusak S ON SD.StokRusak_ID = S.StokRusak_ID " & _
                 "LEFT JOIN Gudang G ON S.Gudang_ID = G.Gudang_ID " & _
-                "WHERE CONVERT(VARCHAR(10),TANGGAL,20) >= '" & Format_Date(DateDari.Value) & "' " & _
-                "AND CONVERT(VARCHAR(10),TANGGAL,20) <= '" & Format_Date(DateSampai.Value) & "' " & _
+                "WHERE DATE(TANGGAL) >= DATE('" & Format_Date(DateDari.Value) & "') " & _
+                "AND DATE(TANGGAL) <= DATE('" & Format_Date(DateSampai.Value) & "') " & _
                 "AND G.Gudang = '" & IP(ComboLokasi.Text) & "' "
 
         If ComboKategoriLihat.Text <> "" Then
@@ -995,9 +995,9 @@ Public Class FormStokRusak
         End If
 
         query = query & _
-                "GROUP BY SD.StokRusak_ID, Tanggal, Barcode, M.Nama, Satuan, HargaBeli, HargaJual " & _
+                "GROUP BY SD.StokRusak_ID, Tanggal, Barcode, M.Nama, HargaBeli, HargaJual " & _
                 "HAVING SUM(SD.Jumlah) <> 0 " & _
-                "ORDER BY TANGGAL, MIN(StokRusakDetail_ID) "
+                "ORDER BY TANGGAL, StokRusakDetail_ID "
         SQLCommand(conn, rs, query)
 
         Do While rs.EOF = False

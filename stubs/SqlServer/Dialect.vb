@@ -14,6 +14,9 @@ Public Module Dialect
     ' Tables with an IDENTITY column -> their other columns, for INSERTs that leave the identity out.
     Private ReadOnly IdentityTables As New ConcurrentDictionary(Of String, String())(StringComparer.OrdinalIgnoreCase)
 
+    ' Every table -> all its columns in order, for positional INSERTs that name fewer values than columns.
+    Private ReadOnly TableColumns As New ConcurrentDictionary(Of String, String())(StringComparer.OrdinalIgnoreCase)
+
     ' Column names of a number type in every table that has them (True), or of a text type somewhere (False).
     Private ReadOnly NumericColumns As New ConcurrentDictionary(Of String, Boolean)(StringComparer.OrdinalIgnoreCase)
 
@@ -236,6 +239,7 @@ Public Module Dialect
             End If
         Next
         If ident IsNot Nothing Then IdentityTables(table) = cols.ToArray()
+        TableColumns(table) = SplitList(ts, open + 1, close - 1).Where(Function(d) Not d(0).Is_("CONSTRAINT", "PRIMARY", "UNIQUE", "FOREIGN", "CHECK")).Select(Function(d) d(0).T).ToArray()
         Return "CREATE TABLE " & Emit({ts(2)}) & " (" & vbLf & "  " & String.Join("," & vbLf & "  ", defs) & ")"
     End Function
 
@@ -314,13 +318,17 @@ Public Module Dialect
         Return Emit(target)
     End Function
 
-    ' INSERT INTO t VALUES (...) that leaves out t's IDENTITY column gets the column list
+    ' INSERT INTO t VALUES (...) that leaves out t's IDENTITY column gets the column list; one that names
+    ' fewer values than t has columns gets its first columns (older positional INSERTs into a table that
+    ' later gained columns at its end)
     Private Sub Insert(ts As List(Of Tok))
         Dim i = If(ts(1).Is_("INTO"), 2, 1), cols As String() = Nothing
-        If i + 2 >= ts.Count OrElse Not ts(i + 1).Is_("VALUES") OrElse Not IdentityTables.TryGetValue(ts(i).T, cols) Then Return
-        If SplitList(ts, i + 3, CloseOf(ts, i + 2) - 1).Count <> cols.Length Then Return
+        If i + 2 >= ts.Count OrElse Not ts(i + 1).Is_("VALUES") Then Return
+        If Not IdentityTables.TryGetValue(ts(i).T, cols) AndAlso Not TableColumns.TryGetValue(ts(i).T, cols) Then Return
+        Dim n = SplitList(ts, i + 3, CloseOf(ts, i + 2) - 1).Count
+        If n > cols.Length OrElse (n = cols.Length AndAlso Not IdentityTables.ContainsKey(ts(i).T)) Then Return
         Dim list = New List(Of Tok) From {New Tok("p"c, "(")}
-        For Each c In cols
+        For Each c In cols.Take(n)
             If list.Count > 1 Then list.Add(New Tok("p"c, ",", False))
             list.Add(New Tok("q"c, c))
         Next
@@ -584,15 +592,19 @@ Public Module Dialect
             cn.CreateFunction(Of Object, Object)(part, Function(v) DatePart(part, v))
         Next
         Using cmd = cn.CreateCommand()
-            cmd.CommandText = "SELECT m.name, p.name, p.pk FROM sqlite_master m, pragma_table_info(m.name) p WHERE m.type = 'table' AND m.sql LIKE '%AUTOINCREMENT%' ORDER BY m.name, p.cid"
-            Dim cols As New Dictionary(Of String, List(Of String))
+            cmd.CommandText = "SELECT m.name, p.name, p.pk, m.sql LIKE '%AUTOINCREMENT%' FROM sqlite_master m, pragma_table_info(m.name) p WHERE m.type = 'table' ORDER BY m.name, p.cid"
+            Dim cols As New Dictionary(Of String, List(Of String)), all As New Dictionary(Of String, List(Of String))
             Using r = cmd.ExecuteReader()
                 While r.Read()
+                    If Not all.ContainsKey(r.GetString(0)) Then all(r.GetString(0)) = New List(Of String)
+                    all(r.GetString(0)).Add(r.GetString(1))
+                    If r.GetInt64(3) = 0 Then Continue While
                     If Not cols.ContainsKey(r.GetString(0)) Then cols(r.GetString(0)) = New List(Of String)
                     If r.GetInt64(2) = 0 Then cols(r.GetString(0)).Add(r.GetString(1))
                 End While
             End Using
             For Each kv In cols : IdentityTables(kv.Key) = kv.Value.ToArray() : Next
+            For Each kv In all : TableColumns(kv.Key) = kv.Value.ToArray() : Next
         End Using
         ' SQL Server stores '' written into a number column as 0, SQLite keeps the text: each table's own
         ' triggers (on this connection only) turn it into 0 after every INSERT and UPDATE

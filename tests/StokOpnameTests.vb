@@ -1,0 +1,254 @@
+Imports VelteVan.Module1
+
+' NorroRel's stock count (FormStokOpname, opened from FormMain's Stock menu) through the form's own
+' handlers: entering and saving a count, finished counts (search, log, back to temporary), temporary
+' counts (list, edit, update, delete, confirm), count schedules and the three prints. Each test makes its
+' own item (named by Tag) with 10 received yesterday and reads back BARANG, SALDOBARANG and the count tables.
+<Collection("db")>
+Public Class StokOpnameTests
+    Private ReadOnly main As New NorroRel.FormMain
+    Private ReadOnly conn As ADODB.Connection
+    Private Shared counter As Integer
+    Private ReadOnly Tag As String
+
+    Public Sub New(db As Db)
+        counter += 1
+        Tag = "0SO" & (Date.Now.Ticks \ 10000000 Mod 100000) & "-" & counter
+        conn = New ADODB.Connection
+        conn.ConnectionString = "Driver={SQL Server};Server=" & IPServer & "\SQLEXPRESS;Database=settleUP;User Id=root;Password=x;"
+        conn.Open()
+        Dim temp As New ADODB.Connection
+        temp.ConnectionString = "DSN=OTemp"
+        temp.Open()
+        main.conn = conn
+        main.conn_temp = temp
+        main.userLevel.SetNama("1", "COUNT TESTER", "ADMIN")
+        main.frmPrint = New NorroRel.FormPrint(main)
+        ' NorroRel's run folder sets location P (connect.osn line 6); the fixture's VelteVan file has none.
+        LID = "P"
+    End Sub
+
+    ' An inventory item made as FormMasterBarang makes one, its older BARANG columns filled as the
+    ' MySQL-era data has them (no screen writes them), and 10 received yesterday. Returns its Barang_ID.
+    Private Function Item() As String
+        Dim b As New NorroRel.Barang(conn, "ITEM " & Tag, "", "GRP " & Tag, "", "BC" & Tag, "PCS", 0, 0, 0, 0, 2000, "", 0, 1, 1, 0, 0, 1, 0, 0)
+        Dim id = CStr(Value("SELECT Barang_ID FROM Barang WHERE MasterBarang_ID = '" & b.MasterBarang_ID & "'"))
+        conn.Execute("UPDATE Barang SET Jumlah = 10, Kode = 'BC" & Tag & "', Barang = 'ITEM " & Tag & "', Lokasi_ID = 'B', Grup_ID = 'G" & Tag & "', Modal = 1500 WHERE Barang_ID = '" & id & "'")
+        conn.Execute("INSERT INTO Penerimaan (Penerimaan_ID, Tanggal) VALUES ('R" & Tag & "', '" & Date.Today.AddDays(-1).ToString("yyyy-MM-dd") & " 00:00:01')")
+        conn.Execute("INSERT INTO PenerimaanDetail VALUES (" & Generate_DetailID(conn, "PenerimaanDetail") & ", '" & id & "', 10, 'PCS', 0, 'R" & Tag & "')")
+        Return id
+    End Function
+
+    Private Function Value(sql As String) As Object
+        Dim rs As ADODB.Recordset = Nothing
+        SQLCommand(conn, rs, sql)
+        If rs.EOF Then Return Nothing
+        Return rs.Fields(0).Value
+    End Function
+
+    Private Function Stock(id As String) As Double
+        Return IA(Value("SELECT Jumlah FROM Barang WHERE Barang_ID = '" & id & "'"))
+    End Function
+
+    Private Function Sold(id As String) As Double
+        Return IA(Value("SELECT SUM(Penjualan) FROM SaldoBarang WHERE Barang_ID = '" & id & "'"))
+    End Function
+
+    Private Function Open() As NorroRel.FormStokOpname
+        main.MenuStokOpname.PerformClick()
+        Application.DoEvents()
+        Return Application.OpenForms.OfType(Of NorroRel.FormStokOpname)().Last()
+    End Function
+
+    Private Shared Function Grid(g As DataGrid) As DataTable
+        Return CType(g.DataSource, DataSet).Tables(g.DataMember)
+    End Function
+
+    ' Selects the line whose first column is id and clicks it.
+    Private Shared Sub Pick(f As Form, g As DataGrid, name As String, id As String)
+        Dim rows = Grid(g).DefaultView
+        f.BindingContext(g.DataSource, g.DataMember).Position = Enumerable.Range(0, rows.Count).First(Function(r) rows(r)(0).ToString() = id)
+        Ui.Click(f, name)
+    End Sub
+
+    ' Counts qty of the item on the entry panel and saves it; returns the count's number.
+    Private Function Count(f As NorroRel.FormStokOpname, qty As Integer) As String
+        f.DateTimeTanggal.Value = Date.Now
+        f.tCust.Rows.Add(qty.ToString(), "BC" & Tag, "ITEM " & Tag)
+        Ui.Answering(Sub() Ui.Click(f, "ButtonMasuk"))
+        Return Latest()
+    End Function
+
+    Private Function Latest() As String
+        Return CStr(Value("SELECT TOP 1 StokOpname_ID FROM StokOpnameDetail D, Barang B WHERE D.Barang_ID = B.Barang_ID AND B.Kode = 'BC" & Tag & "' ORDER BY StokOpname_ID DESC"))
+    End Function
+
+    ' The finished count goes back to the temporary list; returns its temporary number.
+    Private Function BackToTemp(f As NorroRel.FormStokOpname, count As String) As String
+        f.TextPOID.Text = count
+        Ui.Answering(Sub() Ui.Click(f, "ButtonBatal"))
+        Return Value("SELECT StokOpnameTemp_ID FROM StokOpnameTempDetail D, Barang B WHERE D.Barang_ID = B.Barang_ID AND B.Kode = 'BC" & Tag & "'").ToString()
+    End Function
+
+    Private Shared Function Printed(action As Action) As List(Of String)
+        Dim folder = Path.Combine("printers", "default")
+        Directory.CreateDirectory(folder)
+        Dim before = Directory.GetFiles(folder)
+        action()
+        Return Directory.GetFiles(folder).Except(before).Select(Function(x) File.ReadAllText(x)).ToList()
+    End Function
+
+    <Fact>
+    Public Sub Count_books_the_difference_from_stock_at_count_time()
+        Dim id = Item()
+        Using f = Open()
+            Dim so = Count(f, 8)
+            Assert.Equal("B", Value("SELECT Gudang_ID FROM StokOpname WHERE StokOpname_ID = '" & so & "'"))
+            Assert.Equal(8.0, IA(Value("SELECT Jumlah FROM StokOpnameDetail WHERE StokOpname_ID = '" & so & "'")))
+            Assert.Equal(-2.0, IA(Value("SELECT Beda FROM StokOpnameDetail WHERE StokOpname_ID = '" & so & "'")))
+            Assert.Equal(8.0, Stock(id))
+            Assert.Equal(2.0, Sold(id))
+            Assert.Equal(0, f.tCust.Rows.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Finished_count_is_found_logged_and_sent_back_to_temporary_with_its_stock()
+        Dim id = Item()
+        Using f = Open()
+            Dim so = Count(f, 7)
+            Ui.Click(f, "ButtonLihat")
+            f.DateDari.Value = Date.Today
+            f.DateSampai.Value = Date.Today
+            f.TextKodeCari.Text = "BC" & Tag
+            Ui.Click(f, "ButtonCariPO")
+            Assert.Equal(1, Grid(f.datagridpolihat).Rows.Count)
+            Pick(f, f.datagridpolihat, "datagridpolihat", so)
+            Assert.Equal(7.0, IA(Grid(f.DataGridPODetail).Rows(0)("Jumlah")))
+
+            Dim seen As New List(Of String)
+            Ui.Answering(Sub() Ui.Click(f, "ButtonLog"), other:=Sub(w)
+                                                                    If TypeOf w Is NorroRel.FormLog Then
+                                                                        For Each r As DataRow In Grid(CType(w, NorroRel.FormLog).DataGridLog).Rows
+                                                                            seen.Add(String.Join("/", r.ItemArray))
+                                                                        Next
+                                                                        w.Close()
+                                                                    End If
+                                                                End Sub)
+            Assert.Contains(seen, Function(s) s.Contains("Membuat Stok Opname"))
+
+            Dim temp = BackToTemp(f, so)
+            Assert.Null(Value("SELECT StokOpname_ID FROM StokOpname WHERE StokOpname_ID = '" & so & "'"))
+            Assert.Equal("B", Value("SELECT Lokasi_ID FROM StokOpnameTemp WHERE StokOpnameTemp_ID = " & temp))
+            Assert.Equal(7.0, IA(Value("SELECT Jumlah FROM StokOpnameTempDetail WHERE StokOpnameTemp_ID = " & temp)))
+            Assert.Equal(10.0, Stock(id))
+            Assert.Equal(0.0, Sold(id))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Temporary_count_is_listed_edited_into_a_count_and_deleted()
+        Dim id = Item()
+        Using f = Open()
+            Dim temp = BackToTemp(f, Count(f, 8))
+            Ui.Click(f, "ButtonTemp")
+            Pick(f, f.DataGridTempLihat, "DataGridTempLihat", temp)
+            Dim line = Grid(f.DataGridTempDetail).Rows(0)
+            Assert.Equal({"BC" & Tag, "ITEM " & Tag, "8", "2,000"}, {line("Kode"), line("Barang"), line("Jumlah"), line("Harga")}.Select(Function(x) CStr(x)))
+
+            Ui.Click(f, "ButtonEdit")
+            Assert.True(f.LabelEditMode.Visible)
+            Assert.Equal("8", CStr(f.tCust.Rows(0)("Jumlah")))
+            f.tCust.Rows(0)("Jumlah") = "6"
+            Ui.Answering(Sub() Ui.Click(f, "ButtonUpdate"))
+            Assert.Null(Value("SELECT StokOpnameTemp_ID FROM StokOpnameTemp WHERE StokOpnameTemp_ID = " & temp))
+            Assert.Equal(6.0, Stock(id))
+            Assert.Equal(4.0, Sold(id))
+
+            Assert.Equal(-4.0, IA(Value("SELECT Beda FROM StokOpnameDetail WHERE StokOpname_ID = '" & Latest() & "'")))
+
+            Dim again = BackToTemp(f, Latest())
+            Ui.Click(f, "ButtonTemp")
+            Pick(f, f.DataGridTempLihat, "DataGridTempLihat", again)
+            Ui.Answering(Sub() Ui.Click(f, "ButtonHapusTemp"))
+            Assert.Null(Value("SELECT StokOpnameTemp_ID FROM StokOpnameTemp WHERE StokOpnameTemp_ID = " & again))
+            Assert.Null(Value("SELECT StokOpnameTemp_ID FROM StokOpnameTempDetail WHERE StokOpnameTemp_ID = " & again))
+            Assert.DoesNotContain(Grid(f.DataGridTempLihat).Rows.Cast(Of DataRow), Function(r) r(0).ToString() = again)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Confirmed_temporary_count_becomes_a_count_at_its_location()
+        Dim id = Item()
+        Using f = Open()
+            Dim temp = BackToTemp(f, Count(f, 9))
+            Ui.Click(f, "ButtonTemp")
+            Pick(f, f.DataGridTempLihat, "DataGridTempLihat", temp)
+            Ui.Answering(Sub() Ui.Click(f, "ButtonSave"))
+            Dim so = Latest()
+            Assert.Equal("B", Value("SELECT Gudang_ID FROM StokOpname WHERE StokOpname_ID = '" & so & "'"))
+            Assert.Equal(-1.0, IA(Value("SELECT Beda FROM StokOpnameDetail WHERE StokOpname_ID = '" & so & "'")))
+            Assert.Null(Value("SELECT StokOpnameTemp_ID FROM StokOpnameTemp WHERE StokOpnameTemp_ID = " & temp))
+            Assert.Equal(9.0, Stock(id))
+            Assert.Equal(1.0, Sold(id))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Count_sheet_and_result_are_printed()
+        Item()
+        Using f = Open()
+            Dim so = Count(f, 8)
+            f.TextPOID.Text = so
+            Ui.Click(f, "ButtonCetak")
+            Dim pages = Printed(Sub() f.CrystalReportViewer.PrintReport())
+            Assert.Contains("ReportStokOpname", pages(0))
+            Assert.Contains("ID = " & so, pages(0))
+            Assert.Contains("Lokasi = OUTLET", pages(0))
+
+            f.ComboLokasi.Text = "OUTLET"
+            f.DateDari.Value = Date.Today
+            f.DateSampai.Value = Date.Today
+            f.TextKodeCari.Text = "BC" & Tag
+            Ui.Click(f, "ButtonCetakHasil")
+            pages = Printed(Sub() main.frmPrint.CrystalReportViewer.PrintReport())
+            Assert.Contains("ReportHasilStokOpname", pages(0))
+            Assert.Contains("TextParam: [OUTLET] ", pages(0))
+            Dim report As ADODB.Recordset = Nothing
+            SQLCommand(main.conn_temp, report, "SELECT Field01, Field17, Field19, Field20 FROM Print")
+            Assert.Equal({"ITEM " & Tag, "2000", "8", "-2"}, Enumerable.Range(0, 4).Select(Function(i) CStr(report.Fields(i).Value)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Schedule_is_built_saved_printed_and_deleted()
+        Dim id = Item()
+        Using f = Open()
+            Count(f, 8)
+            Ui.Click(f, "ButtonJadwal")
+            f.ComboLokasiJadwal.Text = "OUTLET"
+            f.TextSelesai.Text = "1"
+            Ui.Click(f, "ButtonFilterJadwal")
+            Assert.Contains(Grid(f.DataGridJadwal).Rows.Cast(Of DataRow), Function(r) CStr(r(0)) = "BC" & Tag)
+
+            f.DateTimeJadwal.Value = Date.Today
+            Dim pages = Printed(Sub()
+                                    Ui.Answering(Sub() Ui.Click(f, "ButtonMasukJadwal"))
+                                    main.frmPrint.CrystalReportViewer.PrintReport()
+                                End Sub)
+            Dim plan = CStr(Value("SELECT JadwalStokOpname_ID FROM JadwalStokOpnameDetail WHERE Barang_ID = '" & id & "'"))
+            Assert.Equal("B", Value("SELECT Lokasi_ID FROM JadwalStokOpname WHERE JadwalStokOpname_ID = '" & plan & "'"))
+            Assert.Contains("ReportJadwalStokOpname", pages(0))
+            Assert.Contains("Lokasi = OUTLET", pages(0))
+            Dim report As ADODB.Recordset = Nothing
+            SQLCommand(main.conn_temp, report, "SELECT Field04 FROM Print WHERE Field01 = 'ITEM " & Tag & "'")
+            Assert.Equal(plan, CStr(report.Fields(0).Value))
+
+            f.DateTimeJadwal.Value = Date.Today
+            f.TextIDJadwal.Text = plan
+            Ui.Answering(Sub() Ui.Click(f, "ButtonDelete"))
+            Assert.Null(Value("SELECT JadwalStokOpname_ID FROM JadwalStokOpname WHERE JadwalStokOpname_ID = '" & plan & "'"))
+            Assert.Null(Value("SELECT Barang_ID FROM JadwalStokOpnameDetail WHERE JadwalStokOpname_ID = '" & plan & "'"))
+        End Using
+    End Sub
+End Class
