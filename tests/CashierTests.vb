@@ -19,25 +19,25 @@ Public Class CashierTests
             For Each m In {New Object() {"B-993", Table1, 360}, New Object() {"B-994", Table2, 520}}
                 If Value("SELECT Meja_ID FROM Meja WHERE Meja_ID = @p1", m(0)) Is Nothing Then Pos.Exec("INSERT INTO Meja VALUES (@p1, @p2, 4, @p3, 60, 120, 90, @p4)", m(0), m(1), m(2), Pos.Level)
             Next
-            For Each t In {New Object() {"B-9C1", Card, 0, ""}, New Object() {"B-9C2", Foc, 0, ""}, New Object() {"B-9C3", FocCompany, 0, "CASHIER CO"}, New Object() {"B-9C4", Voucher, 50000, ""}}
+            For Each t In {New Object() {"B-961", Card, 0, ""}, New Object() {"B-962", Foc, 0, ""}, New Object() {"B-963", FocCompany, 0, "CASHIER CO"}, New Object() {"B-964", Voucher, 50000, ""}}
                 If Value("SELECT TipePembayaran_ID FROM TipePembayaran WHERE TipePembayaran_ID = @p1", t(0)) Is Nothing Then Pos.Exec("INSERT INTO TipePembayaran VALUES (@p1, @p2, @p3, @p4, '', 1)", t)
             Next
             For Each c In {New Object() {9901, 50000}, New Object() {9902, 100000}}
                 If Value("SELECT Value FROM CashDenomination WHERE CashDenomination_ID = @p1", c(0)) Is Nothing Then Pos.Exec("INSERT INTO CashDenomination VALUES (@p1, @p2, 1)", c)
             Next
-            If Value("SELECT Program FROM ProgramDiscount WHERE ProgramDiscount_ID = 'B-9C1'") Is Nothing Then
-                Pos.Exec("INSERT INTO ProgramDiscount VALUES ('B-9C1', @p1, '2020-01-01', '2099-12-31', 0, 0)", Promo)
-                Pos.Exec("INSERT INTO ProgramDiscountDetail VALUES ('B-9C1', 'Category', @p1, 10)", Pos.FoodGroup)
-                Pos.Exec("INSERT INTO ProgramDiscount VALUES ('B-9C2', @p1, '2020-01-01', '2099-12-31', 0, 1)", PromoSpv)
-                Pos.Exec("INSERT INTO ProgramDiscountDetail VALUES ('B-9C2', 'Name', @p1, 50)", Pos.Food1)
+            If Value("SELECT Program FROM ProgramDiscount WHERE ProgramDiscount_ID = 'B-961'") Is Nothing Then
+                Pos.Exec("INSERT INTO ProgramDiscount VALUES ('B-961', @p1, '2020-01-01', '2099-12-31', 0, 0)", Promo)
+                Pos.Exec("INSERT INTO ProgramDiscountDetail VALUES ('B-961', 'Category', @p1, 10)", Pos.FoodGroup)
+                Pos.Exec("INSERT INTO ProgramDiscount VALUES ('B-962', @p1, '2020-01-01', '2099-12-31', 0, 1)", PromoSpv)
+                Pos.Exec("INSERT INTO ProgramDiscountDetail VALUES ('B-962', 'Name', @p1, 50)", Pos.Food1)
             End If
-            If Value("SELECT Nama FROM MasterBarang WHERE MasterBarang_ID = 'B-9C1'") Is Nothing Then
-                Pos.Exec("INSERT INTO MasterBarang VALUES ('B-9C1', @p1, '', @p2, '', '', 'PORSI', 0, 0, 0, 0, 0, 0, 15000, '200;120;40', 0, 1, 0, 0, 1, 1, 0, 0)", Soto, Pos.FoodGroup)
-                Pos.Exec("INSERT INTO MasterBarang VALUES ('B-9C2', 'Cashier Ayam', '', @p1, '', '', 'KG', 0, 0, 0, 0, 0, 0, 0, '90;90;90', 0, 1, 1, 0, 0, 0, 0, 0)", Pos.RawGroup)
-                Pos.Exec("INSERT INTO BARANG VALUES ('B-9C1', 'B-9C1', 0, '')")
-                Pos.Exec("INSERT INTO BARANG VALUES ('B-9C2', 'B-9C2', 0, '')")
-                Pos.Exec("INSERT INTO RESEP VALUES ('B-9C1', 'B-9C1')")
-                Pos.Exec("INSERT INTO RESEPDETAIL VALUES (@p1, 'B-9C2', 'BB', 0.25, 'KG', 1, 'B-9C1')", CInt(Value("SELECT ISNULL(MAX(ResepDetail_ID), 0) + 1 FROM ResepDetail")))
+            If Value("SELECT Nama FROM MasterBarang WHERE MasterBarang_ID = 'B-961'") Is Nothing Then
+                Pos.Exec("INSERT INTO MasterBarang VALUES ('B-961', @p1, '', @p2, '', '', 'PORSI', 0, 0, 0, 0, 0, 0, 15000, '200;120;40', 0, 1, 0, 0, 1, 1, 0, 0)", Soto, Pos.FoodGroup)
+                Pos.Exec("INSERT INTO MasterBarang VALUES ('B-962', 'Cashier Ayam', '', @p1, '', '', 'KG', 0, 0, 0, 0, 0, 0, 0, '90;90;90', 0, 1, 1, 0, 0, 0, 0, 0)", Pos.RawGroup)
+                Pos.Exec("INSERT INTO BARANG VALUES ('B-961', 'B-961', 0, '')")
+                Pos.Exec("INSERT INTO BARANG VALUES ('B-962', 'B-962', 0, '')")
+                Pos.Exec("INSERT INTO RESEP VALUES ('B-961', 'B-961')")
+                Pos.Exec("INSERT INTO RESEPDETAIL VALUES (@p1, 'B-962', 'BB', 0.25, 'KG', 1, 'B-961')", CInt(Value("SELECT ISNULL(MAX(ResepDetail_ID), 0) + 1 FROM ResepDetail")))
             End If
             made = True
         End If
@@ -175,7 +175,7 @@ Public Class CashierTests
         f.TextNotes.Text = "MANAGER OK"
         Act("ButtonKeyEnter")
         Assert.Equal(PromoSpv & " [MANAGER OK]", Value("SELECT Keterangan FROM Transaksi WHERE Transaksi_ID = @p1", id))
-        Assert.Equal("B-9C2", Value("SELECT ProgramDiscount_ID FROM Transaksi WHERE Transaksi_ID = @p1", id))
+        Assert.Equal("B-962", Value("SELECT ProgramDiscount_ID FROM Transaksi WHERE Transaksi_ID = @p1", id))
     End Sub
 
     ' J27: card opens the numpad, cash the notes, a voucher with a charge pays itself.
@@ -289,12 +289,12 @@ Public Class CashierTests
     <Fact>
     Public Sub FinalisingBooksRecipeIngredientsOnce()
         Dim id = Order(Table1, Soto)
-        Dim before = CDbl(Value("SELECT Jumlah FROM Barang WHERE Barang_ID = 'B-9C2'"))
+        Dim before = CDbl(Value("SELECT Jumlah FROM Barang WHERE Barang_ID = 'B-962'"))
         PayType("CASH")
         Pay("20000")
         Assert.True(Finished(id))
-        Assert.Equal(before - 0.25, CDbl(Value("SELECT Jumlah FROM Barang WHERE Barang_ID = 'B-9C2'")), 6)
-        Assert.Equal(0.25, CDbl(Value("SELECT Jumlah FROM TransaksiResepDetail WHERE Transaksi_ID = @p1 AND Barang_ID = 'B-9C2'", id)), 6)
+        Assert.Equal(before - 0.25, CDbl(Value("SELECT Jumlah FROM Barang WHERE Barang_ID = 'B-962'")), 6)
+        Assert.Equal(0.25, CDbl(Value("SELECT Jumlah FROM TransaksiResepDetail WHERE Transaksi_ID = @p1 AND Barang_ID = 'B-962'", id)), 6)
     End Sub
 
     ' J34/J35: a line dragged to bill 1 is paid on its own; the ungrouped rest then closes the order.

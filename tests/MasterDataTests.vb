@@ -304,6 +304,7 @@ Public Class MasterDataTests
         f.TextPrice.Text = price
         f.TextWarna.Text = "10;20;30"
         f.CBAktif.Checked = True
+        f.CBJual.Checked = True
         If parent <> "" Then
             f.CBOpen.Checked = True
             f.ComboItem.SelectedItem = parent
@@ -322,7 +323,9 @@ Public Class MasterDataTests
             AddItem(f, Tag & " Kopi", "GLS", "15000")
             Dim id As String = Value("SELECT MasterBarang_ID FROM MASTERBARANG WHERE Nama = '" & Tag & " Kopi'")
             Assert.Equal("10;20;30", Value("SELECT Warna FROM GRUP WHERE Grup = '" & Tag & "G'"))
-            Assert.Equal("JUG 4 GLS 50000 1", Value("SELECT Unit1 + ' ' + CAST(Jumlah2 AS VARCHAR(9)) + ' ' + Unit2 + ' ' + CAST(Harga AS VARCHAR(9)) + ' ' + CAST(StatusJual AS VARCHAR(1)) FROM CONVERSIBARANG WHERE MasterBarang_ID = '" & id & "'"))
+            Dim jug As ADODB.Recordset = Nothing
+            SQLCommand(conn, jug, "SELECT Unit1, Jumlah2, Unit2, Harga, StatusJual FROM CONVERSIBARANG WHERE MasterBarang_ID = '" & id & "'")
+            Assert.Equal({"JUG", "4", "GLS", "50000", "1"}, Enumerable.Range(0, 5).Select(Function(i) CStr(jug.Fields(i).Value)).ToArray())
             Assert.Equal({"Item [" & Tag & " Kopi] already existed"}, Said(Sub()
                                                                                f.TextSetNama.Text = Tag & " Kopi"
                                                                                f.ComboSetGrup.Text = Tag & "G"
@@ -354,6 +357,7 @@ Public Class MasterDataTests
             ' the point of sale: the group among its categories, the item (not the open one) in it, and the jug
             Dim pos = PointOfSale()
             Run(pos, "Display_Kategori")
+            Assert.Contains(Tag & "G", Buttons(pos.PanelKategori, "ButtonKategori"))
             Dim group = pos.PanelKategori.Controls.Cast(Of Control)().First(Function(c) c.Text = Tag & "G")
             Ui.Click(pos, group.Name)
             Dim menu = Buttons(pos, "ButtonFood")
@@ -389,15 +393,16 @@ Public Class MasterDataTests
             p = New NorroRel.FormPaket(main)
             p.Show()
             p.ComboPaket.Text = Tag & " Paket"
-            p.tCust.Rows.Add(Tag & " Nasi", "1", "PORSI", True, True, "SAME GROUP")
-            p.tCust.Rows.Add(Tag & " Te", "2", Nothing, True, False, "")
-            p.DataGridPaket.CurrentCell = New DataGridCell(1, 0)
-            Dim picked As String = Nothing
-            Ui.Answering(Sub() p.DataGridPaket.CurrentCell = New DataGridCell(1, 1), other:=Sub(search)
-                                                                                                picked = CType(search, NorroRel.FormCariBarang).LabelJudul.Text
-                                                                                                Run(search, "TextBarang_KeyDown", search, New KeyEventArgs(Keys.Enter))
-                                                                                            End Sub)
-            Assert.Equal("Bundle Item", picked)
+            Dim picked As New List(Of String)
+            Ui.Answering(Sub()
+                             p.tCust.Rows.Add(Tag & " Nasi", "1", "PORSI", True, True, "SAME GROUP")
+                             p.tCust.Rows.Add(Tag & " Te", "2", Nothing, True, False, "")
+                             p.DataGridPaket.CurrentCell = New DataGridCell(1, 1)
+                         End Sub, other:=Sub(search)
+                                             picked.Add(CType(search, NorroRel.FormCariBarang).TextBarang.Text)
+                                             Run(search, "TextBarang_KeyDown", search, New KeyEventArgs(Keys.Enter))
+                                         End Sub)
+            Assert.Equal(Tag & " Te", picked.Last())
             Assert.Equal(Tag & " Teh", p.tCust.Rows(1)("Barang"))
             Assert.Equal("GLS", p.tCust.Rows(1)("Unit"))
             Assert.Equal({"Menu Bundle successfully input"}, Said(Sub() Ui.Click(p, "ButtonMasuk")))

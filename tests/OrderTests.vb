@@ -132,6 +132,23 @@ Public Class OrderTests
         Assert.True(f.PanelLevel.Visible)
     End Sub
 
+    ' J08 on the same table: only the open order takes the new guest info, not the settled ones before it.
+    <Fact>
+    Public Sub GuestEditLeavesSettledOrdersAlone()
+        Dim settled = Pos.OpenTable(f, Pos.Table1, "OLD")
+        Ui.Click(f, "ButtonClose")
+        Pos.Exec("UPDATE Transaksi SET StatusSelesai = 1 WHERE Transaksi_ID = @p1", settled)
+        Dim open = Pos.OpenTable(f, Pos.Table1, "NEW")
+        Ui.Click(f, "ButtonClose")
+        Pos.Login(f)
+        Pos.Press(Pos.InfoStrip(f, Pos.Table1))
+        Ui.Click(f, "TextNamaBaru")
+        Keys("ER")
+        Ui.Click(f, "ButtonOKBaru")
+        Assert.Equal("NEWER", Pos.Rows("SELECT Name FROM Transaksi WHERE Transaksi_ID = @p1", open).Rows(0)(0))
+        Assert.Equal("OLD", Pos.Rows("SELECT Name FROM Transaksi WHERE Transaksi_ID = @p1", settled).Rows(0)(0))
+    End Sub
+
     ' J09: an unprinted order is deleted with its lines; once a line is printed it is refused.
     <Fact>
     Public Sub OnlyAnUnprintedOrderIsDeleted()
@@ -235,7 +252,7 @@ Public Class OrderTests
             Pos.Exec("UPDATE Master SET PrintCaptainOrder = 0")
         End Try
         Assert.All(Lines(tid).Rows.Cast(Of DataRow), Sub(r) Assert.Equal(1, CInt(r("StatusCetak"))))
-        Assert.Equal({food - 1, drink - 1, raw - 0.2}, {Stock("B-901"), Stock("B-903"), Math.Round(Stock("B-906"), 3)})
+        Assert.Equal({food - 1, drink - 1, Math.Round(raw - 0.2, 3)}, {Stock("B-901"), Stock("B-903"), Math.Round(Stock("B-906"), 3)})
         Dim ticket = Printed(Pos.Kitchen).Skip(kitchen).Single()
         Assert.StartsWith("ReportOrder", ticket)
         Assert.Contains("Nama = JOKO", ticket)

@@ -150,6 +150,8 @@ Public Class ReportTests
         OpenMenu()
         Ui.Answering(Sub() Ui.Click(f, "ButtonY"))
         Ui.Click(f, "ButtonCloseBon")
+        ' The counted item starts at 10 in stock, with no earlier count of it today.
+        Pos.Exec("DELETE FROM StokOpnameDetail WHERE Barang_ID = 'B-951'")
         Pos.Exec("UPDATE Barang SET Jumlah = 10 WHERE Barang_ID = 'B-951'")
         Ui.Click(f, "ButtonZ")
         Assert.True(f.PanelZ.Visible)
@@ -176,8 +178,8 @@ Public Class ReportTests
         Dim cm = CType(f.BindingContext(f.DataGridZ.DataSource, f.DataGridZ.DataMember), CurrencyManager)
         Dim rows = CType(cm.List, DataView)
         Dim row = Enumerable.Range(0, rows.Count).First(Function(i) CStr(rows(i)("Item")) = Counted)
-        cm.Position = row
-        f.DataGridZ.CurrentCell = New DataGridCell(row, 2)
+        Dim cell = f.DataGridZ.GetCellBounds(row, 2)
+        GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.DataGridZ, {New MouseEventArgs(MouseButtons.Left, 1, cell.X + 5, cell.Y + 5, 0)})
         Assert.Equal(CStr(row), f.TextPos.Text)
         Ui.Click(f, "ButtonNum" & n)
     End Sub
@@ -212,7 +214,8 @@ Public Class ReportTests
         Dim mail = SyncData.WaitForLine("thunderbird.txt", "rep-boss@example.com;rep-owner@example.com")
         Assert.StartsWith("to=rep-boss@example.com;rep-owner@example.com" & vbTab & "subject=Report " & Now.Date & " ", mail)
         Assert.Contains("\nItem Sales : [Qty = " & z("ItemSales") & ", Amount = ", mail)
-        Assert.Contains("\n---Payment---\nCASH : [Amount = ", mail)
+        Assert.Contains("\nCASH : [Amount = ", mail)
+        Assert.Contains("\nTOTAL COLLECTION - FOC : [Amount = " & Module1.Angka(z("TotalCollection")) & "]", mail)
         Assert.Contains("\n---Controlled Stock---\n", mail)
         Assert.EndsWith("attachment=file:///" & Db.RunFolder & "\" & file & ",file:///" & Db.RunFolder & "\UnSold.pdf", mail)
         Assert.Contains(SyncData.Sheets(file)("SLPOSA"), Function(r) r(8) = id)

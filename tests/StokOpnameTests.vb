@@ -31,7 +31,8 @@ Public Class StokOpnameTests
     ' An inventory item made as FormMasterBarang makes one, its older BARANG columns filled as the
     ' MySQL-era data has them (no screen writes them), and 10 received yesterday. Returns its Barang_ID.
     Private Function Item() As String
-        Dim b As New NorroRel.Barang(conn, "ITEM " & Tag, "", "GRP " & Tag, "", "BC" & Tag, "PCS", 0, 0, 0, 0, 2000, "", 0, 1, 1, 0, 0, 1, 0, 0)
+        Dim m As New NorroRel.Barang(conn, "ITEM " & Tag, "", "GRP " & Tag, "", "BC" & Tag, "PCS", 0, 0, 0, 0, 2000, "", 0, 1, 1, 0, 0, 1, 0, 0)
+        Dim b As New NorroRel.Barang(conn, "ITEM " & Tag, "GRP " & Tag, "PCS", 0)
         Dim id = CStr(Value("SELECT Barang_ID FROM Barang WHERE MasterBarang_ID = '" & b.MasterBarang_ID & "'"))
         conn.Execute("UPDATE Barang SET Jumlah = 10, Kode = 'BC" & Tag & "', Barang = 'ITEM " & Tag & "', Lokasi_ID = 'B', Grup_ID = 'G" & Tag & "', Modal = 1500 WHERE Barang_ID = '" & id & "'")
         conn.Execute("INSERT INTO Penerimaan (Penerimaan_ID, Tanggal) VALUES ('R" & Tag & "', '" & Date.Today.AddDays(-1).ToString("yyyy-MM-dd") & " 00:00:01')")
@@ -68,7 +69,7 @@ Public Class StokOpnameTests
     Private Shared Sub Pick(f As Form, g As DataGrid, name As String, id As String)
         Dim rows = Grid(g).DefaultView
         f.BindingContext(g.DataSource, g.DataMember).Position = Enumerable.Range(0, rows.Count).First(Function(r) rows(r)(0).ToString() = id)
-        Ui.Click(f, name)
+        Ui.Answering(Sub() Ui.Click(f, name))
     End Sub
 
     ' Counts qty of the item on the entry panel and saves it; returns the count's number.
@@ -117,11 +118,11 @@ Public Class StokOpnameTests
         Dim id = Item()
         Using f = Open()
             Dim so = Count(f, 7)
-            Ui.Click(f, "ButtonLihat")
+            Ui.Answering(Sub() Ui.Click(f, "ButtonLihat"))
             f.DateDari.Value = Date.Today
             f.DateSampai.Value = Date.Today
             f.TextKodeCari.Text = "BC" & Tag
-            Ui.Click(f, "ButtonCariPO")
+            Ui.Answering(Sub() Ui.Click(f, "ButtonCariPO"))
             Assert.Equal(1, Grid(f.datagridpolihat).Rows.Count)
             Pick(f, f.datagridpolihat, "datagridpolihat", so)
             Assert.Equal(7.0, IA(Grid(f.DataGridPODetail).Rows(0)("Jumlah")))
@@ -151,12 +152,12 @@ Public Class StokOpnameTests
         Dim id = Item()
         Using f = Open()
             Dim temp = BackToTemp(f, Count(f, 8))
-            Ui.Click(f, "ButtonTemp")
+            Ui.Answering(Sub() Ui.Click(f, "ButtonTemp"))
             Pick(f, f.DataGridTempLihat, "DataGridTempLihat", temp)
             Dim line = Grid(f.DataGridTempDetail).Rows(0)
             Assert.Equal({"BC" & Tag, "ITEM " & Tag, "8", "2,000"}, {line("Kode"), line("Barang"), line("Jumlah"), line("Harga")}.Select(Function(x) CStr(x)))
 
-            Ui.Click(f, "ButtonEdit")
+            Ui.Answering(Sub() Ui.Click(f, "ButtonEdit"))
             Assert.True(f.LabelEditMode.Visible)
             Assert.Equal("8", CStr(f.tCust.Rows(0)("Jumlah")))
             f.tCust.Rows(0)("Jumlah") = "6"
@@ -168,7 +169,7 @@ Public Class StokOpnameTests
             Assert.Equal(-4.0, IA(Value("SELECT Beda FROM StokOpnameDetail WHERE StokOpname_ID = '" & Latest() & "'")))
 
             Dim again = BackToTemp(f, Latest())
-            Ui.Click(f, "ButtonTemp")
+            Ui.Answering(Sub() Ui.Click(f, "ButtonTemp"))
             Pick(f, f.DataGridTempLihat, "DataGridTempLihat", again)
             Ui.Answering(Sub() Ui.Click(f, "ButtonHapusTemp"))
             Assert.Null(Value("SELECT StokOpnameTemp_ID FROM StokOpnameTemp WHERE StokOpnameTemp_ID = " & again))
@@ -182,7 +183,7 @@ Public Class StokOpnameTests
         Dim id = Item()
         Using f = Open()
             Dim temp = BackToTemp(f, Count(f, 9))
-            Ui.Click(f, "ButtonTemp")
+            Ui.Answering(Sub() Ui.Click(f, "ButtonTemp"))
             Pick(f, f.DataGridTempLihat, "DataGridTempLihat", temp)
             Ui.Answering(Sub() Ui.Click(f, "ButtonSave"))
             Dim so = Latest()
@@ -200,7 +201,7 @@ Public Class StokOpnameTests
         Using f = Open()
             Dim so = Count(f, 8)
             f.TextPOID.Text = so
-            Ui.Click(f, "ButtonCetak")
+            Ui.Answering(Sub() Ui.Click(f, "ButtonCetak"))
             Dim pages = Printed(Sub() f.CrystalReportViewer.PrintReport())
             Assert.Contains("ReportStokOpname", pages(0))
             Assert.Contains("ID = " & so, pages(0))
@@ -210,7 +211,7 @@ Public Class StokOpnameTests
             f.DateDari.Value = Date.Today
             f.DateSampai.Value = Date.Today
             f.TextKodeCari.Text = "BC" & Tag
-            Ui.Click(f, "ButtonCetakHasil")
+            Ui.Answering(Sub() Ui.Click(f, "ButtonCetakHasil"))
             pages = Printed(Sub() main.frmPrint.CrystalReportViewer.PrintReport())
             Assert.Contains("ReportHasilStokOpname", pages(0))
             Assert.Contains("TextParam: [OUTLET] ", pages(0))
@@ -225,10 +226,10 @@ Public Class StokOpnameTests
         Dim id = Item()
         Using f = Open()
             Count(f, 8)
-            Ui.Click(f, "ButtonJadwal")
+            Ui.Answering(Sub() Ui.Click(f, "ButtonJadwal"))
             f.ComboLokasiJadwal.Text = "OUTLET"
             f.TextSelesai.Text = "1"
-            Ui.Click(f, "ButtonFilterJadwal")
+            Ui.Answering(Sub() Ui.Click(f, "ButtonFilterJadwal"))
             Assert.Contains(Grid(f.DataGridJadwal).Rows.Cast(Of DataRow), Function(r) CStr(r(0)) = "BC" & Tag)
 
             f.DateTimeJadwal.Value = Date.Today

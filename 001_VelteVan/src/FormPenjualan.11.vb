@@ -218,7 +218,7 @@ Partial Public Class FormPenjualan
                         "phone = '" & IP(TextPhone.Text) & "', " & _
                         "jumlahorang = " & IA(TextJumlahBaru.Text) & " " & _
                         "from transaksi left join meja on transaksi.meja_id = meja.meja_id " & _
-                        "where meja.nomor = '" & IP(LabelInfoBaru.Text) & "' "
+                        "where meja.nomor = '" & IP(LabelInfoBaru.Text) & "' and statusselesai = 0 "
                 ExecuteQuery(conn, query)
                 Call_CancelBaru()
             End If

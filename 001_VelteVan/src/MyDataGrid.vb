@@ -13,6 +13,8 @@ Public Class MyDataGrid
         ' With no data source there are no rows to scroll.
         If Not (Me.DataSource Is Nothing) Then
             '----- Scroll the datagrid to the specified row --------
+            ' Windows stops at the last page; Mono scrolls past it and shows no rows, so the row is held there.
+            If Not VertScrollBar.Visible Then row = 0 Else row = Math.Min(row, VertScrollBar.Maximum - VertScrollBar.LargeChange + 1)
             GridVScrolled(Me, New ScrollEventArgs(ScrollEventType.LargeIncrement, row))
         End If
     End Sub
@@ -41,5 +43,14 @@ Public Class MyDataGrid
             ProcessCmdKey = MyBase.ProcessCmdKey(msg, keyData)
         End If
     End Function
+
+    Protected Overrides Sub OnMouseDown(ByVal e As System.Windows.Forms.MouseEventArgs)
+        ' On Mono, a row added to an empty grid on screen can leave the grid's CurrentCell setter
+        ' marked busy for good, so no click moves the current cell. No setter runs while a click
+        ' comes in, so the mark is cleared first.
+        Dim busy = GetType(DataGrid).GetField("setting_current_cell", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        If busy IsNot Nothing Then busy.SetValue(Me, False)
+        MyBase.OnMouseDown(e)
+    End Sub
 
 End Class
