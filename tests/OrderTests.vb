@@ -32,14 +32,13 @@ Public Class OrderTests
         Return Pos.Rows("SELECT t.* FROM Transaksi t LEFT JOIN Meja m ON t.Meja_ID = m.Meja_ID WHERE m.Nomor = @p1 AND t.StatusSelesai = 0", nomor)
     End Function
 
-    ' Makes the grid row of an order line current and clicks the grid, as DataGridTransaksi_MouseUp does.
+    ' Taps the grid where an order line is drawn (DataGridTransaksi_MouseUp, then its Click handler).
     Private Sub SelectLine(id As String)
-        Dim cm = CType(f.BindingContext(f.DataGridTransaksi.DataSource, f.DataGridTransaksi.DataMember), CurrencyManager)
-        Dim view = CType(cm.List, DataView)
-        For i = 0 To view.Count - 1
-            If view(i).Row(6).ToString = id Then cm.Position = i
-        Next
-        Ui.Click(f, "DataGridTransaksi")
+        Dim g = f.DataGridTransaksi
+        Dim view = CType(CType(f.BindingContext(g.DataSource, g.DataMember), CurrencyManager).List, DataView)
+        Dim row = Enumerable.Range(0, view.Count).First(Function(i) view(i).Row(6).ToString = id)
+        Dim y = Enumerable.Range(0, g.Height).First(Function(v) g.HitTest(60, v).Type = DataGrid.HitTestType.Cell AndAlso g.HitTest(60, v).Row = row)
+        GetType(Control).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, {New MouseEventArgs(MouseButtons.Left, 1, 60, y + 2, 0)})
     End Sub
 
     Private Function Stock(id As String) As Double
@@ -170,6 +169,20 @@ Public Class OrderTests
         Ui.Answering(Sub() Ui.Click(f, "ButtonDeleteTable"))
         Assert.Contains("Data can not be deleted", Ui.Said)
         Assert.Equal(1, Lines(tid).Rows.Count)
+    End Sub
+
+    ' J10: paging the category bar shows groups on every page until it comes back to the first.
+    <Fact>
+    Public Sub EveryCategoryPageShowsGroups()
+        Pos.OpenTable(f, Pos.Table1, "PAGE")
+        Dim first = f.ButtonKategori1.Text
+        Dim pages = 0
+        Do
+            Assert.True(f.ButtonKategori1.Visible, "empty category page after " & pages & " pages")
+            Ui.Click(f, "ButtonNextKategori")
+            pages += 1
+        Loop Until f.TextKategori.Text = "0" OrElse pages > 100
+        Assert.Equal(first, f.ButtonKategori1.Text)
     End Sub
 
     ' J10, J11: a category shows only its items; a search by name finds one item across categories.

@@ -14,9 +14,10 @@ Public Class PrintTests
     Private Const Voucher As String = "V.PRINT"
     Private Const Table As String = "97"
 
-    ' The day's bills: A = 3 Sate + 1 Teh in cash, B = 1 Teh, 5,000 by voucher and the rest in cash.
+    ' The day's bills: A = 2 Sate + 1 Teh in cash, B = 1 Sate + 1 Teh, 5,000 by voucher and the rest in cash.
     Private Shared day As Date, billA As String, billB As String, totalA As Double, totalB As Double
     Private Shared cashB As Double, waiter As String
+    Private Shared made As Boolean, madeError As Exception
     Private ReadOnly main As NorroRel.FormMain
 
     Public Sub New(db As Db)
@@ -26,7 +27,15 @@ Public Class PrintTests
             main.conn_temp.ConnectionString = "DSN=OTemp"
             main.conn_temp.Open()
         End If
-        If billA Is Nothing Then MakeTheDay()
+        If Not made Then
+            made = True
+            Try
+                MakeTheDay()
+            Catch ex As Exception
+                madeError = ex
+            End Try
+        End If
+        If madeError IsNot Nothing Then Throw New InvalidOperationException("the day's figures were not made", madeError)
     End Sub
 
     Private Sub MakeTheDay()
@@ -44,8 +53,8 @@ Public Class PrintTests
 
         Dim f = Pos.Open()
         Try
-            billA = Sale(f, {Sate, Sate, Sate, Teh}, "")
-            billB = Sale(f, {Teh}, Voucher)
+            billA = Sale(f, {Sate, Sate, Teh}, "")
+            billB = Sale(f, {Sate, Teh}, Voucher)
         Finally
             f.Dispose()
         End Try
@@ -208,7 +217,8 @@ Public Class PrintTests
         Assert.Equal(10.0, card.Sum(Function(r) Num(r(3))))
         Assert.Equal(-3.0, card.Sum(Function(r) Num(r(5))))
         Assert.Equal(-1.0, card.Sum(Function(r) Num(r(6))))
-        Assert.Contains({"SALES", billA, "-3"}, Rows("PRINT2").Select(Function(r) {r(0), r(1), r(14)}))
+        Dim moves = Rows("PRINT2").Where(Function(r) r(5) = Sate).ToList()
+        Assert.Equal(-3.0, moves.Where(Function(r) r(0) = "SALES" AndAlso (r(1) = billA OrElse r(1) = billB)).Sum(Function(r) Num(r(14))))
     End Sub
 
     <Fact>
@@ -253,7 +263,7 @@ Public Class PrintTests
         Dim paid = Rows("PRINT")
         Assert.Equal(totalA, paid.Where(Function(r) r(4) = billA AndAlso r(3) = "CASH").Sum(Function(r) Num(r(14))))
         Assert.Equal({"CASH/" & cashB, Voucher & "/5000"}, paid.Where(Function(r) r(4) = billB).Select(Function(r) r(3) & "/" & Num(r(14))).OrderBy(Function(s) s).ToArray())
-        Assert.Equal(4.0, Rows("PRINT2").Where(Function(r) r(6) = billA).Sum(Function(r) Num(r(14))))
+        Assert.Equal(3.0, Rows("PRINT2").Where(Function(r) r(6) = billA).Sum(Function(r) Num(r(14))))
     End Sub
 
     <Fact>

@@ -43,7 +43,7 @@ Public Class ReportTests
                          Ui.Click(f, "ButtonKasir")
                          Ui.Click(f, Pos.Button(f, "ButtonPay", 6, "CASH").Name)
                          Ui.Click(f, "ButtonOther")
-                         For Each c In CStr(Math.Ceiling(IA(f.TextGrandTotalC.Text)))
+                         For Each c In CStr(Math.Ceiling(CDbl(Module1.IA(f.TextGrandTotalC.Text))))
                              Ui.Click(f, "ButtonNum" & c)
                          Next
                          Ui.Click(f, "ButtonAddBayar")
@@ -73,10 +73,6 @@ Public Class ReportTests
         Return If(t.Rows.Count = 0, Nothing, t.Rows(0)(0))
     End Function
 
-    Private Shared Function IA(text As String) As Double
-        Return If(text = "", 0, CDbl(text))
-    End Function
-
     Private Sub OpenMenu()
         Pos.Login(f)
         Ui.Click(f, "ButtonKasirMenu")
@@ -88,6 +84,7 @@ Public Class ReportTests
         Ui.Click(f, "ButtonLBatal")
         Ui.Click(f, "ButtonL9")
         Ui.Answering(Sub() Ui.Click(f, "ButtonKasirMenu"))
+        Assert.Equal("Cound not find the user or wrong password", Ui.Said.Last)
         Assert.False(f.PanelKasirMenu.Visible)
         OpenMenu()
         Assert.True(f.PanelKasirMenu.Visible)

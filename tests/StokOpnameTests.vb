@@ -31,6 +31,8 @@ Public Class StokOpnameTests
     ' An inventory item made as FormMasterBarang makes one, its older BARANG columns filled as the
     ' MySQL-era data has them (no screen writes them), and 10 received yesterday. Returns its Barang_ID.
     Private Function Item() As String
+        ' a menu-only item first, so this item's Barang_ID and MasterBarang_ID differ, as they do in use
+        Dim menuOnly As New NorroRel.Barang(conn, "MENU " & Tag, "", "GRP " & Tag, "", "", "PCS", 0, 0, 0, 0, 2000, "", 0, 1, 0, 0, 0, 1, 0, 0)
         Dim m As New NorroRel.Barang(conn, "ITEM " & Tag, "", "GRP " & Tag, "", "BC" & Tag, "PCS", 0, 0, 0, 0, 2000, "", 0, 1, 1, 0, 0, 1, 0, 0)
         Dim b As New NorroRel.Barang(conn, "ITEM " & Tag, "GRP " & Tag, "PCS", 0)
         Dim id = CStr(Value("SELECT Barang_ID FROM Barang WHERE MasterBarang_ID = '" & b.MasterBarang_ID & "'"))

@@ -113,7 +113,7 @@ Partial Public Class FormPenjualan
         query = "select count(distinct grup) from MasterBarang where statusaktif = 1 and statusjual = 1 and statusopenitem = 0 "
         SQLCommand(conn, RSHitung, query)
 
-        If (IA(TextKategori.Text) + 8) > RSHitung.Fields(0).Value Then
+        If (IA(TextKategori.Text) + 8) >= RSHitung.Fields(0).Value Then
             TextKategori.Text = "0"
         Else
             TextKategori.Text = IA(TextKategori.Text) + 8

@@ -56,10 +56,10 @@ Partial Public Class FormPenjualan
         query = query + "and statusopenitem = 0 And statusjual = 1 "
         SQLCommand(conn, Rst, query)
 
-        ' The offset wraps to 0 only when the next page would start beyond the count. For example,
-        ' with 65 names, offset 30 moves to 60 and offset 60 wraps to 0. When offset + 30 equals
-        ' the count exactly, it does not wrap.
-        If IA(TextFood.Text) + 30 > Rst.Fields(0).Value Then
+        ' The offset wraps to 0 when the next page would start at or beyond the count. For example,
+        ' with 65 names, offset 30 moves to 60 and offset 60 wraps to 0; with 60 names, offset 30
+        ' wraps to 0.
+        If IA(TextFood.Text) + 30 >= Rst.Fields(0).Value Then
             TextFood.Text = "0"
         Else
             TextFood.Text = IA(TextFood.Text) + 30

@@ -249,7 +249,7 @@ Partial Public Class FormPrint
                     "?," &
                     "?," &
                     "?" &
-                    ",'','','','','','','','','','','','',0,0,0,0,0," & IA(rs.Fields("JUMLAH").Value) & ")"
+                    ",'','','','','','','','','','','',0,0,0,0,0," & IA(rs.Fields("JUMLAH").Value) & ")"
             ExecuteTemp(query, IP(rs.Fields("GRUP").Value), IP(rs.Fields("NAMA").Value), IP(rs.Fields("TIPE").Value))
 
             rs.Move(1)
