@@ -32,13 +32,16 @@ Public Class OrderTests
         Return Pos.Rows("SELECT t.* FROM Transaksi t LEFT JOIN Meja m ON t.Meja_ID = m.Meja_ID WHERE m.Nomor = @p1 AND t.StatusSelesai = 0", nomor)
     End Function
 
-    ' Taps the grid where an order line is drawn (DataGridTransaksi_MouseUp, then its Click handler).
+    ' Taps the grid where an order line is drawn: the grid's own mouse-down makes it current, then
+    ' DataGridTransaksi_MouseUp calls the Click handler.
     Private Sub SelectLine(id As String)
         Dim g = f.DataGridTransaksi
         Dim view = CType(CType(f.BindingContext(g.DataSource, g.DataMember), CurrencyManager).List, DataView)
         Dim row = Enumerable.Range(0, view.Count).First(Function(i) view(i).Row(6).ToString = id)
         Dim y = Enumerable.Range(0, g.Height).First(Function(v) g.HitTest(60, v).Type = DataGrid.HitTestType.Cell AndAlso g.HitTest(60, v).Row = row)
-        GetType(Control).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, {New MouseEventArgs(MouseButtons.Left, 1, 60, y + 2, 0)})
+        For Each e In {"OnMouseDown", "OnMouseUp"}
+            GetType(DataGrid).GetMethod(e, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, {New MouseEventArgs(MouseButtons.Left, 1, 60, y + 2, 0)})
+        Next
     End Sub
 
     Private Function Stock(id As String) As Double
