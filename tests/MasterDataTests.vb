@@ -419,26 +419,43 @@ Public Class MasterDataTests
             Assert.Equal({"Data successfully changed"}, Said(Sub() Ui.Click(p, "ButtonUbahProgram")))
             Assert.Equal(3.0, CDbl(Value("SELECT d.Jumlah FROM PAKETDETAIL d, PAKET k, MASTERBARANG m, MASTERBARANG t WHERE d.Paket_ID = k.Paket_ID AND k.MasterBarang_ID = m.MasterBarang_ID AND d.MasterBarang_ID = t.MasterBarang_ID AND m.Nama = '" & Tag & " Paket' AND t.Nama = '" & Tag & " Teh'")))
 
-            ' a recipe: the mixed rice uses 0.2 KG of rice
+            ' edited as a delete and a new insert: the rice keeps its main flag and its change rule
+            Dim rice As ADODB.Recordset = Nothing
+            SQLCommand(conn, rice, "SELECT d.StatusMain, d.StatusVisible, d.StatusChange, d.Unit FROM PAKETDETAIL d, MASTERBARANG t WHERE d.MasterBarang_ID = t.MasterBarang_ID AND t.Nama = '" & Tag & " Nasi'")
+            Assert.Equal({"1", "1", "SAME GROUP", "PORSI"}, Enumerable.Range(0, 4).Select(Function(i) CStr(rice.Fields(i).Value)).ToArray())
+
+            ' a recipe: the mixed rice uses 0.2 KG of rice; its first row opens the item search, answered with Enter
             r = New NorroRel.FormResep(main)
             r.Show()
             r.ComboResep.Text = Tag & " Campur"
-            r.tCust.Rows.Add(Tag & " Beras", "BB", "0.2", "KG")
+            picked.Clear()
+            Ui.Answering(Sub() r.tCust.Rows.Add(Tag & " Beras", "BB", "0.2", "KG"),
+                         other:=Sub(search)
+                                    picked.Add(CType(search, NorroRel.FormCariBarang).TextBarang.Text)
+                                    Run(search, "TextBarang_KeyDown", search, New KeyEventArgs(Keys.Enter))
+                                End Sub)
+            Assert.Equal({Tag & " Beras"}, picked)
             Assert.Equal({"Recipe successfully input"}, Said(Sub() Ui.Click(r, "ButtonMasuk")))
+            Assert.Equal(0, r.tCust.Rows.Count)
+
+            ' listed and found by name, its rows shown, opened for editing: 0.25 KG
             Ui.Click(r, "ButtonLihat")
             r.TextCari.Text = Tag & " Campur"
+            Assert.Equal(1, CType(r.DataGridResepLihat.DataSource, DataSet).Tables("Table_PO").Rows.Count)
             Pick(r, r.DataGridResepLihat, "NAME", Tag & " Campur")
             Run(r, "DataGridResepLihat_Click", r, EventArgs.Empty)
+            Dim shown = CType(r.DataGridResepDetail.DataSource, DataSet).Tables("Table_PO_Detail").Rows(0)
+            Assert.Equal({Tag & " Beras", "BB", "0.2", "KG"}, {shown("ITEM(s)"), shown("TYPE"), CDbl(shown("QTY")).ToString(Globalization.CultureInfo.InvariantCulture), shown("UNIT")})
             Ui.Click(r, "ButtonEdit")
+            Assert.Equal(Tag & " Campur", r.ComboResep.Text)
             r.tCust.Rows(0)("Jumlah") = "0.25"
-            Assert.Equal({"Data successfully changed"}, Said(Sub() Ui.Click(r, "ButtonUbahProgram")))
+            Assert.Equal({"Recipe successfully updated"}, Said(Sub() Ui.Click(r, "ButtonUbahProgram")))
+            Assert.Equal(1, CInt(Value("SELECT COUNT(*) FROM RESEP k, MASTERBARANG m WHERE k.MasterBarang_ID = m.MasterBarang_ID AND m.Nama = '" & Tag & " Campur'")))
 
-            ' the point of sale's own routines: the bundle's parts as an order takes them, the recipe's use of stock
-            ' selling 2 mixed rice takes 0.5 KG of rice from stock
+            ' the point of sale's own stock routine: selling 2 mixed rice takes 0.5 KG of rice
             Dim campur As New VelteVan.Barang(Tag & " Campur", conn, False)
             campur.AddPenjualan(2, Date.Today)
             Assert.Equal(-0.5, CDbl(Value("SELECT SUM(b.Jumlah) FROM BARANG b, MASTERBARANG m WHERE b.MasterBarang_ID = m.MasterBarang_ID AND m.Nama = '" & Tag & " Beras'")))
-            Assert.Equal(1, CInt(Value("SELECT COUNT(*) FROM PAKET k, MASTERBARANG m WHERE k.MasterBarang_ID = m.MasterBarang_ID AND m.Nama = '" & Tag & " Paket'")))
         Finally
             conn.Execute("DELETE FROM PAKETDETAIL WHERE Paket_ID IN (SELECT Paket_ID FROM PAKET k, MASTERBARANG m WHERE k.MasterBarang_ID = m.MasterBarang_ID AND m.Grup = '" & Tag & "G')")
             conn.Execute("DELETE FROM PAKET WHERE MasterBarang_ID IN (SELECT MasterBarang_ID FROM MASTERBARANG WHERE Grup = '" & Tag & "G')")
