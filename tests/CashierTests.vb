@@ -3,7 +3,7 @@ Imports VelteVan
 
 ' The cashier jobs of the point of sale (J24-J36): from an order on a table of its own to the paid, printed
 ' and booked bill, through FormPenjualan's own handlers. Its master data (payment types, cash notes,
-' promotions, a recipe item) is made here once, with ids of its own (B-9Cx, 99xx).
+' promotions, a recipe item) is made here once, with ids of its own (B-96x, 99xx).
 <Collection("db")>
 Public Class CashierTests
     Private Const Table1 As String = "93", Table2 As String = "94"

@@ -374,6 +374,42 @@ Public Class MasterDataTests
     End Sub
 
     <Fact>
+    Public Sub InventoryStockListShowsInventoryItemsByNameOrBarcodeAndEmptyOnesOnRequest()
+        Dim m As New NorroRel.FormMasterBarang(main)
+        m.Show()
+        Dim f As NorroRel.FormBarang = Nothing
+        Try
+            m.CBInventory.Checked = True
+            m.TextBarCode.Text = Tag & "BC"
+            AddItem(m, Tag & " Gula", "KG", "0")
+            m.CBInventory.Checked = True
+            AddItem(m, Tag & " Garam", "KG", "0")
+            AddItem(m, Tag & " Es", "GLS", "3000")
+            ' stock as the receiving routine books it: 5 KG of sugar, none of salt, 2 glasses of ice (no inventory item)
+            Call New NorroRel.Barang(conn, Tag & " Gula", Tag & "G", "KG", 0).AddPembelian(5, Date.Today)
+            Dim saltRow As New NorroRel.Barang(conn, Tag & " Garam", Tag & "G", "KG", 0) ' its stock row, with nothing received
+            Call New NorroRel.Barang(conn, Tag & " Es", Tag & "G", "GLS", 0).AddPembelian(2, Date.Today)
+
+            f = New NorroRel.FormBarang(main)
+            f.Show()
+            Dim list = Function() CType(f.DataGridBarang.DataSource, DataSet).Tables("Table_Barang").Rows.Cast(Of DataRow)().Select(Function(r) r("NAME").ToString() & "=" & CDbl(r("QUANTITY"))).ToArray()
+            f.TextCariNama.Text = Tag
+            Assert.Equal({Tag & " Gula=5"}, list())
+            f.CBKosong.Checked = True
+            Assert.Equal({Tag & " Garam=0", Tag & " Gula=5"}, list())
+            f.TextCariNama.Text = Tag & "BC"
+            Assert.Equal({Tag & " Gula=5"}, list())
+        Finally
+            conn.Execute("DELETE FROM SALDOBARANG WHERE Barang_ID IN (SELECT Barang_ID FROM BARANG b, MASTERBARANG m WHERE b.MasterBarang_ID = m.MasterBarang_ID AND m.Grup = '" & Tag & "G')")
+            conn.Execute("DELETE FROM BARANG WHERE MasterBarang_ID IN (SELECT MasterBarang_ID FROM MASTERBARANG WHERE Grup = '" & Tag & "G')")
+            conn.Execute("DELETE FROM MASTERBARANG WHERE Grup = '" & Tag & "G'")
+            conn.Execute("DELETE FROM GRUP WHERE Grup = '" & Tag & "G'")
+            m.Close()
+            If f IsNot Nothing Then f.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub BundlesAndRecipesAreDefinedListedEditedAndUsedByThePointOfSale()
         Dim m As New NorroRel.FormMasterBarang(main)
         m.Show()

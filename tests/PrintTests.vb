@@ -49,7 +49,7 @@ Public Class PrintTests
             End If
         Next
         If Pos.Rows("SELECT Meja_ID FROM Meja WHERE Meja_ID = 'B-997'").Rows.Count = 0 Then Pos.Exec("INSERT INTO Meja VALUES ('B-997', @p1, 4, 840, 60, 120, 90, @p2)", Table, Pos.Level)
-        If Pos.Rows("SELECT TipePembayaran_ID FROM TipePembayaran WHERE TipePembayaran_ID = 'B-9P1'").Rows.Count = 0 Then Pos.Exec("INSERT INTO TipePembayaran VALUES ('B-9P1', @p1, 5000, '', '', 1)", Voucher)
+        If Pos.Rows("SELECT TipePembayaran_ID FROM TipePembayaran WHERE TipePembayaran_ID = 'B-981'").Rows.Count = 0 Then Pos.Exec("INSERT INTO TipePembayaran VALUES ('B-981', @p1, 5000, '', '', 1)", Voucher)
 
         Dim f = Pos.Open()
         Try
