@@ -1,12 +1,10 @@
+' The update question (FormProgress): the message form with a border, shown modeless and on top.
 Public Class FormWarningBorder
-    Public Answer As Boolean
+    Inherits FormWarning
 
-    Private Sub ButtonOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonOK.Click
-        Answer = True
-        Me.Close()
-    End Sub
-    Private Sub ButtonBatal_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonBatal.Click
-        Answer = False
-        Me.Close()
+    Public Sub New()
+        Me.FormBorderStyle = Windows.Forms.FormBorderStyle.FixedToolWindow
+        Me.Text = "Attention"
+        Me.TopMost = True
     End Sub
 End Class

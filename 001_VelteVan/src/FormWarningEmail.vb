@@ -1,12 +1,4 @@
+' The question before the end-of-day mail (Module1.AskMsgBoxEmail): the message form as it is.
 Public Class FormWarningEmail
-    Public Answer As Boolean
-
-    Private Sub ButtonOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonOK.Click
-        Answer = True
-        Me.Close()
-    End Sub
-    Private Sub ButtonBatal_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonBatal.Click
-        Answer = False
-        Me.Close()
-    End Sub
+    Inherits FormWarning
 End Class
