@@ -158,7 +158,8 @@ Public Class StartTests
     End Sub
 
     ' Each item opens "Form" & its name without "Menu", or, on the Reports menu, a FormReportFilter titled as
-    ' the item (answered Cancel); FormMain's Load would have opened conn_temp. Mono hands an exception in a form's Load to Application.ThreadException.
+    ' the item (answered Cancel). conn_temp is opened as FormMain's Load opens it; Mono hands an exception in a
+    ' form's Load to Application.ThreadException rather than to the caller of Show.
     <Fact>
     Public Sub Every_menu_item_opens_its_form()
         Dim m = SyncData.Main()
