@@ -47,11 +47,10 @@ Public Class MasterDataTests
         Return found
     End Function
 
-    Private Function Value(sql As String) As Object
-        Dim rs As ADODB.Recordset = Nothing
-        SQLCommand(conn, rs, sql)
-        If rs.EOF Then Return Nothing
-        Return rs.Fields(0).Value
+    Private Function Value(sql As String, ParamArray values As Object()) As Object
+        Dim t = Pos.Rows(sql, values)
+        If t.Rows.Count = 0 Then Return Nothing
+        Return t.Rows(0)(0)
     End Function
 
     Private Function Said(action As Action, Optional yes As Boolean = True) As List(Of String)
@@ -118,11 +117,11 @@ Public Class MasterDataTests
             Assert.True(f.ButtonSetCash.Visible)
             f.CBAktif.Checked = False
             Assert.Equal({"Data is updated"}, Said(Sub() Ui.Click(f, "ButtonSetCash")))
-            Assert.Equal(0, CInt(Value("SELECT Status FROM CASHDENOMINATION WHERE Value = " & amount)))
+            Assert.Equal(0, CInt(Value("SELECT Status FROM CASHDENOMINATION WHERE Value = @p1", amount)))
             Run(pos, "Display_Cash")
             Assert.DoesNotContain(Angka(amount), Buttons(pos.PanelDenomination, "ButtonCash"))
         Finally
-            conn.Execute("DELETE FROM CASHDENOMINATION WHERE Value = " & amount)
+            Pos.Exec("DELETE FROM CASHDENOMINATION WHERE Value = @p1", amount)
             f.Close()
         End Try
     End Sub
@@ -147,8 +146,8 @@ Public Class MasterDataTests
             f.TextCharge.Text = "50000"
             Assert.Equal("V." & Tag, f.TextTipe.Text)
             Assert.Equal({"Data successfully input"}, Said(Sub() Ui.Click(f, "ButtonMasuk")))
-            Assert.Equal("Authentication", Value("SELECT Company FROM TIPEPEMBAYARAN WHERE TipePembayaran = 'FOC " & Tag & "'"))
-            Assert.Equal(50000.0, CDbl(Value("SELECT Charge FROM TIPEPEMBAYARAN WHERE TipePembayaran = 'V." & Tag & "'")))
+            Assert.Equal("Authentication", Value("SELECT Company FROM TIPEPEMBAYARAN WHERE TipePembayaran = @p1", "FOC " & Tag))
+            Assert.Equal(50000.0, CDbl(Value("SELECT Charge FROM TIPEPEMBAYARAN WHERE TipePembayaran = @p1", "V." & Tag)))
             f.TextTipe.Text = Tag
             Assert.Equal({"Type already exist"}, Said(Sub() Ui.Click(f, "ButtonMasuk")))
             Ui.Click(f, "ButtonHapus")
@@ -165,12 +164,12 @@ Public Class MasterDataTests
             Run(f, "DataGridTipePembayaranLihat_Click", f, EventArgs.Empty)
             Dim id = f.TextPOID.Text
             Assert.Equal({"Set " & Tag & " to non active ?"}, Said(Sub() Ui.Click(f, "ButtonNonActive")))
-            Assert.Equal(0, CInt(Value("SELECT StatusAktif FROM TIPEPEMBAYARAN WHERE TipePembayaran_ID = '" & id & "'")))
+            Assert.Equal(0, CInt(Value("SELECT StatusAktif FROM TIPEPEMBAYARAN WHERE TipePembayaran_ID = @p1", id)))
             Run(pos, "Display_Pay")
             Assert.DoesNotContain(Tag, Buttons(pos.Panel4, "ButtonPay"))
             f.TextPOID.Text = id
             Assert.Equal({"Set " & Tag & " to active ?"}, Said(Sub() Ui.Click(f, "ButtonActive")))
-            Assert.Equal(1, CInt(Value("SELECT StatusAktif FROM TIPEPEMBAYARAN WHERE TipePembayaran_ID = '" & id & "'")))
+            Assert.Equal(1, CInt(Value("SELECT StatusAktif FROM TIPEPEMBAYARAN WHERE TipePembayaran_ID = @p1", id)))
 
             ' edited: the voucher loads back into its fields and keeps its id
             Pick(f, f.DataGridTipePembayaranLihat, "PAYMENT TYPE", "V." & Tag)
@@ -181,18 +180,18 @@ Public Class MasterDataTests
             Assert.Equal(Tag, f.TextFOC.Text)
             f.TextNote.Text = "edited"
             Assert.Equal({"Data successfully updated"}, Said(Sub() Ui.Click(f, "ButtonUbahProgram")))
-            Assert.Equal("edited", Value("SELECT Catatan FROM TIPEPEMBAYARAN WHERE TipePembayaran_ID = '" & voucher & "'"))
-            Assert.Equal("V." & Tag, Value("SELECT TipePembayaran FROM TIPEPEMBAYARAN WHERE TipePembayaran_ID = '" & voucher & "'"))
+            Assert.Equal("edited", Value("SELECT Catatan FROM TIPEPEMBAYARAN WHERE TipePembayaran_ID = @p1", voucher))
+            Assert.Equal("V." & Tag, Value("SELECT TipePembayaran FROM TIPEPEMBAYARAN WHERE TipePembayaran_ID = @p1", voucher))
 
             ' deleted with the X button; CASH can neither be switched off nor deleted
             f.TextPOID.Text = voucher
             Assert.Equal({"Delete Payment Type : V." & Tag & " ?", "Deleted."}, Said(Sub() Ui.Click(f, "ButtonDeleteEstimasi")))
-            Assert.Null(Value("SELECT TipePembayaran FROM TIPEPEMBAYARAN WHERE TipePembayaran_ID = '" & voucher & "'"))
+            Assert.Null(Value("SELECT TipePembayaran FROM TIPEPEMBAYARAN WHERE TipePembayaran_ID = @p1", voucher))
             f.TextPOID.Text = Value("SELECT TipePembayaran_ID FROM TIPEPEMBAYARAN WHERE TipePembayaran = 'CASH'")
             Assert.Equal({"Payment type can not be de-actived"}, Said(Sub() Ui.Click(f, "ButtonNonActive")))
             Assert.Equal({"Payment type can not be changed"}, Said(Sub() Ui.Click(f, "ButtonDeleteEstimasi")))
         Finally
-            conn.Execute("DELETE FROM TIPEPEMBAYARAN WHERE TipePembayaran LIKE '%" & Tag & "'")
+            Pos.Exec("DELETE FROM TIPEPEMBAYARAN WHERE TipePembayaran LIKE @p1", "%" & Tag)
             f.Close()
         End Try
     End Sub
@@ -231,10 +230,10 @@ Public Class MasterDataTests
             f.TextNomor.Text = Tag & "T2"
             f.TextX.Text = "300"
             Ui.Click(f, "ButtonSet")
-            Assert.Equal(Tag & "T2", Value("SELECT Nomor FROM MEJA WHERE Meja_ID = '" & id & "'"))
+            Assert.Equal(Tag & "T2", Value("SELECT Nomor FROM MEJA WHERE Meja_ID = @p1", id))
 
             ' browsing levels reaches it from the next lower level
-            f.TextLevel.Text = Value("SELECT TOP 1 Level FROM MEJA WHERE Level < '" & level & "' ORDER BY Level DESC")
+            f.TextLevel.Text = Value("SELECT TOP 1 Level FROM MEJA WHERE Level < @p1 ORDER BY Level DESC", level)
             If f.TextLevel.Text <> "" Then
                 Ui.Click(f, "ButtonLevelNext")
                 Assert.Equal(level, f.TextLevel.Text)
@@ -245,7 +244,7 @@ Public Class MasterDataTests
             Dim shown = pos.PanelMeja.Controls.OfType(Of Button)().Single(Function(c) c.Text = Tag & "T2" & vbCrLf & "4 Person")
             Assert.Equal(New Drawing.Rectangle(300, 150, 90, 70), shown.Bounds)
         Finally
-            conn.Execute("DELETE FROM MEJA WHERE Level = '" & level & "'")
+            Pos.Exec("DELETE FROM MEJA WHERE Level = @p1", level)
             f.Close()
         End Try
     End Sub
@@ -269,7 +268,7 @@ Public Class MasterDataTests
             Assert.Equal("Kitchen", p.TextLocation.Text)
             p.TextLocation.Text = "Bar"
             Assert.Equal({"Data is updated"}, Said(Sub() Ui.Click(p, "ButtonSetPrinter")))
-            Assert.Equal("Bar", Value("SELECT Location FROM PRINTERNAME WHERE PrinterName = '" & printer & "'"))
+            Assert.Equal("Bar", Value("SELECT Location FROM PRINTERNAME WHERE PrinterName = @p1", printer))
 
             ' a group with its colour and this kitchen printer
             f = New NorroRel.FormMasterBarang(main)
@@ -280,18 +279,18 @@ Public Class MasterDataTests
             f.ComboPrinterName.Text = printer
             Assert.Equal({"Data are successfully added"}, Said(Sub() Ui.Click(f, "ButtonTambahGrup")))
             ' the point of sale's kitchen ticket finds the printer through the group
-            Assert.Equal(printer, Value("SELECT printername.printername FROM grup LEFT JOIN printername ON grup.printername_id = printername.printername_id WHERE grup.grup = '" & Tag & "G'"))
+            Assert.Equal(printer, Value("SELECT printername.printername FROM grup LEFT JOIN printername ON grup.printername_id = printername.printername_id WHERE grup.grup = @p1", Tag & "G"))
             ' recoloured from the group list
             f.TextGrupOut.Text = Tag & "G"
             Run(f, "DataGridGrup_DoubleClick", f, EventArgs.Empty)
             Assert.True(f.ButtonSetGrup.Visible)
             f.TextWarnaIn.Text = "40;50;60"
             Assert.Equal({"Data is updated"}, Said(Sub() Ui.Click(f, "ButtonSetGrup")))
-            Assert.Equal("40;50;60", Value("SELECT Warna FROM GRUP WHERE Grup = '" & Tag & "G'"))
-            Assert.Equal(printer, Value("SELECT printername.printername FROM grup LEFT JOIN printername ON grup.printername_id = printername.printername_id WHERE grup.grup = '" & Tag & "G'"))
+            Assert.Equal("40;50;60", Value("SELECT Warna FROM GRUP WHERE Grup = @p1", Tag & "G"))
+            Assert.Equal(printer, Value("SELECT printername.printername FROM grup LEFT JOIN printername ON grup.printername_id = printername.printername_id WHERE grup.grup = @p1", Tag & "G"))
         Finally
-            conn.Execute("DELETE FROM GRUP WHERE Grup = '" & Tag & "G'")
-            conn.Execute("DELETE FROM PRINTERNAME WHERE PrinterName = '" & printer & "'")
+            Pos.Exec("DELETE FROM GRUP WHERE Grup = @p1", Tag & "G")
+            Pos.Exec("DELETE FROM PRINTERNAME WHERE PrinterName = @p1", printer)
             p.Close()
             If f IsNot Nothing Then f.Close()
         End Try
@@ -321,11 +320,10 @@ Public Class MasterDataTests
             ' a new item in a new group (given its colour), with a jug of 4 glasses
             f.tCust.Rows.Add(Nothing, "JUG", "4", Nothing, "50000", True)
             AddItem(f, Tag & " Kopi", "GLS", "15000")
-            Dim id As String = Value("SELECT MasterBarang_ID FROM MASTERBARANG WHERE Nama = '" & Tag & " Kopi'")
-            Assert.Equal("10;20;30", Value("SELECT Warna FROM GRUP WHERE Grup = '" & Tag & "G'"))
-            Dim jug As ADODB.Recordset = Nothing
-            SQLCommand(conn, jug, "SELECT Unit1, Jumlah2, Unit2, Harga, StatusJual FROM CONVERSIBARANG WHERE MasterBarang_ID = '" & id & "'")
-            Assert.Equal({"JUG", "4", "GLS", "50000", "1"}, Enumerable.Range(0, 5).Select(Function(i) CStr(jug.Fields(i).Value)).ToArray())
+            Dim id As String = Value("SELECT MasterBarang_ID FROM MASTERBARANG WHERE Nama = @p1", Tag & " Kopi")
+            Assert.Equal("10;20;30", Value("SELECT Warna FROM GRUP WHERE Grup = @p1", Tag & "G"))
+            Dim jug = Global.Tests.Pos.Rows("SELECT Unit1, Jumlah2, Unit2, Harga, StatusJual FROM CONVERSIBARANG WHERE MasterBarang_ID = @p1", id).Rows(0)
+            Assert.Equal({"JUG", "4", "GLS", "50000", "1"}, Enumerable.Range(0, 5).Select(Function(i) CStr(jug(i))).ToArray())
             Assert.Equal({"Item [" & Tag & " Kopi] already existed"}, Said(Sub()
                                                                                f.TextSetNama.Text = Tag & " Kopi"
                                                                                f.ComboSetGrup.Text = Tag & "G"
@@ -333,8 +331,8 @@ Public Class MasterDataTests
                                                                            End Sub))
             ' an open item under it
             AddItem(f, Tag & " Kopi Open", "GLS", "0", Tag & " Kopi")
-            Assert.Equal(id, Value("SELECT IndukBarang_ID FROM OPENITEM o, MASTERBARANG m WHERE o.MasterBarang_ID = m.MasterBarang_ID AND m.Nama = '" & Tag & " Kopi Open'"))
-            Assert.Equal(1, CInt(Value("SELECT StatusOpenItem FROM MASTERBARANG WHERE Nama = '" & Tag & " Kopi Open'")))
+            Assert.Equal(id, Value("SELECT IndukBarang_ID FROM OPENITEM o, MASTERBARANG m WHERE o.MasterBarang_ID = m.MasterBarang_ID AND m.Nama = @p1", Tag & " Kopi Open"))
+            Assert.Equal(1, CInt(Value("SELECT StatusOpenItem FROM MASTERBARANG WHERE Nama = @p1", Tag & " Kopi Open")))
 
             ' the list, by name and then only open items
             f.TextNama.Text = Tag
@@ -351,8 +349,8 @@ Public Class MasterDataTests
             Assert.Equal("50000", f.tCust.Rows(0)("Harga").ToString().Replace(",", "").Replace(".00", ""))
             f.TextPrice.Text = "17000"
             Assert.Equal({"Data is updated"}, Said(Sub() Ui.Click(f, "ButtonSet")))
-            Assert.Equal(17000.0, CDbl(Value("SELECT HargaJual FROM MASTERBARANG WHERE MasterBarang_ID = '" & id & "'")))
-            Assert.Equal("JUG", Value("SELECT Unit1 FROM CONVERSIBARANG WHERE MasterBarang_ID = '" & id & "'"))
+            Assert.Equal(17000.0, CDbl(Value("SELECT HargaJual FROM MASTERBARANG WHERE MasterBarang_ID = @p1", id)))
+            Assert.Equal("JUG", Value("SELECT Unit1 FROM CONVERSIBARANG WHERE MasterBarang_ID = @p1", id))
 
             ' the point of sale: the group among its categories, the item (not the open one) in it, and the jug
             Dim pos = PointOfSale()
@@ -365,10 +363,10 @@ Public Class MasterDataTests
             Assert.Contains(Tag & " Kopi *JUG", menu)
             Assert.DoesNotContain(Tag & " Kopi Open", menu)
         Finally
-            conn.Execute("DELETE FROM CONVERSIBARANG WHERE MasterBarang_ID IN (SELECT MasterBarang_ID FROM MASTERBARANG WHERE Grup = '" & Tag & "G')")
-            conn.Execute("DELETE FROM OPENITEM WHERE MasterBarang_ID IN (SELECT MasterBarang_ID FROM MASTERBARANG WHERE Grup = '" & Tag & "G')")
-            conn.Execute("DELETE FROM MASTERBARANG WHERE Grup = '" & Tag & "G'")
-            conn.Execute("DELETE FROM GRUP WHERE Grup = '" & Tag & "G'")
+            Pos.Exec("DELETE FROM CONVERSIBARANG WHERE MasterBarang_ID IN (SELECT MasterBarang_ID FROM MASTERBARANG WHERE Grup = @p1)", Tag & "G")
+            Pos.Exec("DELETE FROM OPENITEM WHERE MasterBarang_ID IN (SELECT MasterBarang_ID FROM MASTERBARANG WHERE Grup = @p1)", Tag & "G")
+            Pos.Exec("DELETE FROM MASTERBARANG WHERE Grup = @p1", Tag & "G")
+            Pos.Exec("DELETE FROM GRUP WHERE Grup = @p1", Tag & "G")
             f.Close()
         End Try
     End Sub
@@ -400,10 +398,10 @@ Public Class MasterDataTests
             f.TextCariNama.Text = Tag & "BC"
             Assert.Equal({Tag & " Gula=5"}, list())
         Finally
-            conn.Execute("DELETE FROM SALDOBARANG WHERE Barang_ID IN (SELECT Barang_ID FROM BARANG b, MASTERBARANG m WHERE b.MasterBarang_ID = m.MasterBarang_ID AND m.Grup = '" & Tag & "G')")
-            conn.Execute("DELETE FROM BARANG WHERE MasterBarang_ID IN (SELECT MasterBarang_ID FROM MASTERBARANG WHERE Grup = '" & Tag & "G')")
-            conn.Execute("DELETE FROM MASTERBARANG WHERE Grup = '" & Tag & "G'")
-            conn.Execute("DELETE FROM GRUP WHERE Grup = '" & Tag & "G'")
+            Pos.Exec("DELETE FROM SALDOBARANG WHERE Barang_ID IN (SELECT Barang_ID FROM BARANG b, MASTERBARANG m WHERE b.MasterBarang_ID = m.MasterBarang_ID AND m.Grup = @p1)", Tag & "G")
+            Pos.Exec("DELETE FROM BARANG WHERE MasterBarang_ID IN (SELECT MasterBarang_ID FROM MASTERBARANG WHERE Grup = @p1)", Tag & "G")
+            Pos.Exec("DELETE FROM MASTERBARANG WHERE Grup = @p1", Tag & "G")
+            Pos.Exec("DELETE FROM GRUP WHERE Grup = @p1", Tag & "G")
             m.Close()
             If f IsNot Nothing Then f.Close()
         End Try
@@ -453,12 +451,11 @@ Public Class MasterDataTests
             Assert.Equal(Tag & " Paket", p.ComboPaket.Text)
             p.tCust.Rows(1)("Jumlah") = "3"
             Assert.Equal({"Data successfully changed"}, Said(Sub() Ui.Click(p, "ButtonUbahProgram")))
-            Assert.Equal(3.0, CDbl(Value("SELECT d.Jumlah FROM PAKETDETAIL d, PAKET k, MASTERBARANG m, MASTERBARANG t WHERE d.Paket_ID = k.Paket_ID AND k.MasterBarang_ID = m.MasterBarang_ID AND d.MasterBarang_ID = t.MasterBarang_ID AND m.Nama = '" & Tag & " Paket' AND t.Nama = '" & Tag & " Teh'")))
+            Assert.Equal(3.0, CDbl(Value("SELECT d.Jumlah FROM PAKETDETAIL d, PAKET k, MASTERBARANG m, MASTERBARANG t WHERE d.Paket_ID = k.Paket_ID AND k.MasterBarang_ID = m.MasterBarang_ID AND d.MasterBarang_ID = t.MasterBarang_ID AND m.Nama = @p1 AND t.Nama = @p2", Tag & " Paket", Tag & " Teh")))
 
             ' edited as a delete and a new insert: the rice keeps its main flag and its change rule
-            Dim rice As ADODB.Recordset = Nothing
-            SQLCommand(conn, rice, "SELECT d.StatusMain, d.StatusVisible, d.StatusChange, d.Unit FROM PAKETDETAIL d, MASTERBARANG t WHERE d.MasterBarang_ID = t.MasterBarang_ID AND t.Nama = '" & Tag & " Nasi'")
-            Assert.Equal({"1", "1", "SAME GROUP", "PORSI"}, Enumerable.Range(0, 4).Select(Function(i) CStr(rice.Fields(i).Value)).ToArray())
+            Dim rice = Pos.Rows("SELECT d.StatusMain, d.StatusVisible, d.StatusChange, d.Unit FROM PAKETDETAIL d, MASTERBARANG t WHERE d.MasterBarang_ID = t.MasterBarang_ID AND t.Nama = @p1", Tag & " Nasi").Rows(0)
+            Assert.Equal({"1", "1", "SAME GROUP", "PORSI"}, Enumerable.Range(0, 4).Select(Function(i) CStr(rice(i))).ToArray())
 
             ' a recipe: the mixed rice uses 0.2 KG of rice; its first row opens the item search, answered with Enter
             r = New NorroRel.FormResep(main)
@@ -486,21 +483,21 @@ Public Class MasterDataTests
             Assert.Equal(Tag & " Campur", r.ComboResep.Text)
             r.tCust.Rows(0)("Jumlah") = "0.25"
             Assert.Equal({"Recipe successfully updated"}, Said(Sub() Ui.Click(r, "ButtonUbahProgram")))
-            Assert.Equal(1, CInt(Value("SELECT COUNT(*) FROM RESEP k, MASTERBARANG m WHERE k.MasterBarang_ID = m.MasterBarang_ID AND m.Nama = '" & Tag & " Campur'")))
+            Assert.Equal(1, CInt(Value("SELECT COUNT(*) FROM RESEP k, MASTERBARANG m WHERE k.MasterBarang_ID = m.MasterBarang_ID AND m.Nama = @p1", Tag & " Campur")))
 
             ' the point of sale's own stock routine: selling 2 mixed rice takes 0.5 KG of rice
             Dim campur As New VelteVan.Barang(Tag & " Campur", conn, False)
             campur.AddPenjualan(2, Date.Today)
-            Assert.Equal(-0.5, CDbl(Value("SELECT SUM(b.Jumlah) FROM BARANG b, MASTERBARANG m WHERE b.MasterBarang_ID = m.MasterBarang_ID AND m.Nama = '" & Tag & " Beras'")))
+            Assert.Equal(-0.5, CDbl(Value("SELECT SUM(b.Jumlah) FROM BARANG b, MASTERBARANG m WHERE b.MasterBarang_ID = m.MasterBarang_ID AND m.Nama = @p1", Tag & " Beras")))
         Finally
-            conn.Execute("DELETE FROM PAKETDETAIL WHERE Paket_ID IN (SELECT Paket_ID FROM PAKET k, MASTERBARANG m WHERE k.MasterBarang_ID = m.MasterBarang_ID AND m.Grup = '" & Tag & "G')")
-            conn.Execute("DELETE FROM PAKET WHERE MasterBarang_ID IN (SELECT MasterBarang_ID FROM MASTERBARANG WHERE Grup = '" & Tag & "G')")
-            conn.Execute("DELETE FROM RESEPDETAIL WHERE Resep_ID IN (SELECT Resep_ID FROM RESEP k, MASTERBARANG m WHERE k.MasterBarang_ID = m.MasterBarang_ID AND m.Grup = '" & Tag & "G')")
-            conn.Execute("DELETE FROM RESEP WHERE MasterBarang_ID IN (SELECT MasterBarang_ID FROM MASTERBARANG WHERE Grup = '" & Tag & "G')")
-            conn.Execute("DELETE FROM SALDOBARANG WHERE Barang_ID IN (SELECT Barang_ID FROM BARANG b, MASTERBARANG m WHERE b.MasterBarang_ID = m.MasterBarang_ID AND m.Grup = '" & Tag & "G')")
-            conn.Execute("DELETE FROM BARANG WHERE MasterBarang_ID IN (SELECT MasterBarang_ID FROM MASTERBARANG WHERE Grup = '" & Tag & "G')")
-            conn.Execute("DELETE FROM MASTERBARANG WHERE Grup = '" & Tag & "G'")
-            conn.Execute("DELETE FROM GRUP WHERE Grup = '" & Tag & "G'")
+            Pos.Exec("DELETE FROM PAKETDETAIL WHERE Paket_ID IN (SELECT Paket_ID FROM PAKET k, MASTERBARANG m WHERE k.MasterBarang_ID = m.MasterBarang_ID AND m.Grup = @p1)", Tag & "G")
+            Pos.Exec("DELETE FROM PAKET WHERE MasterBarang_ID IN (SELECT MasterBarang_ID FROM MASTERBARANG WHERE Grup = @p1)", Tag & "G")
+            Pos.Exec("DELETE FROM RESEPDETAIL WHERE Resep_ID IN (SELECT Resep_ID FROM RESEP k, MASTERBARANG m WHERE k.MasterBarang_ID = m.MasterBarang_ID AND m.Grup = @p1)", Tag & "G")
+            Pos.Exec("DELETE FROM RESEP WHERE MasterBarang_ID IN (SELECT MasterBarang_ID FROM MASTERBARANG WHERE Grup = @p1)", Tag & "G")
+            Pos.Exec("DELETE FROM SALDOBARANG WHERE Barang_ID IN (SELECT Barang_ID FROM BARANG b, MASTERBARANG m WHERE b.MasterBarang_ID = m.MasterBarang_ID AND m.Grup = @p1)", Tag & "G")
+            Pos.Exec("DELETE FROM BARANG WHERE MasterBarang_ID IN (SELECT MasterBarang_ID FROM MASTERBARANG WHERE Grup = @p1)", Tag & "G")
+            Pos.Exec("DELETE FROM MASTERBARANG WHERE Grup = @p1", Tag & "G")
+            Pos.Exec("DELETE FROM GRUP WHERE Grup = @p1", Tag & "G")
             m.Close()
             If p IsNot Nothing Then p.Close()
             If r IsNot Nothing Then r.Close()

@@ -34,24 +34,23 @@ Public Class PurchaseTests
 
     ' A supplier and an inventory item made the way FormMasterBarang makes one (Barang's own constructor).
     Private Function Item() As String
-        ExecuteQuery(conn, "INSERT INTO Supplier (Supplier_ID, Nama, Alamat1, TOC, StatusAktif) VALUES ('" & Tag & "', 'SUP " & Tag & "', 'JL " & Tag & "', 2, 1)")
+        Pos.Exec("INSERT INTO Supplier (Supplier_ID, Nama, Alamat1, TOC, StatusAktif) VALUES (@p1, @p2, @p3, 2, 1)", Tag, "SUP " & Tag, "JL " & Tag)
         Dim b As New NorroRel.Barang(conn, "ITEM " & Tag, "", "GRP " & Tag, "", "BC" & Tag, "PCS", 0, 0, 0, 0, 2000, "", 0, 1, 1, 0, 0, 1, 0, 0)
         Return b.MasterBarang_ID
     End Function
 
-    Private Function Value(sql As String) As Object
-        Dim rs As ADODB.Recordset = Nothing
-        SQLCommand(conn, rs, sql)
-        If rs.EOF Then Return Nothing
-        Return rs.Fields(0).Value
+    Private Function Value(sql As String, ParamArray values As Object()) As Object
+        Dim t = Pos.Rows(sql, values)
+        If t.Rows.Count = 0 Then Return Nothing
+        Return t.Rows(0)(0)
     End Function
 
     Private Function Stock(master As String) As Double
-        Return IA(Value("SELECT SUM(Jumlah) FROM Barang WHERE MasterBarang_ID = '" & master & "'"))
+        Return IA(Value("SELECT SUM(Jumlah) FROM Barang WHERE MasterBarang_ID = @p1", master))
     End Function
 
     Private Function Saldo(master As String, column As String) As Double
-        Return IA(Value("SELECT SUM(S." & column & ") FROM SaldoBarang S, Barang B WHERE S.Barang_ID = B.Barang_ID AND B.MasterBarang_ID = '" & master & "'"))
+        Return IA(Value("SELECT SUM(S." & column & ") FROM SaldoBarang S, Barang B WHERE S.Barang_ID = B.Barang_ID AND B.MasterBarang_ID = @p1", master))
     End Function
 
     Private Shared Function Grid(g As DataGrid) As DataTable
@@ -93,7 +92,7 @@ Public Class PurchaseTests
         f.ComboDari.Text = "SUP " & Tag
         f.tCust.Rows.Add("", "ITEM " & Tag, "", "10", "PCS", "1500")
         Ui.Answering(Sub() Ui.Click(f, "ButtonMasuk"))
-        Return CStr(Value("SELECT PO_ID FROM PO WHERE Supplier_ID = '" & Tag & "'"))
+        Return CStr(Value("SELECT PO_ID FROM PO WHERE Supplier_ID = @p1", Tag))
     End Function
 
     <Fact>
@@ -103,7 +102,7 @@ Public Class PurchaseTests
         f.Show()
         Dim po = NewPo(f)
         Assert.NotNull(po)
-        Assert.Equal(1500.0, IA(Value("SELECT Harga FROM PODetail WHERE PO_ID = '" & po & "' AND BarangMaster_ID = '" & master & "'")))
+        Assert.Equal(1500.0, IA(Value("SELECT Harga FROM PODetail WHERE PO_ID = @p1 AND BarangMaster_ID = @p2", po, master)))
 
         ' view by date and supplier
         Ui.Click(f, "ButtonLihat")
@@ -121,8 +120,8 @@ Public Class PurchaseTests
         Assert.Equal(1, f.tCust.Rows.Count)
         f.tCust.Rows(0)("Jumlah") = "12"
         Ui.Answering(Sub() Ui.Click(f, "ButtonUbah"))
-        Assert.Equal(12.0, IA(Value("SELECT SUM(Jumlah) FROM PODetail WHERE PO_ID = '" & po & "'")))
-        Assert.Equal(1, CInt(Value("SELECT COUNT(*) FROM PODetail WHERE PO_ID = '" & po & "'")))
+        Assert.Equal(12.0, IA(Value("SELECT SUM(Jumlah) FROM PODetail WHERE PO_ID = @p1", po)))
+        Assert.Equal(1, CInt(Value("SELECT COUNT(*) FROM PODetail WHERE PO_ID = @p1", po)))
 
         ' print: the preview, then the print button writes the PO and counts it in PRINT
         f.TextPOID.Text = po
@@ -133,7 +132,7 @@ Public Class PurchaseTests
         Assert.Contains("ID = " & po, pages(0))
         Assert.Contains("Supplier = SUP " & Tag, pages(0))
         Assert.Contains("Term = 2 MINGGU", pages(0))
-        Assert.Equal(1, CInt(Value("SELECT Jumlah FROM [PRINT] WHERE ID = '" & po & "' AND Modul = 'PO'")))
+        Assert.Equal(1, CInt(Value("SELECT Jumlah FROM [PRINT] WHERE ID = @p1 AND Modul = 'PO'", po)))
         ' a second print is marked as a reprint
         Ui.Click(f, "ButtonCetak")
         Assert.Contains("TextPrint: *Pencetakan ulang ke-1*", Printed(Sub() Ui.Click(f, "ButtonP"))(0))
@@ -149,20 +148,20 @@ Public Class PurchaseTests
         f.Show()
         Dim po = NewPo(f)
         ' part of the PO has come in already
-        ExecuteQuery(conn, "UPDATE PODetail SET JumlahDatang = 4 WHERE PO_ID = '" & po & "'")
+        Pos.Exec("UPDATE PODetail SET JumlahDatang = 4 WHERE PO_ID = @p1", po)
         f.TextPOID.Text = po
         Ui.Click(f, "ButtonPOBatal")
         Dim start = Ui.Said.Count
         Ui.Answering(Sub() Ui.Click(f, "ButtonSimpanBatal"))
         Assert.Contains("Please fill the reason", Ui.Said.Skip(start))
-        Assert.Equal(0, CInt(Value("SELECT StatusBatal FROM PO WHERE PO_ID = '" & po & "'")))
+        Assert.Equal(0, CInt(Value("SELECT StatusBatal FROM PO WHERE PO_ID = @p1", po)))
 
         f.TextPOID.Text = po
         f.TextAlasanBatal.Text = "LATE " & Tag
         Ui.Answering(Sub() Ui.Click(f, "ButtonSimpanBatal"))
-        Assert.Equal(1, CInt(Value("SELECT StatusBatal FROM PO WHERE PO_ID = '" & po & "'")))
-        Assert.Equal("LATE " & Tag, Value("SELECT KeteranganBatal FROM PO WHERE PO_ID = '" & po & "'"))
-        Assert.Equal(6.0, IA(Value("SELECT JumlahBatal FROM PODetail WHERE PO_ID = '" & po & "'")))
+        Assert.Equal(1, CInt(Value("SELECT StatusBatal FROM PO WHERE PO_ID = @p1", po)))
+        Assert.Equal("LATE " & Tag, Value("SELECT KeteranganBatal FROM PO WHERE PO_ID = @p1", po))
+        Assert.Equal(6.0, IA(Value("SELECT JumlahBatal FROM PODetail WHERE PO_ID = @p1", po)))
 
         ' a cancelled PO is listed under the cancelled box only, with its reason, and cannot be edited
         f.DateTimePicker1.Value = Date.Today
@@ -210,12 +209,12 @@ Public Class PurchaseTests
         Assert.Equal(15400.0, IA(f.TextTotal.Text))
 
         Ui.Answering(Sub() Ui.Click(f, "ButtonMasuk"))
-        Dim receipt = CStr(Value("SELECT P.Penerimaan_ID FROM Penerimaan P WHERE P.PO_ID = '" & po & " '"))
+        Dim receipt = CStr(Value("SELECT P.Penerimaan_ID FROM Penerimaan P WHERE P.PO_ID = @p1", po & " "))
         Assert.NotNull(receipt)
         Assert.Equal(10.0, Stock(master))
         Assert.Equal(10.0, Saldo(master, "Pembelian"))
-        Assert.Equal(10.0, IA(Value("SELECT JumlahDatang FROM PODetail WHERE PO_ID = '" & po & "'")))
-        Assert.Equal(1500.0, IA(Value("SELECT HargaBeliTerakhir FROM MasterBarang WHERE MasterBarang_ID = '" & master & "'")))
+        Assert.Equal(10.0, IA(Value("SELECT JumlahDatang FROM PODetail WHERE PO_ID = @p1", po)))
+        Assert.Equal(1500.0, IA(Value("SELECT HargaBeliTerakhir FROM MasterBarang WHERE MasterBarang_ID = @p1", master)))
 
         ' a PO with goods received can no longer be edited
         Dim fpo2 As New NorroRel.FormPO(main)
@@ -240,8 +239,8 @@ Public Class PurchaseTests
         Ui.Answering(Sub() Ui.Click(f, "ButtonUbah"))
         Assert.Equal(8.0, Stock(master))
         Assert.Equal(8.0, Saldo(master, "Pembelian"))
-        Assert.Equal(8.0, IA(Value("SELECT JumlahDatang FROM PODetail WHERE PO_ID = '" & po & "'")))
-        Assert.Equal(8.0, IA(Value("SELECT SUM(Jumlah) FROM PenerimaanDetail WHERE Penerimaan_ID = '" & receipt & "'")))
+        Assert.Equal(8.0, IA(Value("SELECT JumlahDatang FROM PODetail WHERE PO_ID = @p1", po)))
+        Assert.Equal(8.0, IA(Value("SELECT SUM(Jumlah) FROM PenerimaanDetail WHERE Penerimaan_ID = @p1", receipt)))
 
         f.TextNP.Text = receipt
         Ui.Click(f, "ButtonPrint")
@@ -249,7 +248,7 @@ Public Class PurchaseTests
         Assert.Single(pages)
         Assert.Contains("ReportPembelianAkt", pages(0))
         Assert.Contains("ID = " & receipt, pages(0))
-        Assert.Equal(1, CInt(Value("SELECT Jumlah FROM [PRINT] WHERE ID = '" & receipt & "' AND Modul = 'Penerimaan'")))
+        Assert.Equal(1, CInt(Value("SELECT Jumlah FROM [PRINT] WHERE ID = @p1 AND Modul = 'Penerimaan'", receipt)))
         Assert.Equal({"Editing Purchasing/PURCHASE TESTER", "Creating Purchasing/PURCHASE TESTER"}, LogOf(f, "ButtonLog").ToArray())
         f.Close()
     End Sub
@@ -274,7 +273,7 @@ Public Class PurchaseTests
         f.TextKeterangan.Text = "NOTE " & Tag
         Grid(f.DataGridPO).Rows.Add("", "ITEM " & Tag, "GRP " & Tag, "3", "PCS", "")
         Ui.Answering(Sub() Ui.Click(f, "ButtonMasuk"))
-        Dim transfer = CStr(Value("SELECT Pengeluaran_ID FROM Pengeluaran WHERE Gudang_ID = 'KITCHEN " & Tag & "'"))
+        Dim transfer = CStr(Value("SELECT Pengeluaran_ID FROM Pengeluaran WHERE Gudang_ID = @p1", "KITCHEN " & Tag))
         Assert.NotNull(transfer)
         Assert.Equal(7.0, Stock(master))
         Assert.Equal(3.0, Saldo(master, "Penjualan"))
@@ -291,7 +290,7 @@ Public Class PurchaseTests
         Ui.Answering(Sub() Ui.Click(f, "ButtonUbah"))
         Assert.Equal(8.0, Stock(master))
         Assert.Equal(2.0, Saldo(master, "Penjualan"))
-        Assert.Equal(2.0, IA(Value("SELECT SUM(Jumlah) FROM PengeluaranDetail WHERE Pengeluaran_ID = '" & transfer & "'")))
+        Assert.Equal(2.0, IA(Value("SELECT SUM(Jumlah) FROM PengeluaranDetail WHERE Pengeluaran_ID = @p1", transfer)))
 
         f.TextNP.Text = transfer
         Ui.Click(f, "ButtonPrint")
@@ -320,7 +319,7 @@ Public Class PurchaseTests
         Assert.Equal(10.0, Stock(master))
         lines.Rows.RemoveAt(1)
         Ui.Answering(Sub() Ui.Click(f, "ButtonMasuk"))
-        Dim note = CStr(Value("SELECT StokRusak_ID FROM StokRusak WHERE Keterangan = 'BROKEN " & Tag & "'"))
+        Dim note = CStr(Value("SELECT StokRusak_ID FROM StokRusak WHERE Keterangan = @p1", "BROKEN " & Tag))
         Assert.NotNull(note)
         Assert.Equal(6.0, Stock(master))
         Assert.Equal(4.0, Saldo(master, "Penjualan"))

@@ -35,26 +35,25 @@ Public Class StokOpnameTests
         Dim menuOnly As New NorroRel.Barang(conn, "MENU " & Tag, "", "GRP " & Tag, "", "", "PCS", 0, 0, 0, 0, 2000, "", 0, 1, 0, 0, 0, 1, 0, 0)
         Dim m As New NorroRel.Barang(conn, "ITEM " & Tag, "", "GRP " & Tag, "", "BC" & Tag, "PCS", 0, 0, 0, 0, 2000, "", 0, 1, 1, 0, 0, 1, 0, 0)
         Dim b As New NorroRel.Barang(conn, "ITEM " & Tag, "GRP " & Tag, "PCS", 0)
-        Dim id = CStr(Value("SELECT Barang_ID FROM Barang WHERE MasterBarang_ID = '" & b.MasterBarang_ID & "'"))
-        conn.Execute("UPDATE Barang SET Jumlah = 10, Kode = 'BC" & Tag & "', Barang = 'ITEM " & Tag & "', Lokasi_ID = 'B', Grup_ID = 'G" & Tag & "', Modal = 1500 WHERE Barang_ID = '" & id & "'")
-        conn.Execute("INSERT INTO Penerimaan (Penerimaan_ID, Tanggal) VALUES ('R" & Tag & "', '" & Date.Today.AddDays(-1).ToString("yyyy-MM-dd") & " 00:00:01')")
-        conn.Execute("INSERT INTO PenerimaanDetail VALUES (" & Generate_DetailID(conn, "PenerimaanDetail") & ", '" & id & "', 10, 'PCS', 0, 'R" & Tag & "')")
+        Dim id = CStr(Value("SELECT Barang_ID FROM Barang WHERE MasterBarang_ID = @p1", b.MasterBarang_ID))
+        Pos.Exec("UPDATE Barang SET Jumlah = 10, Kode = @p1, Barang = @p2, Lokasi_ID = 'B', Grup_ID = @p3, Modal = 1500 WHERE Barang_ID = @p4", "BC" & Tag, "ITEM " & Tag, "G" & Tag, id)
+        Pos.Exec("INSERT INTO Penerimaan (Penerimaan_ID, Tanggal) VALUES (@p1, @p2)", "R" & Tag, Date.Today.AddDays(-1).ToString("yyyy-MM-dd") & " 00:00:01")
+        Pos.Exec("INSERT INTO PenerimaanDetail VALUES (@p1, @p2, 10, 'PCS', 0, @p3)", Generate_DetailID(conn, "PenerimaanDetail"), id, "R" & Tag)
         Return id
     End Function
 
-    Private Function Value(sql As String) As Object
-        Dim rs As ADODB.Recordset = Nothing
-        SQLCommand(conn, rs, sql)
-        If rs.EOF Then Return Nothing
-        Return rs.Fields(0).Value
+    Private Function Value(sql As String, ParamArray values As Object()) As Object
+        Dim t = Pos.Rows(sql, values)
+        If t.Rows.Count = 0 Then Return Nothing
+        Return t.Rows(0)(0)
     End Function
 
     Private Function Stock(id As String) As Double
-        Return IA(Value("SELECT Jumlah FROM Barang WHERE Barang_ID = '" & id & "'"))
+        Return IA(Value("SELECT Jumlah FROM Barang WHERE Barang_ID = @p1", id))
     End Function
 
     Private Function Sold(id As String) As Double
-        Return IA(Value("SELECT SUM(Penjualan) FROM SaldoBarang WHERE Barang_ID = '" & id & "'"))
+        Return IA(Value("SELECT SUM(Penjualan) FROM SaldoBarang WHERE Barang_ID = @p1", id))
     End Function
 
     Private Function Open() As NorroRel.FormStokOpname
@@ -83,14 +82,14 @@ Public Class StokOpnameTests
     End Function
 
     Private Function Latest() As String
-        Return CStr(Value("SELECT TOP 1 StokOpname_ID FROM StokOpnameDetail D, Barang B WHERE D.Barang_ID = B.Barang_ID AND B.Kode = 'BC" & Tag & "' ORDER BY StokOpname_ID DESC"))
+        Return CStr(Value("SELECT TOP 1 StokOpname_ID FROM StokOpnameDetail D, Barang B WHERE D.Barang_ID = B.Barang_ID AND B.Kode = @p1 ORDER BY StokOpname_ID DESC", "BC" & Tag))
     End Function
 
     ' The finished count goes back to the temporary list; returns its temporary number.
     Private Function BackToTemp(f As NorroRel.FormStokOpname, count As String) As String
         f.TextPOID.Text = count
         Ui.Answering(Sub() Ui.Click(f, "ButtonBatal"))
-        Return Value("SELECT StokOpnameTemp_ID FROM StokOpnameTempDetail D, Barang B WHERE D.Barang_ID = B.Barang_ID AND B.Kode = 'BC" & Tag & "'").ToString()
+        Return Value("SELECT StokOpnameTemp_ID FROM StokOpnameTempDetail D, Barang B WHERE D.Barang_ID = B.Barang_ID AND B.Kode = @p1", "BC" & Tag).ToString()
     End Function
 
     Private Shared Function Printed(action As Action) As List(Of String)
@@ -106,9 +105,9 @@ Public Class StokOpnameTests
         Dim id = Item()
         Using f = Open()
             Dim so = Count(f, 8)
-            Assert.Equal("B", Value("SELECT Gudang_ID FROM StokOpname WHERE StokOpname_ID = '" & so & "'"))
-            Assert.Equal(8.0, IA(Value("SELECT Jumlah FROM StokOpnameDetail WHERE StokOpname_ID = '" & so & "'")))
-            Assert.Equal(-2.0, IA(Value("SELECT Beda FROM StokOpnameDetail WHERE StokOpname_ID = '" & so & "'")))
+            Assert.Equal("B", Value("SELECT Gudang_ID FROM StokOpname WHERE StokOpname_ID = @p1", so))
+            Assert.Equal(8.0, IA(Value("SELECT Jumlah FROM StokOpnameDetail WHERE StokOpname_ID = @p1", so)))
+            Assert.Equal(-2.0, IA(Value("SELECT Beda FROM StokOpnameDetail WHERE StokOpname_ID = @p1", so)))
             Assert.Equal(8.0, Stock(id))
             Assert.Equal(2.0, Sold(id))
             Assert.Equal(0, f.tCust.Rows.Count)
@@ -141,9 +140,9 @@ Public Class StokOpnameTests
             Assert.Contains(seen, Function(s) s.Contains("Membuat Stok Opname"))
 
             Dim temp = BackToTemp(f, so)
-            Assert.Null(Value("SELECT StokOpname_ID FROM StokOpname WHERE StokOpname_ID = '" & so & "'"))
-            Assert.Equal("B", Value("SELECT Lokasi_ID FROM StokOpnameTemp WHERE StokOpnameTemp_ID = " & temp))
-            Assert.Equal(7.0, IA(Value("SELECT Jumlah FROM StokOpnameTempDetail WHERE StokOpnameTemp_ID = " & temp)))
+            Assert.Null(Value("SELECT StokOpname_ID FROM StokOpname WHERE StokOpname_ID = @p1", so))
+            Assert.Equal("B", Value("SELECT Lokasi_ID FROM StokOpnameTemp WHERE StokOpnameTemp_ID = @p1", temp))
+            Assert.Equal(7.0, IA(Value("SELECT Jumlah FROM StokOpnameTempDetail WHERE StokOpnameTemp_ID = @p1", temp)))
             Assert.Equal(10.0, Stock(id))
             Assert.Equal(0.0, Sold(id))
         End Using
@@ -164,18 +163,18 @@ Public Class StokOpnameTests
             Assert.Equal("8", CStr(f.tCust.Rows(0)("Jumlah")))
             f.tCust.Rows(0)("Jumlah") = "6"
             Ui.Answering(Sub() Ui.Click(f, "ButtonUpdate"))
-            Assert.Null(Value("SELECT StokOpnameTemp_ID FROM StokOpnameTemp WHERE StokOpnameTemp_ID = " & temp))
+            Assert.Null(Value("SELECT StokOpnameTemp_ID FROM StokOpnameTemp WHERE StokOpnameTemp_ID = @p1", temp))
             Assert.Equal(6.0, Stock(id))
             Assert.Equal(4.0, Sold(id))
 
-            Assert.Equal(-4.0, IA(Value("SELECT Beda FROM StokOpnameDetail WHERE StokOpname_ID = '" & Latest() & "'")))
+            Assert.Equal(-4.0, IA(Value("SELECT Beda FROM StokOpnameDetail WHERE StokOpname_ID = @p1", Latest())))
 
             Dim again = BackToTemp(f, Latest())
             Ui.Answering(Sub() Ui.Click(f, "ButtonTemp"))
             Pick(f, f.DataGridTempLihat, "DataGridTempLihat", again)
             Ui.Answering(Sub() Ui.Click(f, "ButtonHapusTemp"))
-            Assert.Null(Value("SELECT StokOpnameTemp_ID FROM StokOpnameTemp WHERE StokOpnameTemp_ID = " & again))
-            Assert.Null(Value("SELECT StokOpnameTemp_ID FROM StokOpnameTempDetail WHERE StokOpnameTemp_ID = " & again))
+            Assert.Null(Value("SELECT StokOpnameTemp_ID FROM StokOpnameTemp WHERE StokOpnameTemp_ID = @p1", again))
+            Assert.Null(Value("SELECT StokOpnameTemp_ID FROM StokOpnameTempDetail WHERE StokOpnameTemp_ID = @p1", again))
             Assert.DoesNotContain(Grid(f.DataGridTempLihat).Rows.Cast(Of DataRow), Function(r) r(0).ToString() = again)
         End Using
     End Sub
@@ -189,9 +188,9 @@ Public Class StokOpnameTests
             Pick(f, f.DataGridTempLihat, "DataGridTempLihat", temp)
             Ui.Answering(Sub() Ui.Click(f, "ButtonSave"))
             Dim so = Latest()
-            Assert.Equal("B", Value("SELECT Gudang_ID FROM StokOpname WHERE StokOpname_ID = '" & so & "'"))
-            Assert.Equal(-1.0, IA(Value("SELECT Beda FROM StokOpnameDetail WHERE StokOpname_ID = '" & so & "'")))
-            Assert.Null(Value("SELECT StokOpnameTemp_ID FROM StokOpnameTemp WHERE StokOpnameTemp_ID = " & temp))
+            Assert.Equal("B", Value("SELECT Gudang_ID FROM StokOpname WHERE StokOpname_ID = @p1", so))
+            Assert.Equal(-1.0, IA(Value("SELECT Beda FROM StokOpnameDetail WHERE StokOpname_ID = @p1", so)))
+            Assert.Null(Value("SELECT StokOpnameTemp_ID FROM StokOpnameTemp WHERE StokOpnameTemp_ID = @p1", temp))
             Assert.Equal(9.0, Stock(id))
             Assert.Equal(1.0, Sold(id))
         End Using
@@ -239,19 +238,20 @@ Public Class StokOpnameTests
                                     Ui.Answering(Sub() Ui.Click(f, "ButtonMasukJadwal"))
                                     main.frmPrint.CrystalReportViewer.PrintReport()
                                 End Sub)
-            Dim plan = CStr(Value("SELECT JadwalStokOpname_ID FROM JadwalStokOpnameDetail WHERE Barang_ID = '" & id & "'"))
-            Assert.Equal("B", Value("SELECT Lokasi_ID FROM JadwalStokOpname WHERE JadwalStokOpname_ID = '" & plan & "'"))
+            Dim plan = CStr(Value("SELECT JadwalStokOpname_ID FROM JadwalStokOpnameDetail WHERE Barang_ID = @p1", id))
+            Assert.Equal("B", Value("SELECT Lokasi_ID FROM JadwalStokOpname WHERE JadwalStokOpname_ID = @p1", plan))
             Assert.Contains("ReportJadwalStokOpname", pages(0))
             Assert.Contains("Lokasi = OUTLET", pages(0))
-            Dim report As ADODB.Recordset = Nothing
-            SQLCommand(main.conn_temp, report, "SELECT Field04 FROM Print WHERE Field01 = 'ITEM " & Tag & "'")
+            Dim query As New ADODB.Command With {.ActiveConnection = main.conn_temp, .CommandText = "SELECT Field04 FROM Print WHERE Field01 = ?"}
+            query.Parameters.Append(query.CreateParameter(Value:="ITEM " & Tag))
+            Dim report = query.Execute()
             Assert.Equal(plan, CStr(report.Fields(0).Value))
 
             f.DateTimeJadwal.Value = Date.Today
             f.TextIDJadwal.Text = plan
             Ui.Answering(Sub() Ui.Click(f, "ButtonDelete"))
-            Assert.Null(Value("SELECT JadwalStokOpname_ID FROM JadwalStokOpname WHERE JadwalStokOpname_ID = '" & plan & "'"))
-            Assert.Null(Value("SELECT Barang_ID FROM JadwalStokOpnameDetail WHERE JadwalStokOpname_ID = '" & plan & "'"))
+            Assert.Null(Value("SELECT JadwalStokOpname_ID FROM JadwalStokOpname WHERE JadwalStokOpname_ID = @p1", plan))
+            Assert.Null(Value("SELECT Barang_ID FROM JadwalStokOpnameDetail WHERE JadwalStokOpname_ID = @p1", plan))
         End Using
     End Sub
 End Class
