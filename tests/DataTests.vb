@@ -170,7 +170,7 @@ Public Class DataTests
         End Try
     End Sub
 
-    ' Insert_Log's row (unpadded date, time-only Jam) read by FormLog's SqlClient.SqlDataAdapter fill and by SQLCommand2,
+    ' Insert_Log's row (unpadded date, time-only Jam) read by FormLog's SqlDataAdapter fill and by SQLCommand2,
     ' whose second call closes the first reader and with it the connection, then opens it again.
     <Fact>
     Public Sub LogRowsAreFilledAsFormLogAsksAndReadBySqlCommand2()
