@@ -68,7 +68,7 @@ Public Class DataGridComboBoxColumn : Inherits DataGridTextBoxColumn
 
         ' Writes only after an edit started. True is always returned, so the grid always accepts
         ' the commit.
-        If _isEditing Then
+        If _isEditing AndAlso rowNum < dataSource.Count Then
             _isEditing = False
             SetColumnValueAtRow(dataSource, rowNum, ColumnComboBox.Text)
         End If

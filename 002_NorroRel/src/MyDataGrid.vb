@@ -31,13 +31,4 @@ Public Class MyDataGrid
         Return MyBase.ProcessCmdKey(msg, keyData)
     End Function
 
-    Protected Overrides Sub OnLeave(ByVal e As System.EventArgs)
-        ' Mono's grid writes its current cell back on leaving even when the rows under it were
-        ' removed (a form's Clear_Data); with no row left there is nothing to write.
-        Try
-            MyBase.OnLeave(e)
-        Catch ex As IndexOutOfRangeException When MyBase.ListManager IsNot Nothing AndAlso MyBase.CurrentRowIndex >= MyBase.ListManager.Count
-        End Try
-    End Sub
-
 End Class
