@@ -12,11 +12,24 @@ Public Class MyDataGrid
     Public Sub ScrollToRow(ByVal row As Integer)
         ' With no data source there are no rows to scroll.
         If Not (Me.DataSource Is Nothing) Then
+            MakeRows()
             '----- Scroll the datagrid to the specified row --------
             ' Windows stops at the last page; Mono scrolls past it and shows no rows, so the row is held there.
             If Not VertScrollBar.Visible Then row = 0 Else row = Math.Min(row, VertScrollBar.Maximum - VertScrollBar.LargeChange + 1)
             GridVScrolled(Me, New ScrollEventArgs(ScrollEventType.LargeIncrement, row))
         End If
+    End Sub
+
+    ' On Mono a first row added to an empty list moves the current cell before the grid has made a row for it;
+    ' that throws inside the grid and the rows are never made, so the row is not drawn. They are made here.
+    Private Sub MakeRows()
+        Dim made = TryCast(GetType(DataGrid).GetField("rows", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(Me), Array)
+        If made IsNot Nothing AndAlso ListManager IsNot Nothing AndAlso made.Length < ListManager.Count Then GetType(DataGrid).GetMethod("RecreateDataGridRows", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Me, New Object() {True})
+    End Sub
+
+    Protected Overrides Sub OnPaint(ByVal pe As System.Windows.Forms.PaintEventArgs)
+        MakeRows()
+        MyBase.OnPaint(pe)
     End Sub
 
     Protected Overrides Sub OnMouseMove( _
