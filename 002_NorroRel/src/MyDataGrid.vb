@@ -3,13 +3,37 @@ Imports System.Windows.Forms
 
 Public Class MyDataGrid
     Inherits DataGrid
+    ' Windows takes the data source the grid already shows as no change. Mono binds it again with an empty
+    ' DataMember, which empties the column styles of the table style in use, so the list shows no columns.
+    Public Shadows Property DataSource As Object
+        Get
+            Return MyBase.DataSource
+        End Get
+        Set(ByVal value As Object)
+            If value IsNot MyBase.DataSource Then MyBase.DataSource = value
+        End Set
+    End Property
+
     Public Sub ScrollToRow(ByVal row As Integer)
         ' An empty grid gives row -1, which Mono's grid takes as its first visible row and fails on.
         If Not (MyBase.DataSource Is Nothing) AndAlso row >= 0 Then
             ' The grid's own scroll handler is called with the target row as the new value. This
             ' needs a data source.
+            MakeRows()
             Me.GridVScrolled(Me, New ScrollEventArgs(ScrollEventType.LargeIncrement, row))
         End If
+    End Sub
+
+    ' On Mono a list filled from empty moves the current cell before the grid has made rows for it; that
+    ' throws inside the grid and the rows are never made, so no row is drawn. They are made here.
+    Private Sub MakeRows()
+        Dim made = TryCast(GetType(DataGrid).GetField("rows", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(Me), Array)
+        If made IsNot Nothing AndAlso ListManager IsNot Nothing AndAlso made.Length < ListManager.Count Then GetType(DataGrid).GetMethod("RecreateDataGridRows", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Me, New Object() {True})
+    End Sub
+
+    Protected Overrides Sub OnPaint(ByVal pe As PaintEventArgs)
+        MakeRows()
+        MyBase.OnPaint(pe)
     End Sub
 
     Protected Overrides Sub OnMouseMove(ByVal e As System.Windows.Forms.MouseEventArgs)
@@ -30,5 +54,13 @@ Public Class MyDataGrid
         End If
         Return MyBase.ProcessCmdKey(msg, keyData)
     End Function
+
+    Protected Overrides Sub OnMouseDown(ByVal e As System.Windows.Forms.MouseEventArgs)
+        ' The throw that MakeRows mends also leaves the grid's CurrentCell setter marked busy for good, so no
+        ' click would move the current cell or the list's position. No setter runs while a click comes in.
+        Dim busy = GetType(DataGrid).GetField("setting_current_cell", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        If busy IsNot Nothing Then busy.SetValue(Me, False)
+        MyBase.OnMouseDown(e)
+    End Sub
 
 End Class
