@@ -32,7 +32,7 @@ Partial Class FormStokRusak
     Friend WithEvents ButtonEdit As System.Windows.Forms.Button
     Friend WithEvents ButtonPrint As System.Windows.Forms.Button
     Friend WithEvents ButtonFilter As System.Windows.Forms.Button
-    Friend WithEvents DataGridLihat As System.Windows.Forms.DataGrid
+    Friend WithEvents DataGridLihat As MyDataGrid
     Friend WithEvents ComboLokasi As System.Windows.Forms.ComboBox
     Friend WithEvents PanelLihat As System.Windows.Forms.Panel
     Friend WithEvents Label10 As System.Windows.Forms.Label
@@ -68,7 +68,7 @@ Partial Class FormStokRusak
         Me.ButtonEdit = New System.Windows.Forms.Button
         Me.ButtonPrint = New System.Windows.Forms.Button
         Me.ButtonFilter = New System.Windows.Forms.Button
-        Me.DataGridLihat = New System.Windows.Forms.DataGrid
+        Me.DataGridLihat = New MyDataGrid
         Me.ComboLokasi = New System.Windows.Forms.ComboBox
         Me.PanelLihat = New System.Windows.Forms.Panel
         Me.ComboKategoriLihat = New System.Windows.Forms.ComboBox
