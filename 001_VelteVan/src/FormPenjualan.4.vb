@@ -307,7 +307,7 @@ Partial Public Class FormPenjualan
 		Me.LabelDuration.ForeColor = System.Drawing.Color.White
 		Me.LabelDuration.Location = New System.Drawing.Point(368, 56)
 		Me.LabelDuration.Name = "LabelDuration"
-		Me.LabelDuration.Size = New System.Drawing.Size(57, 14)
+		Me.LabelDuration.Size = New System.Drawing.Size(57, 17)
 		Me.LabelDuration.TabIndex = 496
 		Me.LabelDuration.Text = "00:05:50"
 		Me.LabelDuration.TextAlign = System.Drawing.ContentAlignment.TopRight

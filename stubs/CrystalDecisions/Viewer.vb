@@ -1,5 +1,5 @@
 ' Stand-in for the Crystal Reports viewer control (CrystalDecisions.Windows.Forms): it shows the
-' report's plain text rendering and prints it to the printer stand-in's default printer.
+' report's plain text rendering, and its toolbar's Print button prints it to the printer stand-in's default printer.
 Imports System.Drawing
 Imports System.Windows.Forms
 Imports CrystalDecisions.CrystalReports.Engine
@@ -13,8 +13,12 @@ Namespace CrystalDecisions.Windows.Forms
             .Dock = DockStyle.Fill, .Font = New Font(FontFamily.GenericMonospace, 9)}
         Private source As Object
 
+        Private ReadOnly toolbar As New ToolStrip With {.Dock = DockStyle.Top}
+
         Public Sub New()
+            toolbar.Items.Add("Print", Nothing, Sub() PrintReport())
             Controls.Add(page)
+            Controls.Add(toolbar)
         End Sub
 
         Public Property ActiveViewIndex As Integer
