@@ -58,7 +58,7 @@ Public Class ReportTests
         Dim folder = Path.Combine(Db.RunFolder, "printers", "default")
         Ui.Answering(Sub() Ui.Click(f, button), yes)
         Dim before = If(Directory.Exists(folder), Directory.GetFiles(folder), {})
-        f.CRViewer1.PrintReport()
+        Ui.Print(f.CRViewer1)
         Dim lines = File.ReadAllLines(Directory.GetFiles(folder).Except(before).Single())
         Assert.Equal("Report_ZReport", lines(0))
         Dim result As New Dictionary(Of String, String)

@@ -11,6 +11,11 @@ Public Class Ui
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
     End Sub
 
+    ' Presses a report viewer's Print button.
+    Public Shared Sub Print(viewer As Control)
+        viewer.Controls.OfType(Of ToolStrip)().Single().Items(0).PerformClick()
+    End Sub
+
     ' A form's control by name; the designer declares them Friend, which late binding does not reach.
     Public Shared Function Part(form As Object, name As String) As Control
         Return CType(form.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(form), Control)

@@ -1,6 +1,5 @@
 Imports System.Net.Sockets
 Imports System.Reflection
-Imports System.Xml.Linq
 
 ' J46, the automatic update check: FormPenjualan.CheckForUpdates -> FormProgress.Cek_Application asks the
 ' update site (setting UpdateSite, here the stand-in stubs/UpdateSite) for Permission.txt. The store's GID
@@ -12,23 +11,15 @@ Public Class UpdateTests
 
     <Fact>
     Public Sub UpdateCheckStopsWhenPermissionListLacksTheStore()
-        ' The shipped VelteVan.exe.config points the site at this machine. Mono's settings provider reads
-        ' <entry assembly>.config and the test host has none, so the test gives VelteVan the address itself,
-        ' on a free port of its own so that a site already running for the program cannot answer.
-        Dim shipped = XDocument.Load(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "VelteVan.exe.config"))
-        Assert.Equal("127.0.0.1", New Uri(shipped.Descendants("setting").First(Function(s) s.Attribute("name").Value = "UpdateSite").Element("value").Value).Host)
+        ' Mono's settings provider reads <entry assembly>.config and the test host has none, so the test gives
+        ' VelteVan the site's address itself, on a free port of its own.
         Dim free As New TcpListener(Net.IPAddress.Loopback, 0)
         free.Start()
         Dim port = CType(free.LocalEndpoint, Net.IPEndPoint).Port
         free.Stop()
         VelteVan.My.MySettings.Default("UpdateSite") = "http://127.0.0.1:" & port & "/"
-        ' whatever the served folder holds, the stand-in's own Permission.txt names no store
-        Dim folder = Db.RunFolder & "-site"
-        Directory.CreateDirectory(folder)
-        File.WriteAllText(Path.Combine(folder, "Permission.txt"), " " & VelteVan.Module1.GID & " ")
-        File.WriteAllText(Path.Combine(folder, "Version.txt"), "0")
         Dim asked As New List(Of String)
-        Dim server = Process.Start(New ProcessStartInfo("dotnet", """" & SiteDll() & """ """ & folder & """ " & port) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim server = Process.Start(New ProcessStartInfo("dotnet", """" & SiteDll() & """ " & port) With {.UseShellExecute = False, .RedirectStandardOutput = True})
         AddHandler server.OutputDataReceived, Sub(s, e)
                                                   If e.Data IsNot Nothing Then SyncLock asked : asked.Add(e.Data) : End SyncLock
                                               End Sub

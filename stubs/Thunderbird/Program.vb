@@ -1,8 +1,7 @@
 ' Stand-in for Thunderbird (the mail program), started by VelteVan's end-of-day mail and NorroRel's
 ' FormSynchron as "thunderbird.exe -compose "to=...,subject=...,body=...,attachment=..."". It sends
 ' nothing: it appends what it was asked to compose, as one line, to thunderbird.txt in the current
-' directory (or in the folder named by THUNDERBIRD_OUT): to, subject, body (line breaks as \n) and
-' attachments, separated by tabs.
+' directory: to, subject, body (line breaks as \n) and attachments, separated by tabs.
 Imports System.IO
 
 Module Program
@@ -18,9 +17,7 @@ Module Program
         Next
         Dim line = String.Join(vbTab, From k In {"to", "subject", "body", "attachment"}
                                       Select k & "=" & If(fields.ContainsKey(k), fields(k), "").Replace(vbCr, "").Replace(vbLf, "\n").Replace(vbTab, " "))
-        Dim folder = Environment.GetEnvironmentVariable("THUNDERBIRD_OUT")
-        If String.IsNullOrEmpty(folder) Then folder = Directory.GetCurrentDirectory()
-        File.AppendAllText(Path.Combine(folder, "thunderbird.txt"), line & vbLf)
+        File.AppendAllText("thunderbird.txt", line & vbLf)
     End Sub
 
     ' Splits "a='x,y',b=z" at the commas outside single quotes, as Thunderbird reads -compose.

@@ -1,33 +1,24 @@
-' Stands in for the update web site (https://updates.example/) that VelteVan's FormProgress asks for
-' Permission.txt, Version.txt, settleUP.rar, Build.txt and SU.osn: serves the files of one folder on
-' http://127.0.0.1:<port>/ and writes each request's path to stdout. Permission.txt, the maker's list of
-' the stores allowed to receive updates, is answered by the stand-in itself with a list naming no store,
-' whatever the folder holds.
-' Usage: UpdateSite [<folder>] [<port>]   (defaults: the current folder, 18080)
-Imports System.IO
+' Stands in for the update web site (https://updates.example/) that VelteVan's FormProgress asks first for
+' Permission.txt, the maker's list of the stores allowed to receive updates: on http://127.0.0.1:<port>/ it
+' answers that list naming no store, so no other file is ever asked for (any other path is 404), and writes
+' each request's path to stdout.
+' Usage: UpdateSite [<port>]   (default 18080)
 Imports System.Net
 
 Module Program
     Sub Main(args As String())
-        Dim folder = Path.GetFullPath(If(args.Length > 0, args(0), "."))
-        Dim port = If(args.Length > 1, Integer.Parse(args(1)), 18080)
+        Dim port = If(args.Length > 0, Integer.Parse(args(0)), 18080)
         Dim listener As New HttpListener()
         listener.Prefixes.Add($"http://127.0.0.1:{port}/")
         listener.Start()
-        Console.WriteLine($"update site http://127.0.0.1:{port}/ serving {folder}")
+        Console.WriteLine($"update site http://127.0.0.1:{port}/")
         While True
             Dim ctx = listener.GetContext()
             Dim name = Uri.UnescapeDataString(ctx.Request.Url.AbsolutePath).TrimStart("/"c)
-            Dim file = Path.GetFullPath(Path.Combine(folder, name))
             Dim body As Byte() = {}
             Dim status = 200
-            If name.Equals("Permission.txt", StringComparison.OrdinalIgnoreCase) Then
-                ' the list of stores allowed to update: empty
-            ElseIf file.StartsWith(folder & Path.DirectorySeparatorChar) AndAlso IO.File.Exists(file) Then
-                body = IO.File.ReadAllBytes(file)
-            Else
-                status = 404
-            End If
+            ' Permission.txt, the list of stores allowed to update, is empty
+            If Not name.Equals("Permission.txt", StringComparison.OrdinalIgnoreCase) Then status = 404
             Console.WriteLine($"{ctx.Request.HttpMethod} {ctx.Request.Url.AbsolutePath} {status} {body.Length}")
             Try
                 ctx.Response.StatusCode = status
