@@ -57,12 +57,18 @@ Public Class PurchaseTests
         Return CType(g.DataSource, DataSet).Tables(g.DataMember)
     End Function
 
-    ' Picks the row whose first column is id and clicks it, as a person clicks a line of a list.
-    Private Shared Sub Pick(form As Object, g As DataGrid, name As String, id As String)
+    ' Clicks the row whose first column is id, as a person clicks a line of the list on screen: the grid takes the
+    ' focus and the mouse goes down and up on the row's first cell.
+    Private Shared Sub Pick(g As DataGrid, id As String)
         Dim rows = Grid(g).DefaultView
         Dim i = Enumerable.Range(0, rows.Count).First(Function(r) rows(r)(0).ToString() = id)
-        CType(form, Form).BindingContext(g.DataSource, g.DataMember).Position = i
-        Ui.Click(form, name)
+        g.Refresh()
+        Dim cell = g.GetCellBounds(i, 0)
+        g.Focus()
+        Dim e As New MouseEventArgs(MouseButtons.Left, 1, cell.X + 2, cell.Y + 2, 0)
+        For Each m In {"OnMouseDown", "OnClick", "OnMouseUp"}
+            GetType(Control).GetMethod(m, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(g, {If(m = "OnClick", EventArgs.Empty, e)})
+        Next
     End Sub
 
     Private Shared Function Printed(action As Action) As List(Of String)
@@ -111,7 +117,7 @@ Public Class PurchaseTests
         f.ComboDariLihat.Text = "SUP " & Tag
         Ui.Click(f, "ButtonCariPO")
         Assert.Equal({po}, Grid(f.DataGridPOLihat).Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString()).ToArray())
-        Pick(f, f.DataGridPOLihat, "DataGridPOLihat", po)
+        Pick(f.DataGridPOLihat, po)
         Assert.Equal(po, f.TextPOID.Text)
         Assert.Equal("ITEM " & Tag, Grid(f.DataGridPODetail).Rows(0)("Item_Name"))
 
@@ -230,7 +236,7 @@ Public Class PurchaseTests
         f.ComboBulan.Text = ""
         f.ComboTahun.Text = CStr(Date.Today.Year)
         Ui.Click(f, "ButtonCariPO")
-        Pick(f, f.DataGridPOLihat, "DataGridPOLihat", receipt)
+        Pick(f.DataGridPOLihat, receipt)
         Assert.Equal(receipt, f.TextNP.Text)
         Assert.Equal("ITEM " & Tag, Grid(f.DataGridPODetail).Rows(0)("Item_Name"))
         Ui.Answering(Sub() Ui.Click(f, "ButtonEdit"))
@@ -282,7 +288,7 @@ Public Class PurchaseTests
         f.ComboBulan.Text = ""
         f.ComboTahun.Text = CStr(Date.Today.Year)
         Ui.Click(f, "ButtonCariPO")
-        Pick(f, f.DataGridPOLihat, "DataGridPOLihat", transfer)
+        Pick(f.DataGridPOLihat, transfer)
         Assert.Equal("KITCHEN " & Tag, Grid(f.DataGridPOLihat).Select("ID = '" & transfer & "'")(0)("Sent To"))
         Ui.Answering(Sub() Ui.Click(f, "ButtonEdit"))
         Assert.Equal("KITCHEN " & Tag, f.TextGudang.Text)
@@ -330,7 +336,7 @@ Public Class PurchaseTests
         f.DateSampai.Value = Date.Today
         f.ComboKategoriLihat.Text = "BROKEN " & Tag
         Ui.Click(f, "ButtonFilter")
-        Pick(f, f.DataGridLihat, "DataGridLihat", note)
+        Pick(f.DataGridLihat, note)
         Assert.Equal(note, f.TextStokRusakID.Text)
         Assert.Equal(4.0, IA(Grid(f.DataGridDetail).Rows(0)("Jumlah")))
         Ui.Answering(Sub() Ui.Click(f, "ButtonEdit"))

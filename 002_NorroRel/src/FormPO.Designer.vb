@@ -53,8 +53,8 @@ Partial Class FormPO
     Friend WithEvents ButtonLog As System.Windows.Forms.Button
     Friend WithEvents TextPOID As System.Windows.Forms.TextBox
     Friend WithEvents ButtonCariPO As System.Windows.Forms.Button
-    Friend WithEvents DataGridPODetail As System.Windows.Forms.DataGrid
-    Friend WithEvents DataGridPOLihat As System.Windows.Forms.DataGrid
+    Friend WithEvents DataGridPODetail As MyDataGrid
+    Friend WithEvents DataGridPOLihat As MyDataGrid
     Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents Label4 As System.Windows.Forms.Label
     Friend WithEvents ButtonEdit As System.Windows.Forms.Button
@@ -111,8 +111,8 @@ Partial Class FormPO
         Me.ButtonLog = New System.Windows.Forms.Button
         Me.TextPOID = New System.Windows.Forms.TextBox
         Me.ButtonCariPO = New System.Windows.Forms.Button
-        Me.DataGridPODetail = New System.Windows.Forms.DataGrid
-        Me.DataGridPOLihat = New System.Windows.Forms.DataGrid
+        Me.DataGridPODetail = New MyDataGrid
+        Me.DataGridPOLihat = New MyDataGrid
         Me.Label5 = New System.Windows.Forms.Label
         Me.Label4 = New System.Windows.Forms.Label
         Me.ButtonEdit = New System.Windows.Forms.Button

@@ -19,7 +19,7 @@ Partial Class FormPembelian
         Me.ButtonLog = New System.Windows.Forms.Button
         Me.ButtonCariPO = New System.Windows.Forms.Button
         Me.DataGridPODetail = New System.Windows.Forms.DataGrid
-        Me.DataGridPOLihat = New System.Windows.Forms.DataGrid
+        Me.DataGridPOLihat = New MyDataGrid
         Me.ComboTahun = New System.Windows.Forms.ComboBox
         Me.ComboBulan = New System.Windows.Forms.ComboBox
         Me.Label13 = New System.Windows.Forms.Label

@@ -46,7 +46,7 @@ Partial Public Class FormPembelian
     Friend WithEvents ButtonLog As System.Windows.Forms.Button
     Friend WithEvents ButtonCariPO As System.Windows.Forms.Button
     Friend WithEvents DataGridPODetail As System.Windows.Forms.DataGrid
-    Friend WithEvents DataGridPOLihat As System.Windows.Forms.DataGrid
+    Friend WithEvents DataGridPOLihat As MyDataGrid
     Friend WithEvents ComboTahun As System.Windows.Forms.ComboBox
     Friend WithEvents ComboBulan As System.Windows.Forms.ComboBox
     Friend WithEvents Label13 As System.Windows.Forms.Label

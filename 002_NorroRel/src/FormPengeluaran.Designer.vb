@@ -26,7 +26,7 @@ Partial Class FormPengeluaran
     Friend WithEvents ButtonLog As System.Windows.Forms.Button
     Friend WithEvents ButtonCariPO As System.Windows.Forms.Button
     Friend WithEvents DataGridPODetail As System.Windows.Forms.DataGrid
-    Friend WithEvents DataGridPOLihat As System.Windows.Forms.DataGrid
+    Friend WithEvents DataGridPOLihat As MyDataGrid
     Friend WithEvents ComboTahun As System.Windows.Forms.ComboBox
     Friend WithEvents ComboBulan As System.Windows.Forms.ComboBox
     Friend WithEvents Label13 As System.Windows.Forms.Label
@@ -97,7 +97,7 @@ Partial Class FormPengeluaran
         Me.ButtonLog = New System.Windows.Forms.Button
         Me.ButtonCariPO = New System.Windows.Forms.Button
         Me.DataGridPODetail = New System.Windows.Forms.DataGrid
-        Me.DataGridPOLihat = New System.Windows.Forms.DataGrid
+        Me.DataGridPOLihat = New MyDataGrid
         Me.ComboTahun = New System.Windows.Forms.ComboBox
         Me.ComboBulan = New System.Windows.Forms.ComboBox
         Me.Label13 = New System.Windows.Forms.Label

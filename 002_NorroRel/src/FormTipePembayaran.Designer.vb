@@ -40,7 +40,7 @@ Partial Class FormTipePembayaran
     Friend WithEvents ButtonUbahProgram As System.Windows.Forms.Button
     Friend WithEvents PanelLihat As System.Windows.Forms.Panel
     Friend WithEvents TextPOID As System.Windows.Forms.TextBox
-    Friend WithEvents DataGridTipePembayaranLihat As System.Windows.Forms.DataGrid
+    Friend WithEvents DataGridTipePembayaranLihat As MyDataGrid
     Friend WithEvents ButtonEdit As System.Windows.Forms.Button
     Friend WithEvents ButtonDeleteEstimasi As System.Windows.Forms.Button
     Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
@@ -99,7 +99,7 @@ Partial Class FormTipePembayaran
         Me.TextPOID = New System.Windows.Forms.TextBox()
         Me.ButtonRepeat = New System.Windows.Forms.Button()
         Me.ButtonDeleteEstimasi = New System.Windows.Forms.Button()
-        Me.DataGridTipePembayaranLihat = New System.Windows.Forms.DataGrid()
+        Me.DataGridTipePembayaranLihat = New MyDataGrid()
         Me.Label39 = New System.Windows.Forms.Label()
         Me.Label47 = New System.Windows.Forms.Label()
         Me.PanelBuat.SuspendLayout()

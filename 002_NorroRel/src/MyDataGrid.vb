@@ -36,6 +36,13 @@ Public Class MyDataGrid
         MyBase.OnPaint(pe)
     End Sub
 
+    ' Entering the grid starts editing the current cell, which needs its row; a list filled while hidden is
+    ' entered before it is painted.
+    Protected Overrides Sub OnEnter(ByVal e As EventArgs)
+        MakeRows()
+        MyBase.OnEnter(e)
+    End Sub
+
     Protected Overrides Sub OnMouseMove(ByVal e As System.Windows.Forms.MouseEventArgs)
         Dim hti As DataGrid.HitTestInfo = MyBase.HitTest(New Point(e.X, e.Y))
         Select Case hti.Type
@@ -61,6 +68,11 @@ Public Class MyDataGrid
         Dim busy = GetType(DataGrid).GetField("setting_current_cell", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         If busy IsNot Nothing Then busy.SetValue(Me, False)
         MyBase.OnMouseDown(e)
+        ' Windows makes the clicked row the list's current one before Click is raised. When an emptied list is
+        ' filled, Mono leaves the list's position at -1 while the grid shows row 0 as current, and a click on that
+        ' cell moves nothing. The clicked row is made current here.
+        Dim hit = HitTest(e.X, e.Y)
+        If (hit.Type = HitTestType.Cell OrElse hit.Type = HitTestType.RowHeader) AndAlso ListManager IsNot Nothing AndAlso hit.Row < ListManager.Count AndAlso ListManager.Position <> hit.Row Then ListManager.Position = hit.Row
     End Sub
 
 End Class
