@@ -278,9 +278,14 @@ Public Class PurchaseTests
         f.TextGudang.Text = "KITCHEN " & Tag
         f.TextKeterangan.Text = "NOTE " & Tag
         Grid(f.DataGridPO).Rows.Add("", "ITEM " & Tag, "GRP " & Tag, "3", "PCS", "")
+        ' the line ends on its unit column, where the entry grid leaves the cursor, and Save is clicked: the form's own
+        ' step on to the new row adds no line
+        f.DataGridPO.CurrentCell = New DataGridCell(0, 4)
+        f.ButtonMasuk.Select()
         Ui.Answering(Sub() Ui.Click(f, "ButtonMasuk"))
         Dim transfer = CStr(Value("SELECT Pengeluaran_ID FROM Pengeluaran WHERE Gudang_ID = @p1", "KITCHEN " & Tag))
         Assert.NotNull(transfer)
+        Assert.Equal(1, CInt(Value("SELECT COUNT(*) FROM PengeluaranDetail WHERE Pengeluaran_ID = @p1", transfer)))
         Assert.Equal(7.0, Stock(master))
         Assert.Equal(3.0, Saldo(master, "Penjualan"))
 

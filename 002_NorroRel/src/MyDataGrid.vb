@@ -14,6 +14,22 @@ Public Class MyDataGrid
         End Set
     End Property
 
+    ' Windows moves the current cell again when a CurrentCellChanged handler sets it, so an entry form's step to
+    ' the new row past a line's last column is taken while the grid is in use, and leaving the grid drops the
+    ' untouched new row. Mono ignores that move; the same step then comes later from the form's own call (Save,
+    ' Update) with the grid left, and the row Mono adds for it stays and is saved empty. A new row added by a
+    ' move made from outside the grid is dropped here, which is where Windows ends up.
+    Public Shadows Property CurrentCell As DataGridCell
+        Get
+            Return MyBase.CurrentCell
+        End Get
+        Set(ByVal value As DataGridCell)
+            Dim left = Not ContainsFocus
+            MyBase.CurrentCell = value
+            If left AndAlso ListManager IsNot Nothing AndAlso ListManager.Position >= 0 AndAlso TypeOf ListManager.Current Is DataRowView AndAlso CType(ListManager.Current, DataRowView).IsNew Then ListManager.CancelCurrentEdit()
+        End Set
+    End Property
+
     Public Sub ScrollToRow(ByVal row As Integer)
         ' An empty grid gives row -1, which Mono's grid takes as its first visible row and fails on.
         If Not (MyBase.DataSource Is Nothing) AndAlso row >= 0 Then
