@@ -297,6 +297,10 @@ Public Class PurchaseTests
         Assert.Equal("KITCHEN " & Tag, Grid(f.DataGridPOLihat).Select("ID = '" & transfer & "'")(0)("Sent To"))
         Ui.Answering(Sub() Ui.Click(f, "ButtonEdit"))
         Assert.Equal("KITCHEN " & Tag, f.TextGudang.Text)
+        ' an edit deletes no line: the Delete key on a selected line leaves it
+        f.DataGridPO.Select(0)
+        GetType(DataGrid).GetMethod("ProcessDialogKey", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.DataGridPO, {Keys.Delete})
+        Assert.Equal(1, Grid(f.DataGridPO).Rows.Count)
         Grid(f.DataGridPO).Rows(0)("Jumlah") = "2"
         Ui.Answering(Sub() Ui.Click(f, "ButtonUbah"))
         Assert.Equal(8.0, Stock(master))

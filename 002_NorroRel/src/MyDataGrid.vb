@@ -78,6 +78,20 @@ Public Class MyDataGrid
         Return MyBase.ProcessCmdKey(msg, keyData)
     End Function
 
+    ' Windows' grid deletes rows on the Delete key only where the list allows deleting; Mono deletes anyway,
+    ' and the list's refusal ends the program. There the key is not handed to the grid.
+    Private Function NoDelete(ByVal key As Keys) As Boolean
+        Return (key And Keys.KeyCode) = Keys.Delete AndAlso TypeOf ListManager?.List Is System.ComponentModel.IBindingList AndAlso Not CType(ListManager.List, System.ComponentModel.IBindingList).AllowRemove
+    End Function
+
+    Protected Overrides Function ProcessDialogKey(ByVal keyData As Keys) As Boolean
+        Return Not NoDelete(keyData) AndAlso MyBase.ProcessDialogKey(keyData)
+    End Function
+
+    Protected Overrides Function ProcessKeyPreview(ByRef m As Message) As Boolean
+        Return Not (m.Msg = &H100 AndAlso NoDelete(CType(m.WParam.ToInt32(), Keys))) AndAlso MyBase.ProcessKeyPreview(m)
+    End Function
+
     Protected Overrides Sub OnMouseDown(ByVal e As System.Windows.Forms.MouseEventArgs)
         ' The throw that MakeRows mends also leaves the grid's CurrentCell setter marked busy for good, so no
         ' click would move the current cell or the list's position. No setter runs while a click comes in.
