@@ -14,6 +14,22 @@ Public Class MyDataGrid
         End Set
     End Property
 
+    ' Windows moves the current cell again when a CurrentCellChanged handler sets it, so an entry form's step to
+    ' the new row past a line's last column is taken while the grid is in use, and leaving the grid drops the
+    ' untouched new row. Mono ignores that move; the same step then comes later from the form's own call (Save,
+    ' Update) with the grid left, and the row Mono adds for it stays and is saved empty. A new row added by a
+    ' move made from outside the grid is dropped here, which is where Windows ends up.
+    Public Shadows Property CurrentCell As DataGridCell
+        Get
+            Return MyBase.CurrentCell
+        End Get
+        Set(ByVal value As DataGridCell)
+            Dim left = Not ContainsFocus
+            MyBase.CurrentCell = value
+            If left AndAlso ListManager IsNot Nothing AndAlso ListManager.Position >= 0 AndAlso TypeOf ListManager.Current Is DataRowView AndAlso CType(ListManager.Current, DataRowView).IsNew Then ListManager.CancelCurrentEdit()
+        End Set
+    End Property
+
     Public Sub ScrollToRow(ByVal row As Integer)
         ' An empty grid gives row -1, which Mono's grid takes as its first visible row and fails on.
         If Not (MyBase.DataSource Is Nothing) AndAlso row >= 0 Then
@@ -36,6 +52,13 @@ Public Class MyDataGrid
         MyBase.OnPaint(pe)
     End Sub
 
+    ' Entering the grid starts editing the current cell, which needs its row; a list filled while hidden is
+    ' entered before it is painted.
+    Protected Overrides Sub OnEnter(ByVal e As EventArgs)
+        MakeRows()
+        MyBase.OnEnter(e)
+    End Sub
+
     Protected Overrides Sub OnMouseMove(ByVal e As System.Windows.Forms.MouseEventArgs)
         Dim hti As DataGrid.HitTestInfo = MyBase.HitTest(New Point(e.X, e.Y))
         Select Case hti.Type
@@ -55,12 +78,31 @@ Public Class MyDataGrid
         Return MyBase.ProcessCmdKey(msg, keyData)
     End Function
 
+    ' Windows' grid deletes rows on the Delete key only where the list allows deleting; Mono deletes anyway,
+    ' and the list's refusal ends the program. There the key is not handed to the grid.
+    Private Function NoDelete(ByVal key As Keys) As Boolean
+        Return (key And Keys.KeyCode) = Keys.Delete AndAlso TypeOf ListManager?.List Is System.ComponentModel.IBindingList AndAlso Not CType(ListManager.List, System.ComponentModel.IBindingList).AllowRemove
+    End Function
+
+    Protected Overrides Function ProcessDialogKey(ByVal keyData As Keys) As Boolean
+        Return Not NoDelete(keyData) AndAlso MyBase.ProcessDialogKey(keyData)
+    End Function
+
+    Protected Overrides Function ProcessKeyPreview(ByRef m As Message) As Boolean
+        Return Not (m.Msg = &H100 AndAlso NoDelete(CType(m.WParam.ToInt32(), Keys))) AndAlso MyBase.ProcessKeyPreview(m)
+    End Function
+
     Protected Overrides Sub OnMouseDown(ByVal e As System.Windows.Forms.MouseEventArgs)
         ' The throw that MakeRows mends also leaves the grid's CurrentCell setter marked busy for good, so no
         ' click would move the current cell or the list's position. No setter runs while a click comes in.
         Dim busy = GetType(DataGrid).GetField("setting_current_cell", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         If busy IsNot Nothing Then busy.SetValue(Me, False)
         MyBase.OnMouseDown(e)
+        ' Windows makes the clicked row the list's current one before Click is raised. When an emptied list is
+        ' filled, Mono leaves the list's position at -1 while the grid shows row 0 as current, and a click on that
+        ' cell moves nothing. The clicked row is made current here.
+        Dim hit = HitTest(e.X, e.Y)
+        If (hit.Type = HitTestType.Cell OrElse hit.Type = HitTestType.RowHeader) AndAlso ListManager IsNot Nothing AndAlso hit.Row < ListManager.Count AndAlso ListManager.Position <> hit.Row Then ListManager.Position = hit.Row
     End Sub
 
 End Class
