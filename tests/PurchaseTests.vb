@@ -358,13 +358,13 @@ Public Class PurchaseTests
         ' one note, then the period report, each printed from FormPrint's viewer
         f.TextStokRusakID.Text = note
         Ui.Click(f, "ButtonCetak")
-        Dim pages = Printed(Sub() main.frmPrint.CrystalReportViewer.PrintReport())
+        Dim pages = Printed(Sub() Ui.Print(main.frmPrint.CrystalReportViewer))
         Assert.Contains("ReportStokRusak", pages(0))
         Assert.Contains("Lokasi = OUTLET", pages(0))
         Assert.Contains("Keterangan = BROKEN " & Tag, pages(0))
         f.ComboKategoriLihat.Text = "BROKEN " & Tag
         Ui.Click(f, "ButtonPrint")
-        pages = Printed(Sub() main.frmPrint.CrystalReportViewer.PrintReport())
+        pages = Printed(Sub() Ui.Print(main.frmPrint.CrystalReportViewer))
         Assert.Contains("ReportHasilStokRusak", pages(0))
         Assert.Contains("TextParam: [OUTLET] BROKEN " & Tag, pages(0))
         Dim report As ADODB.Recordset = Nothing
