@@ -175,10 +175,10 @@ Partial Public Class FormStokOpname
         dsTempDetail.Clear()
 
 
-        query = "SELECT DISTINCT S.StokOpnameTemp_ID As ID, Kategori, Date(Tanggal) Tanggal, Time(Tanggal) Jam, Lokasi " &
+        query = "SELECT DISTINCT S.StokOpnameTemp_ID As ID, Grup Kategori, Date(Tanggal) Tanggal, Time(Tanggal) Jam, Lokasi " &
             "FROM StokOpnameTempDetail SD LEFT JOIN StokOpnameTemp S ON SD.StokOpnameTemp_ID = S.StokOpnameTemp_ID " &
             "LEFT JOIN Lokasi G ON S.Lokasi_ID = G.Lokasi_ID  LEFT JOIN Barang ON SD.Barang_ID = Barang.Barang_ID " &
-            "LEFT JOIN Kategori ON Barang.Kategori_ID = Kategori.Kategori_ID " &
+            "LEFT JOIN MasterBarang ON Barang.MasterBarang_ID = MasterBarang.MasterBarang_ID " &
             "ORDER BY TANGGAL DESC, S.StokOpnameTemp_ID DESC"
 
         dsTemp.Clear()
@@ -216,9 +216,9 @@ Partial Public Class FormStokOpname
         row = dView.Item(cm.Position).Row
         TextTempID.Text = row(0).ToString
 
-        query = "SELECT Kode, Barang, Size, SUM(P.Jumlah) Jumlah, Format(HargaJual,0) Harga " &
+        query = "SELECT Barcode Kode, Nama Barang, Satuan Size, SUM(P.Jumlah) Jumlah, Format(HargaJual,0) Harga " &
             "FROM StokOpnameTempDetail AS P LEFT JOIN barang AS B ON P.Barang_ID = B.Barang_ID LEFT JOIN MasterBarang M ON B.MasterBarang_ID = M.MasterBarang_ID WHERE StokOpnameTemp_ID = '" & Replace(TextTempID.Text, "'", "''") &
-            "' GROUP BY Kode, Barang ORDER BY StokOpnameTempDetail_ID "
+            "' GROUP BY Barcode, Nama ORDER BY StokOpnameTempDetail_ID "
 
         dsTempDetail.Clear()
         DataGridTempDetail.TableStyles.Clear()
@@ -320,9 +320,9 @@ Partial Public Class FormStokOpname
             Exit Sub
         End If
 
-        query = "select lokasi_id, b.kode, Barang, Size, m.HargaJual, sum(sd.jumlah) jumlah, jumlah2, jumlah3 from stokopnametempdetail sd " &
+        query = "select b.gudang_id lokasi_id, m.barcode kode, m.nama Barang, m.satuan Size, m.HargaJual, sum(sd.jumlah) jumlah, jumlah2, jumlah3 from stokopnametempdetail sd " &
             "left join barang b on sd.barang_id = b.barang_id left join masterbarang m on b.masterbarang_id = m.masterbarang_id where stokopnametemp_id = '" & IP(TextTempID.Text) & "' " &
-            "group by lokasi_id, barang, b.kode, size, m.hargajual "
+            "group by b.gudang_id, m.nama, m.barcode, m.satuan, m.hargajual "
         SQLCommand(conn, rs, query)
 
         While Not rs.EOF
@@ -413,13 +413,13 @@ Partial Public Class FormStokOpname
         DateTimeTanggal.Value = rs.Fields("Tanggal").Value
 
         'tampilkan data detail pada data grid
-        query = "SELECT Kode, Barang, Size, SUM(P.Jumlah) Lok1, SUM(P.Jumlah2) Lok2, SUM(P.Jumlah3) Lok3, Format(HargaJual,0) Harga, Grup_ID FROM StokOpnameTempdetail AS P LEFT JOIN barang AS B ON " &
-        "P.Barang_ID = B.Barang_ID LEFT JOIN MasterBarang M ON B.MasterBarang_ID = M.MasterBarang_ID WHERE StokOpnameTemp_ID = '" & Replace(TextTempID.Text, "'", "''") & "' GROUP BY Kode, Barang ORDER BY StokOpnameTempDetail_ID "
+        query = "SELECT Barcode Kode, Nama Barang, Satuan Size, SUM(P.Jumlah) Lok1, SUM(P.Jumlah2) Lok2, SUM(P.Jumlah3) Lok3, Format(HargaJual,0) Harga, Grup FROM StokOpnameTempdetail AS P LEFT JOIN barang AS B ON " &
+        "P.Barang_ID = B.Barang_ID LEFT JOIN MasterBarang M ON B.MasterBarang_ID = M.MasterBarang_ID WHERE StokOpnameTemp_ID = '" & Replace(TextTempID.Text, "'", "''") & "' GROUP BY Barcode, Nama ORDER BY StokOpnameTempDetail_ID "
 
         SQLCommand(conn, rs, query)
         While Not rs.EOF
 
-            ComboKategori.Text = Cari_Nama(conn, "GRUP", "GRUP", rs.Fields("GRUP_ID").Value)
+            ComboKategori.Text = IP(rs.Fields("GRUP").Value)
             Dim row As DataRow = tCust.NewRow
             row("Kode") = IP(rs.Fields("Kode").Value)
             row("Nama") = IP(rs.Fields("Barang").Value)

@@ -38,12 +38,12 @@ Partial Public Class FormStokOpname
 
             ' For each warehouse and group in the count, items with a nonzero quantity and no
             ' detail row get a zero count, so they are posted as counted empty.
-            query = "SELECT DISTINCT GUDANG_ID, GRUP_ID FROM StokOpnameTempDetail SD LEFT JOIN BARANG ON SD.BARANG_ID = BARANG.BARANG_ID where StokOpnameTemp_ID = " & IA(TextTempID.Text)
+            query = "SELECT DISTINCT GUDANG_ID, GRUP FROM StokOpnameTempDetail SD LEFT JOIN BARANG ON SD.BARANG_ID = BARANG.BARANG_ID LEFT JOIN MASTERBARANG ON BARANG.MASTERBARANG_ID = MASTERBARANG.MASTERBARANG_ID where StokOpnameTemp_ID = " & IA(TextTempID.Text)
             SQLCommand(conn, rs4, query)
             While Not rs4.EOF
 
-                query = "SELECT DISTINCT BARANG_ID FROM BARANG WHERE GUDANG_ID = '" & SqlText(rs4("GUDANG_ID").Value) & "' " & _
-                        "AND GRUP_ID = '" & SqlText(rs4("GRUP_ID").Value) & "' " & _
+                query = "SELECT DISTINCT BARANG_ID FROM BARANG LEFT JOIN MASTERBARANG ON BARANG.MASTERBARANG_ID = MASTERBARANG.MASTERBARANG_ID WHERE GUDANG_ID = '" & SqlText(rs4("GUDANG_ID").Value) & "' " & _
+                        "AND GRUP = '" & SqlText(rs4("GRUP").Value) & "' " & _
                         "AND JUMLAH <> 0 "
                 SQLCommand(conn, rs2, query)
                 While Not rs2.EOF
@@ -76,10 +76,10 @@ Partial Public Class FormStokOpname
 
             ' Grouping by kode, name and size sums every detail row of the same item into one
             ' line.
-            query = "select kode, Barang, Size, sum(sd.jumlah) jumlah, sum(sd.jumlah2) jumlah2, sum(sd.jumlah3) jumlah3 from stokopnametempdetail sd " & _
-                    "left join barang on sd.barang_id = barang.barang_id " & _
+            query = "select barcode kode, nama Barang, satuan Size, sum(sd.jumlah) jumlah, sum(sd.jumlah2) jumlah2, sum(sd.jumlah3) jumlah3 from stokopnametempdetail sd " & _
+                    "left join barang on sd.barang_id = barang.barang_id left join masterbarang on barang.masterbarang_id = masterbarang.masterbarang_id " & _
                     "where stokopnametemp_id = " & IA(TextTempID.Text) & " " & _
-                    "group by kode, barang, size "
+                    "group by barcode, nama, satuan "
             SQLCommand(conn, rs4, query)
 
             Dim kode As String, nama As String, size As String, fis, fis2, fis3 As Double
@@ -124,7 +124,7 @@ Partial Public Class FormStokOpname
                     ' character on, so BR12 beats BR9, which plain text order would not. If
                     ' nothing matches, reading Barang_ID at EOF raises an error and the Catch
                     ' rolls back.
-                    query = "SELECT TOP 1 Barang_ID FROM Barang WHERE Kode = '" & SqlText(kode) & "' AND Barang = '" & SqlText(nama) & "' AND Size = '" & SqlText(size) & "' AND Lokasi_ID = '" & SqlText(lokasi_id) & "' ORDER BY CAST(SUBSTRING(Barang_ID,3,10) AS DECIMAL) DESC "
+                    query = "SELECT TOP 1 Barang_ID FROM Barang LEFT JOIN MasterBarang ON Barang.MasterBarang_ID = MasterBarang.MasterBarang_ID WHERE Barcode = '" & SqlText(kode) & "' AND Nama = '" & SqlText(nama) & "' AND Satuan = '" & SqlText(size) & "' AND Gudang_ID IN ('', '" & SqlText(lokasi_id) & "') ORDER BY CAST(SUBSTRING(Barang_ID,3,10) AS DECIMAL) DESC "
                     SQLCommand(conn, rs, query)
                     barang_id = rs("Barang_ID").Value
 
