@@ -180,35 +180,34 @@ Partial Public Class FormStokOpname
     Private Function Get_Stok(ByVal Kode As String, ByVal Nama As String, ByVal l_id As String, ByVal Tanggal As String, ByVal Jam As String) As Double
         Dim rs_local As New Recordset
         Dim result As Double = 0
-        ' Tanggal is compared as text against CONVERT style 20 (yyyy-mm-dd) and Jam against style
-        ' 108 (hh:mm:ss), so both must already be in those forms.
+        ' Tanggal and Jam are joined into one date and time; a movement counts when it is earlier.
         Nama = SqlText(Nama)
 
         'Cari penerimaan sebelum tanggal dan jam
-        query = "select sum(Penerimaandetail.jumlah) as jumlah from Penerimaandetail left join Penerimaan on Penerimaandetail.Penerimaan_id = Penerimaan.Penerimaan_id left join barang on Penerimaandetail.barang_id = barang.barang_id left join masterbarang on barang.masterbarang_id = masterbarang.masterbarang_id where nama = '" & Nama & "' and CONVERT(VARCHAR(10),TANGGAL, 20) <= '" & Tanggal & "' and CONVERT(VARCHAR,TANGGAL,108) < '" & Jam & "' "
+        query = "select sum(Penerimaandetail.jumlah) as jumlah from Penerimaandetail left join Penerimaan on Penerimaandetail.Penerimaan_id = Penerimaan.Penerimaan_id left join barang on Penerimaandetail.barang_id = barang.barang_id left join masterbarang on barang.masterbarang_id = masterbarang.masterbarang_id where nama = '" & Nama & "' and TANGGAL < '" & Tanggal & " " & Jam & "' "
         SQLCommand(conn, rs2, query.ToLower)
         result = result + IA(rs2.Fields(0).Value)
 
         'Cari pengeluaran sebelum tanggal dan jam
-        query = "select sum(pengeluarandetail.jumlah) as jumlah from pengeluarandetail left join pengeluaran on pengeluarandetail.pengeluaran_id = pengeluaran.pengeluaran_id left join barang on pengeluarandetail.barang_id = barang.barang_id left join masterbarang on barang.masterbarang_id = masterbarang.masterbarang_id where nama = '" & Nama & "' and CONVERT(VARCHAR(10),TANGGAL, 20) <= '" & Tanggal & "' and CONVERT(VARCHAR,TANGGAL,108) < '" & Jam & "' "
+        query = "select sum(pengeluarandetail.jumlah) as jumlah from pengeluarandetail left join pengeluaran on pengeluarandetail.pengeluaran_id = pengeluaran.pengeluaran_id left join barang on pengeluarandetail.barang_id = barang.barang_id left join masterbarang on barang.masterbarang_id = masterbarang.masterbarang_id where nama = '" & Nama & "' and TANGGAL < '" & Tanggal & " " & Jam & "' "
         SQLCommand(conn, rs2, query.ToLower)
         result = result - IA(rs2.Fields(0).Value)
 
         'Cari penjualan/servis sebelum tanggal dan jam
-        query = "SELECT SUM(TRANSAKSIDETAIL.JUMLAH) AS JUMLAH FROM TRANSAKSIDETAIL LEFT JOIN BARANG ON BARANG.BARANG_ID=TRANSAKSIDETAIL.BARANG_ID LEFT JOIN TRANSAKSI ON TRANSAKSIDETAIL.TRANSAKSI_ID=TRANSAKSI.TRANSAKSI_ID LEFT JOIN MASTERBARANG MB ON BARANG.MASTERBARANG_ID = MB.MASTERBARANG_ID where nama = '" & Nama & "' and TRANSAKSI.statusselesai = 1 and CONVERT(VARCHAR(10),TANGGALOUT, 20) <= '" & Tanggal & "' and CONVERT(VARCHAR,TANGGALOUT,108) < '" & Jam & "' "
+        query = "SELECT SUM(TRANSAKSIDETAIL.JUMLAH) AS JUMLAH FROM TRANSAKSIDETAIL LEFT JOIN BARANG ON BARANG.BARANG_ID=TRANSAKSIDETAIL.BARANG_ID LEFT JOIN TRANSAKSI ON TRANSAKSIDETAIL.TRANSAKSI_ID=TRANSAKSI.TRANSAKSI_ID LEFT JOIN MASTERBARANG MB ON BARANG.MASTERBARANG_ID = MB.MASTERBARANG_ID where nama = '" & Nama & "' and TRANSAKSI.statusselesai = 1 and TANGGALOUT < '" & Tanggal & " " & Jam & "' "
         SQLCommand(conn, rs2, query.ToLower)
         result = result - IA(rs2.Fields(0).Value)
 
-        query = "SELECT SUM(TRANSAKSIPAKETDETAIL.JUMLAH) AS JUMLAH FROM TRANSAKSIPAKETDETAIL LEFT JOIN BARANG ON BARANG.BARANG_ID=TRANSAKSIPAKETDETAIL.BARANG_ID LEFT JOIN TRANSAKSI ON TRANSAKSIPAKETDETAIL.TRANSAKSI_ID=TRANSAKSI.TRANSAKSI_ID LEFT JOIN MASTERBARANG MB ON BARANG.MASTERBARANG_ID = MB.MASTERBARANG_ID where nama = '" & Nama & "' and TRANSAKSI.statusselesai = 1 and CONVERT(VARCHAR(10),TANGGALOUT, 20) <= '" & Tanggal & "' and CONVERT(VARCHAR,TANGGALOUT,108) < '" & Jam & "' "
+        query = "SELECT SUM(TRANSAKSIPAKETDETAIL.JUMLAH) AS JUMLAH FROM TRANSAKSIPAKETDETAIL LEFT JOIN BARANG ON BARANG.BARANG_ID=TRANSAKSIPAKETDETAIL.BARANG_ID LEFT JOIN TRANSAKSI ON TRANSAKSIPAKETDETAIL.TRANSAKSI_ID=TRANSAKSI.TRANSAKSI_ID LEFT JOIN MASTERBARANG MB ON BARANG.MASTERBARANG_ID = MB.MASTERBARANG_ID where nama = '" & Nama & "' and TRANSAKSI.statusselesai = 1 and TANGGALOUT < '" & Tanggal & " " & Jam & "' "
         SQLCommand(conn, rs2, query.ToLower)
         result = result - IA(rs2.Fields(0).Value)
 
-        query = "SELECT SUM(TRANSAKSIRESEPDETAIL.JUMLAH) AS JUMLAH FROM TRANSAKSIRESEPDETAIL LEFT JOIN BARANG ON BARANG.BARANG_ID=TRANSAKSIRESEPDETAIL.BARANG_ID LEFT JOIN TRANSAKSI ON TRANSAKSIRESEPDETAIL.TRANSAKSI_ID=TRANSAKSI.TRANSAKSI_ID LEFT JOIN MASTERBARANG MB ON BARANG.MASTERBARANG_ID = MB.MASTERBARANG_ID where nama = '" & Nama & "' and TRANSAKSI.statusselesai = 1 and CONVERT(VARCHAR(10),TANGGALOUT, 20) <= '" & Tanggal & "' and CONVERT(VARCHAR,TANGGALOUT,108) < '" & Jam & "' "
+        query = "SELECT SUM(TRANSAKSIRESEPDETAIL.JUMLAH) AS JUMLAH FROM TRANSAKSIRESEPDETAIL LEFT JOIN BARANG ON BARANG.BARANG_ID=TRANSAKSIRESEPDETAIL.BARANG_ID LEFT JOIN TRANSAKSI ON TRANSAKSIRESEPDETAIL.TRANSAKSI_ID=TRANSAKSI.TRANSAKSI_ID LEFT JOIN MASTERBARANG MB ON BARANG.MASTERBARANG_ID = MB.MASTERBARANG_ID where nama = '" & Nama & "' and TRANSAKSI.statusselesai = 1 and TANGGALOUT < '" & Tanggal & " " & Jam & "' "
         SQLCommand(conn, rs2, query.ToLower)
         result = result - IA(rs2.Fields(0).Value)
 
         'Cari hasil stok opname sebelum tanggal dan jam
-        query = "SELECT SUM(STOKOPNAMEDETAIL.BEDA) AS JUMLAH FROM STOKOPNAMEDETAIL LEFT JOIN BARANG ON BARANG.BARANG_ID=STOKOPNAMEDETAIL.BARANG_ID LEFT JOIN STOKOPNAME ON STOKOPNAMEDETAIL.STOKOPNAME_ID=STOKOPNAME.STOKOPNAME_ID LEFT JOIN MASTERBARANG MB ON BARANG.MASTERBARANG_ID = MB.MASTERBARANG_ID where nama = '" & Nama & "' and CONVERT(VARCHAR(10),TANGGAL, 20) <= '" & Tanggal & "' and CONVERT(VARCHAR,TANGGAL,108) < '" & Jam & "' "
+        query = "SELECT SUM(STOKOPNAMEDETAIL.BEDA) AS JUMLAH FROM STOKOPNAMEDETAIL LEFT JOIN BARANG ON BARANG.BARANG_ID=STOKOPNAMEDETAIL.BARANG_ID LEFT JOIN STOKOPNAME ON STOKOPNAMEDETAIL.STOKOPNAME_ID=STOKOPNAME.STOKOPNAME_ID LEFT JOIN MASTERBARANG MB ON BARANG.MASTERBARANG_ID = MB.MASTERBARANG_ID where nama = '" & Nama & "' and TANGGAL < '" & Tanggal & " " & Jam & "' "
         SQLCommand(conn, rs2, query.ToLower)
         result = result + IA(rs2.Fields(0).Value)
 
