@@ -82,7 +82,7 @@ Partial Class FormStokOpname
         Me.ButtonUpdate = New System.Windows.Forms.Button
         Me.ButtonCancel = New System.Windows.Forms.Button
         Me.panelbuat = New System.Windows.Forms.Panel
-        Me.DataGridTempLihat = New System.Windows.Forms.DataGrid
+        Me.DataGridTempLihat = New NorroRel.MyDataGrid
         Me.DataGridTempDetail = New System.Windows.Forms.DataGrid
         Me.TextTempID = New System.Windows.Forms.TextBox
         Me.ButtonEdit = New System.Windows.Forms.Button

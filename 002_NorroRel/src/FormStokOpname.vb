@@ -91,7 +91,7 @@ Partial Public Class FormStokOpname
     Friend WithEvents ButtonEdit As System.Windows.Forms.Button
     Friend WithEvents TextTempID As System.Windows.Forms.TextBox
     Friend WithEvents DataGridTempDetail As System.Windows.Forms.DataGrid
-    Friend WithEvents DataGridTempLihat As System.Windows.Forms.DataGrid
+    Friend WithEvents DataGridTempLihat As NorroRel.MyDataGrid
     Friend WithEvents ButtonTemp As System.Windows.Forms.Button
     Friend WithEvents ButtonCetakTemp As System.Windows.Forms.Button
     Friend WithEvents ButtonSave As System.Windows.Forms.Button
