@@ -239,34 +239,34 @@ Partial Public Class FormStokOpname
             If dBulan < 10 Then sTahunBulan &= "0"
             sTahunBulan &= dBulan
 
-            query = "select distinct kode, Barang, 0 jml from saldobarang left join barang on saldobarang.barang_id = barang.barang_id where tahunbulan > '" & sTahunBulan & "' and Lokasi_ID = @LokasiID "
+            query = "select distinct barcode kode, nama Barang, 0 jml from saldobarang left join barang on saldobarang.barang_id = barang.barang_id left join masterbarang on barang.masterbarang_id = masterbarang.masterbarang_id where tahunbulan > '" & sTahunBulan & "' and Gudang_ID IN ('', @LokasiID) "
 
             If TextKodeJadwal.Text <> "" Then
-                query &= "and (kode like '" & IP(TextKodeJadwal.Text) & "%' " & _
+                query &= "and (barcode like '" & IP(TextKodeJadwal.Text) & "%' " & _
                 "or barcode like '" & IP(TextKodeJadwal.Text) & "%') "
             End If
 
-            query &= "group by kode, Barang having sum(Pembelian) <> 0 or " & _
+            query &= "group by barcode, nama having sum(Pembelian) <> 0 or " & _
                 "sum(retur) <> 0 or sum(penjualan) <> 0 or sum(refund) <> 0 or sum(jumlah) <> 0 " & _
                 "order by kode "
         ElseIf LokasiID = "A" Or LokasiID = "B" Or LokasiID = "C" Or LokasiID = "D" Or LokasiID = "E" Then
-            query = "(select kode, Barang, sum(pd.jumlah) jml from penjualandetail pd " & _
-                    "left join barang b on pd.barang_id = b.barang_id left join penjualan on pd.penjualan_id = penjualan.penjualan_id " & _
-                    "where penjualan.Lokasi_ID = @LokasiID group by kode, Barang "
+            query = "(select barcode kode, nama Barang, sum(pd.jumlah) jml from transaksidetail pd " & _
+                    "left join barang b on pd.barang_id = b.barang_id left join masterbarang m on b.masterbarang_id = m.masterbarang_id left join transaksi on pd.transaksi_id = transaksi.transaksi_id " & _
+                    "where b.Gudang_ID IN ('', @LokasiID) group by barcode, nama "
             query &= ") UNION ALL "
 
-            query &= "(select distinct kode, Barang, 0 jml from barang where Lokasi_ID = @LokasiID and " & _
-                        "barang_id not in (select distinct barang_id from penjualandetail pd " & _
-                        "left join penjualan p on pd.penjualan_id = p.penjualan_id where Lokasi_ID = @LokasiID) "   'Barang tdk terjual tp ada stok
+            query &= "(select distinct barcode kode, nama Barang, 0 jml from barang left join masterbarang on barang.masterbarang_id = masterbarang.masterbarang_id where Gudang_ID IN ('', @LokasiID) and " & _
+                        "barang_id not in (select distinct barang_id from transaksidetail pd " & _
+                        "left join transaksi p on pd.transaksi_id = p.transaksi_id where Gudang_ID IN ('', @LokasiID)) "   'Barang tdk terjual tp ada stok
             query &= ")"
             query &= "order by jml desc "
         Else
-            query = "(select kode, Barang, sum(pd.jumlah) jml from mutasidetail pd " & _
-                    "left join barang b on pd.barang_id = b.barang_id left join mutasi on pd.mutasi_id = mutasi.mutasi_id " & _
-                    "where darigudang_id = @LokasiID group by kode, Barang "
+            query = "(select barcode kode, nama Barang, sum(pd.jumlah) jml from mutasidetail pd " & _
+                    "left join barang b on pd.barang_id = b.barang_id left join masterbarang m on b.masterbarang_id = m.masterbarang_id left join mutasi on pd.mutasi_id = mutasi.mutasi_id " & _
+                    "where darigudang_id = @LokasiID group by barcode, nama "
             query &= ") UNION ALL "
 
-            query &= "(select distinct kode, Barang, 0 jml from barang where Lokasi_ID = @LokasiID and " & _
+            query &= "(select distinct barcode kode, nama Barang, 0 jml from barang left join masterbarang on barang.masterbarang_id = masterbarang.masterbarang_id where Gudang_ID IN ('', @LokasiID) and " & _
                         "barang_id not in (select distinct barang_id from mutasidetail md " & _
                         "left join mutasi m on md.mutasi_id = m.mutasi_id where darigudang_id = @LokasiID) "   'Barang tdk terjual tp ada stok
             query &= ")"

@@ -49,7 +49,7 @@ Partial Public Class FormStokOpname
                 Barang = IP(DataViewJ(i).Row.Item(1).ToString())
 
                 BarangID = ""
-                query = "select barang_id from barang where kode = '" & Kode & "' and Barang = '" & Barang & "' and Lokasi_ID = '" & LokasiID & "' "
+                query = "select barang_id from barang left join masterbarang on barang.masterbarang_id = masterbarang.masterbarang_id where barcode = '" & Kode & "' and Nama = '" & Barang & "' and Gudang_ID IN ('', '" & LokasiID & "') "
                 SQLCommand(conn, rs, query)
 
                 If Not rs.EOF Then
@@ -105,7 +105,7 @@ Partial Public Class FormStokOpname
         query = "DELETE FROM Print"
         conn_temp.Execute(query)
 
-        query = "select jd.JadwalStokOpname_id id, kode, Barang, HargaJual from JadwalStokOpnameDetail jd " & _
+        query = "select jd.JadwalStokOpname_id id, barcode kode, nama Barang, HargaJual from JadwalStokOpnameDetail jd " & _
                 "left join JadwalStokOpname j on jd.JadwalStokOpname_id = j.JadwalStokOpname_id left join barang on jd.barang_id = barang.barang_id left join masterbarang on barang.masterbarang_id = masterbarang.masterbarang_id " & _
                 "left join Lokasi on j.Lokasi_ID = Lokasi.Lokasi_ID " & _
                 "where tanggal = '" & Format_Date(DateTimeJadwal.Value) & "' " & _
