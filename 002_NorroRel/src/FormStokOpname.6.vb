@@ -84,7 +84,7 @@ Partial Public Class FormStokOpname
         Dim l_Price As Double
 
         query = "SELECT StokOpnameDetail_ID, SD.Jumlah Jumlah, Beda, Tanggal, " & _
-                "Kode, Barang, Modal, HargaJual FROM StokOpnameDetail SD " & _
+                "Barcode Kode, Nama Barang, HargaBeli Modal, HargaJual FROM StokOpnameDetail SD " & _
                 "LEFT JOIN Barang B ON SD.Barang_ID = B.Barang_ID LEFT JOIN MasterBarang M ON B.MasterBarang_ID = M.MasterBarang_ID " & _
                 "LEFT JOIN StokOpname S ON SD.StokOpname_ID = S.StokOpname_ID " & _
                 "LEFT JOIN Lokasi G ON S.Gudang_ID = G.Lokasi_ID " & _
@@ -94,7 +94,7 @@ Partial Public Class FormStokOpname
                 "AND Beda <> 0 "
 
         If TextKodeCari.Text <> "" Then
-            query &= "and kode = '" & Replace(TextKodeCari.Text, "'", "''") & "' "
+            query &= "and barcode = '" & Replace(TextKodeCari.Text, "'", "''") & "' "
         End If
 
         query &= "ORDER BY TANGGAL, S.StokOpname_ID, StokOpnameDetail_ID "
