@@ -144,12 +144,7 @@ CREATE TABLE Barang (
     Jumlah FLOAT NOT NULL DEFAULT 0,
     Gudang_ID VARCHAR(50),
     Kode VARCHAR(255),
-    Barang VARCHAR(255),
-    Size VARCHAR(255) NOT NULL DEFAULT '',
-    Lokasi_ID VARCHAR(50),
-    Kategori_ID VARCHAR(50),
-    Grup_ID VARCHAR(50) NOT NULL DEFAULT '',
-    Modal FLOAT NOT NULL DEFAULT 0
+    Barang VARCHAR(255)
 );
 
 CREATE TABLE ConversiBarang (
@@ -472,11 +467,6 @@ CREATE TABLE Lokasi (
     Lokasi VARCHAR(255)
 );
 
-CREATE TABLE Kategori (
-    Kategori_ID VARCHAR(50) NOT NULL PRIMARY KEY,
-    Kategori VARCHAR(255)
-);
-
 CREATE TABLE StokOpnameTemp (
     StokOpnameTemp_ID INT NOT NULL PRIMARY KEY,
     Tanggal DATETIME,
@@ -504,17 +494,6 @@ CREATE TABLE JadwalStokOpnameDetail (
     JadwalStokOpnameDetail_ID INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Barang_ID VARCHAR(50),
     JadwalStokOpname_ID VARCHAR(50)
-);
-
-CREATE TABLE Penjualan (
-    Penjualan_ID VARCHAR(50) NOT NULL PRIMARY KEY,
-    Lokasi_ID VARCHAR(50)
-);
-
-CREATE TABLE PenjualanDetail (
-    Penjualan_ID VARCHAR(50),
-    Barang_ID VARCHAR(50),
-    Jumlah FLOAT NOT NULL DEFAULT 0
 );
 
 CREATE TABLE Mutasi (
