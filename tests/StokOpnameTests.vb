@@ -2,7 +2,7 @@ Imports VelteVan.Module1
 
 ' NorroRel's stock count (FormStokOpname, opened from FormMain's Stock menu) through the form's own
 ' handlers: entering and saving a count, finished counts (search, log, back to temporary), temporary
-' counts (list, edit, update, delete, confirm), count schedules and the three prints. Each test makes its
+' counts (list, edit, update, delete, confirm, print), count schedules and the prints. Each test makes its
 ' own item (named by Tag) with 10 received yesterday and reads back BARANG, SALDOBARANG and the count tables.
 <Collection("db")>
 Public Class StokOpnameTests
@@ -28,16 +28,16 @@ Public Class StokOpnameTests
         LID = "P"
     End Sub
 
-    ' An inventory item made as FormMasterBarang makes one, its older BARANG columns filled as the
-    ' MySQL-era data has them (no screen writes them), and 10 received yesterday. Returns its Barang_ID.
+    ' An inventory item made as FormMasterBarang makes one, and 10 received yesterday at a later time of
+    ' day than any count made today. Returns its Barang_ID.
     Private Function Item() As String
         ' a menu-only item first, so this item's Barang_ID and MasterBarang_ID differ, as they do in use
         Dim menuOnly As New NorroRel.Barang(conn, "MENU " & Tag, "", "GRP " & Tag, "", "", "PCS", 0, 0, 0, 0, 2000, "", 0, 1, 0, 0, 0, 1, 0, 0)
         Dim m As New NorroRel.Barang(conn, "ITEM " & Tag, "", "GRP " & Tag, "", "BC" & Tag, "PCS", 0, 0, 0, 0, 2000, "", 0, 1, 1, 0, 0, 1, 0, 0)
         Dim b As New NorroRel.Barang(conn, "ITEM " & Tag, "GRP " & Tag, "PCS", 0)
         Dim id = CStr(Value("SELECT Barang_ID FROM Barang WHERE MasterBarang_ID = @p1", b.MasterBarang_ID))
-        Pos.Exec("UPDATE Barang SET Jumlah = 10, Kode = @p1, Barang = @p2, Lokasi_ID = 'B', Grup_ID = @p3, Modal = 1500 WHERE Barang_ID = @p4", "BC" & Tag, "ITEM " & Tag, "G" & Tag, id)
-        Pos.Exec("INSERT INTO Penerimaan (Penerimaan_ID, Tanggal) VALUES (@p1, @p2)", "R" & Tag, Date.Today.AddDays(-1).ToString("yyyy-MM-dd") & " 00:00:01")
+        Pos.Exec("UPDATE Barang SET Jumlah = 10 WHERE Barang_ID = @p1", id)
+        Pos.Exec("INSERT INTO Penerimaan (Penerimaan_ID, Tanggal) VALUES (@p1, @p2)", "R" & Tag, Date.Today.AddDays(-1).ToString("yyyy-MM-dd") & " 23:59:59")
         Pos.Exec("INSERT INTO PenerimaanDetail VALUES (@p1, @p2, 10, 'PCS', 0, @p3)", Generate_DetailID(conn, "PenerimaanDetail"), id, "R" & Tag)
         Return id
     End Function
@@ -82,14 +82,14 @@ Public Class StokOpnameTests
     End Function
 
     Private Function Latest() As String
-        Return CStr(Value("SELECT TOP 1 StokOpname_ID FROM StokOpnameDetail D, Barang B WHERE D.Barang_ID = B.Barang_ID AND B.Kode = @p1 ORDER BY StokOpname_ID DESC", "BC" & Tag))
+        Return CStr(Value("SELECT TOP 1 StokOpname_ID FROM StokOpnameDetail D, Barang B, MasterBarang M WHERE D.Barang_ID = B.Barang_ID AND B.MasterBarang_ID = M.MasterBarang_ID AND M.Barcode = @p1 ORDER BY StokOpname_ID DESC", "BC" & Tag))
     End Function
 
     ' The finished count goes back to the temporary list; returns its temporary number.
     Private Function BackToTemp(f As NorroRel.FormStokOpname, count As String) As String
         f.TextPOID.Text = count
         Ui.Answering(Sub() Ui.Click(f, "ButtonBatal"))
-        Return Value("SELECT StokOpnameTemp_ID FROM StokOpnameTempDetail D, Barang B WHERE D.Barang_ID = B.Barang_ID AND B.Kode = @p1", "BC" & Tag).ToString()
+        Return Value("SELECT StokOpnameTemp_ID FROM StokOpnameTempDetail D, Barang B, MasterBarang M WHERE D.Barang_ID = B.Barang_ID AND B.MasterBarang_ID = M.MasterBarang_ID AND M.Barcode = @p1", "BC" & Tag).ToString()
     End Function
 
     Private Shared Function Printed(action As Action) As List(Of String)
@@ -155,11 +155,19 @@ Public Class StokOpnameTests
             Dim temp = BackToTemp(f, Count(f, 8))
             Ui.Answering(Sub() Ui.Click(f, "ButtonTemp"))
             Pick(f, f.DataGridTempLihat, "DataGridTempLihat", temp)
+            Assert.Equal("GRP " & Tag, Grid(f.DataGridTempLihat).Rows.Cast(Of DataRow).First(Function(r) r(0).ToString() = temp)("Kategori"))
             Dim line = Grid(f.DataGridTempDetail).Rows(0)
-            Assert.Equal({"BC" & Tag, "ITEM " & Tag, "8", "2,000"}, {line("Kode"), line("Barang"), line("Jumlah"), line("Harga")}.Select(Function(x) CStr(x)))
+            Assert.Equal({"BC" & Tag, "ITEM " & Tag, "PCS", "8", "2,000"}, {line("Kode"), line("Barang"), line("Size"), line("Jumlah"), line("Harga")}.Select(Function(x) CStr(x)))
+
+            ' the count sheet: counted 8 against the 10 in stock now
+            Ui.Click(f, "ButtonCetakTemp")
+            Dim report As ADODB.Recordset = Nothing
+            SQLCommand(main.conn_temp, report, "SELECT Field01, Field02, Field03, Field18, Field19 FROM Print")
+            Assert.Equal({"ITEM " & Tag, "BC" & Tag, "PCS", "8", "-2"}, Enumerable.Range(0, 5).Select(Function(i) CStr(report.Fields(i).Value)))
 
             Ui.Answering(Sub() Ui.Click(f, "ButtonEdit"))
             Assert.True(f.LabelEditMode.Visible)
+            Assert.Equal("GRP " & Tag, f.ComboKategori.Text)
             Assert.Equal("8", CStr(f.tCust.Rows(0)("Jumlah")))
             f.tCust.Rows(0)("Jumlah") = "6"
             Ui.Answering(Sub() Ui.Click(f, "ButtonUpdate"))
@@ -182,6 +190,10 @@ Public Class StokOpnameTests
     <Fact>
     Public Sub Confirmed_temporary_count_becomes_a_count_at_its_location()
         Dim id = Item()
+        ' an item of another group in stock: only the counted item's group is counted as a whole
+        Dim other As New NorroRel.Barang(conn, "OTHER " & Tag, "", "OTHER " & Tag, "", "OB" & Tag, "PCS", 0, 0, 0, 0, 2000, "", 0, 1, 1, 0, 0, 1, 0, 0)
+        Dim otherStock As New NorroRel.Barang(conn, "OTHER " & Tag, "OTHER " & Tag, "PCS", 0)
+        Pos.Exec("UPDATE Barang SET Jumlah = 10 WHERE MasterBarang_ID = @p1", other.MasterBarang_ID)
         Using f = Open()
             Dim temp = BackToTemp(f, Count(f, 9))
             Ui.Answering(Sub() Ui.Click(f, "ButtonTemp"))
@@ -193,6 +205,7 @@ Public Class StokOpnameTests
             Assert.Null(Value("SELECT StokOpnameTemp_ID FROM StokOpnameTemp WHERE StokOpnameTemp_ID = @p1", temp))
             Assert.Equal(9.0, Stock(id))
             Assert.Equal(1.0, Sold(id))
+            Assert.Equal(10.0, IA(Value("SELECT Jumlah FROM Barang WHERE MasterBarang_ID = @p1", other.MasterBarang_ID)))
         End Using
     End Sub
 
@@ -252,6 +265,25 @@ Public Class StokOpnameTests
             Ui.Answering(Sub() Ui.Click(f, "ButtonDelete"))
             Assert.Null(Value("SELECT JadwalStokOpname_ID FROM JadwalStokOpname WHERE JadwalStokOpname_ID = @p1", plan))
             Assert.Null(Value("SELECT Barang_ID FROM JadwalStokOpnameDetail WHERE JadwalStokOpname_ID = @p1", plan))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Schedule_by_sales_counts_what_the_till_sold()
+        Dim id = Item()
+        ' a finished sale of 3, as VelteVan books it, on a day no other test reads
+        Dim day = SyncData.FreeDay()
+        Pos.Exec("INSERT INTO Transaksi (Transaksi_ID, IDHari, NoMesin, TanggalIn, TanggalOut, Meja_ID, Member_ID, Name, Address, Phone, JumlahOrang, Karyawan_ID, Kasir_ID, Service, PPN1, Total, JumlahBayar, StatusDineIn, StatusSelesai, StatusPosting, Keterangan) " &
+                 "VALUES (@p1, 1, '1', @p2, @p2, 'B-001', '', '', '', '', 1, 'B-001', 'B-001', 0, 0, 6000, 6000, 1, 1, 1, '')", "T" & Tag, day)
+        Pos.Exec("INSERT INTO TransaksiDetail VALUES (@p1, @p2, 3, 2000, 0, '', 0, @p3, 1, 1, 0, @p4)", "T" & Tag & "-1", id, day, "T" & Tag)
+        Using f = Open()
+            Ui.Answering(Sub() Ui.Click(f, "ButtonJadwal"))
+            f.ComboLokasiJadwal.Text = "OUTLET"
+            f.ComboUrut.Text = "Penjualan"
+            f.TextSelesai.Text = "1"
+            Ui.Answering(Sub() Ui.Click(f, "ButtonFilterJadwal"))
+            Dim line = Grid(f.DataGridJadwal).Rows.Cast(Of DataRow).First(Function(r) CStr(r(0)) = "BC" & Tag)
+            Assert.Equal({"ITEM " & Tag, "3"}, {CStr(line(1)), CStr(line(2))})
         End Using
     End Sub
 End Class
