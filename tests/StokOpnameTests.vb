@@ -216,7 +216,7 @@ Public Class StokOpnameTests
             Dim so = Count(f, 8)
             f.TextPOID.Text = so
             Ui.Answering(Sub() Ui.Click(f, "ButtonCetak"))
-            Dim pages = Printed(Sub() f.CrystalReportViewer.PrintReport())
+            Dim pages = Printed(Sub() Ui.Print(f.CrystalReportViewer))
             Assert.Contains("ReportStokOpname", pages(0))
             Assert.Contains("ID = " & so, pages(0))
             Assert.Contains("Lokasi = OUTLET", pages(0))
@@ -226,7 +226,7 @@ Public Class StokOpnameTests
             f.DateSampai.Value = Date.Today
             f.TextKodeCari.Text = "BC" & Tag
             Ui.Answering(Sub() Ui.Click(f, "ButtonCetakHasil"))
-            pages = Printed(Sub() main.frmPrint.CrystalReportViewer.PrintReport())
+            pages = Printed(Sub() Ui.Print(main.frmPrint.CrystalReportViewer))
             Assert.Contains("ReportHasilStokOpname", pages(0))
             Assert.Contains("TextParam: [OUTLET] ", pages(0))
             Dim report As ADODB.Recordset = Nothing
@@ -249,7 +249,7 @@ Public Class StokOpnameTests
             f.DateTimeJadwal.Value = Date.Today
             Dim pages = Printed(Sub()
                                     Ui.Answering(Sub() Ui.Click(f, "ButtonMasukJadwal"))
-                                    main.frmPrint.CrystalReportViewer.PrintReport()
+                                    Ui.Print(main.frmPrint.CrystalReportViewer)
                                 End Sub)
             Dim plan = CStr(Value("SELECT JadwalStokOpname_ID FROM JadwalStokOpnameDetail WHERE Barang_ID = @p1", id))
             Assert.Equal("B", Value("SELECT Lokasi_ID FROM JadwalStokOpname WHERE JadwalStokOpname_ID = @p1", plan))
