@@ -34,7 +34,7 @@ Partial Class FormStokOpname
     Friend WithEvents panelbuat As System.Windows.Forms.Panel
     Friend WithEvents DateSampai As System.Windows.Forms.DateTimePicker
     Friend WithEvents DateDari As System.Windows.Forms.DateTimePicker
-    Friend WithEvents datagridpolihat As System.Windows.Forms.DataGrid
+    Friend WithEvents datagridpolihat As NorroRel.MyDataGrid
     Friend WithEvents ButtonLihat As System.Windows.Forms.Button
     Friend WithEvents ButtonFilter As System.Windows.Forms.Button
     Friend WithEvents ButtonPrint As System.Windows.Forms.Button
@@ -101,7 +101,7 @@ Partial Class FormStokOpname
         Me.ButtonCariPO = New System.Windows.Forms.Button
         Me.ButtonCetakHasil = New System.Windows.Forms.Button
         Me.TextPOID = New System.Windows.Forms.TextBox
-        Me.datagridpolihat = New System.Windows.Forms.DataGrid
+        Me.datagridpolihat = New NorroRel.MyDataGrid
         Me.DataGridPODetail = New System.Windows.Forms.DataGrid
         Me.TextKodeLihat = New System.Windows.Forms.TextBox
         Me.TextBarang = New System.Windows.Forms.TextBox
