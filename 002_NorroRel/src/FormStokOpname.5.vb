@@ -38,36 +38,36 @@ Partial Public Class FormStokOpname
             "left join Penerimaan on Penerimaandetail.Penerimaan_id = Penerimaan.Penerimaan_id " & _
             "left join barang on Penerimaandetail.barang_id = barang.barang_id " & _
             "left join masterbarang on barang.masterbarang_id = masterbarang.masterbarang_id " & _
-            "where nama = '" & SqlQuote(Nama) & "' and CONVERT(VARCHAR(10),TANGGAL, 20) >= '" & SqlQuote(Tanggal) & "' and CONVERT(VARCHAR,TANGGAL,108) >= '" & SqlQuote(Jam) & "' "
+            "where nama = '" & SqlQuote(Nama) & "' and TANGGAL >= '" & SqlQuote(Tanggal) & " " & SqlQuote(Jam) & "' "
         Call SQLCommand(conn, rs2, query.ToLower)
         Jumlah += IA(rs2.Fields(0).Value)
         query = "select sum(Pengeluarandetail.jumlah) as jumlah from Pengeluarandetail " & _
             "left join Pengeluaran on Pengeluarandetail.Pengeluaran_id = Pengeluaran.Pengeluaran_id " & _
             "left join barang on Pengeluarandetail.barang_id = barang.barang_id " & _
             "left join masterbarang on barang.masterbarang_id = masterbarang.masterbarang_id " & _
-            "where nama = '" & SqlQuote(Nama) & "' and CONVERT(VARCHAR(10),TANGGAL, 20) >= '" & SqlQuote(Tanggal) & "' and CONVERT(VARCHAR,TANGGAL,108) >= '" & SqlQuote(Jam) & "' "
+            "where nama = '" & SqlQuote(Nama) & "' and TANGGAL >= '" & SqlQuote(Tanggal) & " " & SqlQuote(Jam) & "' "
         Call SQLCommand(conn, rs2, query.ToLower)
         Jumlah -= IA(rs2.Fields(0).Value)
         query = "SELECT SUM(TRANSAKSIDETAIL.JUMLAH) AS JUMLAH FROM TRANSAKSIDETAIL " & _
             "LEFT JOIN BARANG ON BARANG.BARANG_ID=TRANSAKSIDETAIL.BARANG_ID " & _
             "LEFT JOIN TRANSAKSI ON TRANSAKSIDETAIL.TRANSAKSI_ID=TRANSAKSI.TRANSAKSI_ID " & _
             "LEFT JOIN MASTERBARANG MB ON BARANG.MASTERBARANG_ID = MB.MASTERBARANG_ID " & _
-            "where nama = '" & SqlQuote(Nama) & "' and TRANSAKSI.statusselesai = 1 and CONVERT(VARCHAR(10),TANGGALOUT, 20) >= '" & SqlQuote(Tanggal) & "' and CONVERT(VARCHAR,TANGGALOUT,108) >= '" & SqlQuote(Jam) & "' "
+            "where nama = '" & SqlQuote(Nama) & "' and TRANSAKSI.statusselesai = 1 and TANGGALOUT >= '" & SqlQuote(Tanggal) & " " & SqlQuote(Jam) & "' "
         Call SQLCommand(conn, rs2, query.ToLower)
         Jumlah -= IA(rs2.Fields(0).Value)
         query = "SELECT SUM(TRANSAKSIPAKETDETAIL.JUMLAH) AS JUMLAH FROM TRANSAKSIPAKETDETAIL LEFT JOIN BARANG ON BARANG.BARANG_ID=TRANSAKSIPAKETDETAIL.BARANG_ID LEFT JOIN TRANSAKSI ON TRANSAKSIPAKETDETAIL.TRANSAKSI_ID=TRANSAKSI.TRANSAKSI_ID " & _
         "LEFT JOIN MASTERBARANG MB ON BARANG.MASTERBARANG_ID = MB.MASTERBARANG_ID " & _
-            "where nama = '" & SqlQuote(Nama) & "' and TRANSAKSI.statusselesai = 1 and CONVERT(VARCHAR(10),TANGGALOUT, 20) >= '" & SqlQuote(Tanggal) & "' and CONVERT(VARCHAR,TANGGALOUT,108) >= '" & SqlQuote(Jam) & "' "
+            "where nama = '" & SqlQuote(Nama) & "' and TRANSAKSI.statusselesai = 1 and TANGGALOUT >= '" & SqlQuote(Tanggal) & " " & SqlQuote(Jam) & "' "
         Call SQLCommand(conn, rs2, query.ToLower)
         Jumlah -= IA(rs2.Fields(0).Value)
         query = "SELECT SUM(TRANSAKSIRESEPDETAIL.JUMLAH) AS JUMLAH FROM TRANSAKSIRESEPDETAIL LEFT JOIN BARANG ON BARANG.BARANG_ID=TRANSAKSIRESEPDETAIL.BARANG_ID LEFT JOIN TRANSAKSI ON TRANSAKSIRESEPDETAIL.TRANSAKSI_ID=TRANSAKSI.TRANSAKSI_ID " & _
         "LEFT JOIN MASTERBARANG MB ON BARANG.MASTERBARANG_ID = MB.MASTERBARANG_ID " & _
-            "where nama = '" & SqlQuote(Nama) & "' and TRANSAKSI.statusselesai = 1 and CONVERT(VARCHAR(10),TANGGALOUT, 20) >= '" & SqlQuote(Tanggal) & "' and CONVERT(VARCHAR,TANGGALOUT,108) >= '" & SqlQuote(Jam) & "' "
+            "where nama = '" & SqlQuote(Nama) & "' and TRANSAKSI.statusselesai = 1 and TANGGALOUT >= '" & SqlQuote(Tanggal) & " " & SqlQuote(Jam) & "' "
         Call SQLCommand(conn, rs2, query.ToLower)
         Jumlah -= IA(rs2.Fields(0).Value)
         query = "SELECT SUM(STOKOPNAMEDETAIL.BEDA) AS JUMLAH FROM STOKOPNAMEDETAIL LEFT JOIN BARANG ON BARANG.BARANG_ID=STOKOPNAMEDETAIL.BARANG_ID LEFT JOIN STOKOPNAME ON STOKOPNAMEDETAIL.STOKOPNAME_ID=STOKOPNAME.STOKOPNAME_ID " & _
         "LEFT JOIN MASTERBARANG MB ON BARANG.MASTERBARANG_ID = MB.MASTERBARANG_ID " & _
-            "where nama = '" & SqlQuote(Nama) & "' and CONVERT(VARCHAR(10),TANGGAL, 20) >= '" & SqlQuote(Tanggal) & "' and CONVERT(VARCHAR,TANGGAL,108) >= '" & SqlQuote(Jam) & "' "
+            "where nama = '" & SqlQuote(Nama) & "' and TANGGAL >= '" & SqlQuote(Tanggal) & " " & SqlQuote(Jam) & "' "
         Call SQLCommand(conn, rs2, query.ToLower)
         Jumlah += IA(rs2.Fields(0).Value)
 
@@ -369,6 +369,9 @@ Partial Public Class FormStokOpname
 
         query = "SELECT TOP 1 Field01 FROM Print"
         Call SQLCommand(conn_temp, rs, query)
+
+        Print_StokOpname("", "")
+        Cetak_Panel()
 
     End Sub
 

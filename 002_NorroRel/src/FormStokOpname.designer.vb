@@ -26,7 +26,7 @@ Partial Class FormStokOpname
     Friend WithEvents ButtonBuat As System.Windows.Forms.Button
     Friend WithEvents PanelLihat As System.Windows.Forms.Panel
     Friend WithEvents TextPOID As System.Windows.Forms.TextBox
-    Friend WithEvents DataGridPODetail As System.Windows.Forms.DataGrid
+    Friend WithEvents DataGridPODetail As MyDataGrid
     Friend WithEvents ButtonLog As System.Windows.Forms.Button
     Friend WithEvents ButtonCariPO As System.Windows.Forms.Button
     Friend WithEvents Label4 As System.Windows.Forms.Label
@@ -102,7 +102,7 @@ Partial Class FormStokOpname
         Me.ButtonCetakHasil = New System.Windows.Forms.Button
         Me.TextPOID = New System.Windows.Forms.TextBox
         Me.datagridpolihat = New NorroRel.MyDataGrid
-        Me.DataGridPODetail = New System.Windows.Forms.DataGrid
+        Me.DataGridPODetail = New MyDataGrid
         Me.TextKodeLihat = New System.Windows.Forms.TextBox
         Me.TextBarang = New System.Windows.Forms.TextBox
         Me.ButtonLog = New System.Windows.Forms.Button

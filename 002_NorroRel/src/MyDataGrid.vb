@@ -18,13 +18,15 @@ Public Class MyDataGrid
     ' the new row past a line's last column is taken while the grid is in use, and leaving the grid drops the
     ' untouched new row. Mono ignores that move; the same step then comes later from the form's own call (Save,
     ' Update) with the grid left, and the row Mono adds for it stays and is saved empty. A new row added by a
-    ' move made from outside the grid is dropped here, which is where Windows ends up.
+    ' move made from outside the grid is dropped here, which is where Windows ends up. Entering the grid is no
+    ' move from outside: Mono raises Enter before the grid has the focus, with the grid already the active control.
     Public Shadows Property CurrentCell As DataGridCell
         Get
             Return MyBase.CurrentCell
         End Get
         Set(ByVal value As DataGridCell)
-            Dim left = Not ContainsFocus
+            Dim active = GetContainerControl()?.ActiveControl
+            Dim left = Not ContainsFocus AndAlso active IsNot Me AndAlso Not Contains(active)
             MyBase.CurrentCell = value
             If left AndAlso ListManager IsNot Nothing AndAlso ListManager.Position >= 0 AndAlso TypeOf ListManager.Current Is DataRowView AndAlso CType(ListManager.Current, DataRowView).IsNew Then ListManager.CancelCurrentEdit()
         End Set
@@ -53,10 +55,16 @@ Public Class MyDataGrid
     End Sub
 
     ' Entering the grid starts editing the current cell, which needs its row; a list filled while hidden is
-    ' entered before it is painted.
+    ' entered before it is painted. A read-only grid of an empty list has no row: Mono's grid edits row 0 anyway
+    ' and fails after the Enter event is raised, marked as editing, so leaving the grid would fail too. Windows
+    ' edits nothing there.
     Protected Overrides Sub OnEnter(ByVal e As EventArgs)
         MakeRows()
-        MyBase.OnEnter(e)
+        Try
+            MyBase.OnEnter(e)
+        Catch ex As IndexOutOfRangeException When ListManager IsNot Nothing AndAlso ListManager.Count = 0
+            GetType(DataGrid).GetField("is_editing", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(Me, False)
+        End Try
     End Sub
 
     Protected Overrides Sub OnMouseMove(ByVal e As System.Windows.Forms.MouseEventArgs)
@@ -100,9 +108,10 @@ Public Class MyDataGrid
         MyBase.OnMouseDown(e)
         ' Windows makes the clicked row the list's current one before Click is raised. When an emptied list is
         ' filled, Mono leaves the list's position at -1 while the grid shows row 0 as current, and a click on that
-        ' cell moves nothing. The clicked row is made current here.
+        ' cell, or on no row, moves nothing. The clicked row, or else the grid's current one, is made current here.
         Dim hit = HitTest(e.X, e.Y)
-        If (hit.Type = HitTestType.Cell OrElse hit.Type = HitTestType.RowHeader) AndAlso ListManager IsNot Nothing AndAlso hit.Row < ListManager.Count AndAlso ListManager.Position <> hit.Row Then ListManager.Position = hit.Row
+        Dim row = If(hit.Type = HitTestType.Cell OrElse hit.Type = HitTestType.RowHeader, hit.Row, CurrentCell.RowNumber)
+        If ListManager IsNot Nothing AndAlso row < ListManager.Count AndAlso ListManager.Position <> row Then ListManager.Position = row
     End Sub
 
 End Class

@@ -45,8 +45,9 @@ Namespace CrystalDecisions.Windows.Forms
             ShowReport()
         End Sub
 
+        ' An empty viewer prints nothing.
         Public Overridable Sub PrintReport()
-            Printers.PrintJob("", CType(source, ReportDocument).Render())
+            If source IsNot Nothing Then Printers.PrintJob("", CType(source, ReportDocument).Render())
         End Sub
 
         Private Sub ShowReport()
