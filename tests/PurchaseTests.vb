@@ -57,18 +57,10 @@ Public Class PurchaseTests
         Return CType(g.DataSource, DataSet).Tables(g.DataMember)
     End Function
 
-    ' Clicks the row whose first column is id, as a person clicks a line of the list on screen: the grid takes the
-    ' focus and the mouse goes down and up on the row's first cell.
+    ' Clicks the row whose first column is id, as a person clicks a line of the list on screen.
     Private Shared Sub Pick(g As DataGrid, id As String)
         Dim rows = Grid(g).DefaultView
-        Dim i = Enumerable.Range(0, rows.Count).First(Function(r) rows(r)(0).ToString() = id)
-        g.Refresh()
-        Dim cell = g.GetCellBounds(i, 0)
-        g.Focus()
-        Dim e As New MouseEventArgs(MouseButtons.Left, 1, cell.X + 2, cell.Y + 2, 0)
-        For Each m In {"OnMouseDown", "OnClick", "OnMouseUp"}
-            GetType(Control).GetMethod(m, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(g, {If(m = "OnClick", EventArgs.Empty, e)})
-        Next
+        Ui.ClickRow(g, Enumerable.Range(0, rows.Count).First(Function(r) rows(r)(0).ToString() = id))
     End Sub
 
     Private Shared Function Printed(action As Action) As List(Of String)
@@ -373,6 +365,35 @@ Public Class PurchaseTests
         Assert.Equal(note, report.Fields(1).Value)
 
         Assert.Equal({"Mengubah Stok Rusak/PURCHASE TESTER", "Membuat Stok Rusak/PURCHASE TESTER"}, LogOf(f, "ButtonLog").ToArray())
+        f.Close()
+    End Sub
+
+    ' A line typed into the entry grid: entering the grid starts it, the barcode brings the item's name and unit,
+    ' and saving takes the quantity off the stock.
+    <Fact>
+    Public Sub DamagedStockLineTypedIntoTheGridIsSaved()
+        Dim master = Item()
+        Receive(master, 10)
+        Dim f As New NorroRel.FormStokRusak(main)
+        f.Show()
+        f.ComboKategori.Text = "LEAK " & Tag
+        f.ActiveControl = f.DataGridStokRusak
+        Dim line = CType(f.BindingContext(f.DataGridStokRusak.DataSource, f.DataGridStokRusak.DataMember).Current, DataRowView)
+        line("Kode") = "BC" & Tag
+        CType(f.DataGridStokRusak, DataGrid).CurrentCell = New DataGridCell(0, 1)
+        Assert.Equal({"ITEM " & Tag, "PCS"}, {line("Nama"), line("Satuan")})
+        line("Jumlah") = "3"
+        Ui.Answering(Sub() Ui.Click(f, "ButtonMasuk"))
+        Assert.Equal(7.0, Stock(master))
+
+        ' a search that finds nothing: the empty list is entered and left
+        Ui.Click(f, "ButtonLihatTab")
+        f.DateDari.Value = Date.Today.AddDays(1)
+        f.DateSampai.Value = Date.Today.AddDays(1)
+        Ui.Click(f, "ButtonFilter")
+        Assert.Equal(0, Grid(f.DataGridLihat).Rows.Count)
+        f.ActiveControl = f.DataGridLihat
+        f.ActiveControl = f.ButtonFilter
         f.Close()
     End Sub
 End Class

@@ -73,9 +73,9 @@ Public Class StokOpnameTests
         Ui.Answering(Sub() Ui.Click(f, name))
     End Sub
 
-    ' Counts qty of the item on the entry panel and saves it; returns the count's number.
-    Private Function Count(f As NorroRel.FormStokOpname, qty As Integer) As String
-        f.DateTimeTanggal.Value = Date.Now
+    ' Counts qty of the item on the entry panel, now or at the time given, and saves it; returns the count's number.
+    Private Function Count(f As NorroRel.FormStokOpname, qty As Integer, Optional at As Date = Nothing) As String
+        f.DateTimeTanggal.Value = If(at = Nothing, Date.Now, at)
         f.tCust.Rows.Add(qty.ToString(), "BC" & Tag, "ITEM " & Tag)
         Ui.Answering(Sub() Ui.Click(f, "ButtonMasuk"))
         Return Latest()
@@ -148,6 +148,29 @@ Public Class StokOpnameTests
         End Using
     End Sub
 
+    ' A line of a finished count clicked in its detail list, after a second search filled the list again, is the
+    ' line Reset takes back.
+    <Fact>
+    Public Sub Clicked_line_of_a_finished_count_is_reset()
+        Dim id = Item()
+        Using f = Open()
+            Dim so = Count(f, 7)
+            Ui.Answering(Sub() Ui.Click(f, "ButtonLihat"))
+            f.DateDari.Value = Date.Today
+            f.DateSampai.Value = Date.Today
+            f.TextKodeCari.Text = "BC" & Tag
+            For Each search In {1, 2}
+                Ui.Answering(Sub() Ui.Click(f, "ButtonCariPO"))
+                Pick(f, f.datagridpolihat, "datagridpolihat", so)
+            Next
+            Ui.ClickRow(f.DataGridPODetail, 0)
+            Assert.Equal("ITEM " & Tag, f.TextBarang.Text)
+            Ui.Answering(Sub() Ui.Click(f, "ButtonReset"))
+            Assert.Null(Value("SELECT StokOpname_ID FROM StokOpnameDetail WHERE StokOpname_ID = @p1", so))
+            Assert.Equal(10.0, Stock(id))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub Temporary_count_is_listed_edited_into_a_count_and_deleted()
         Dim id = Item()
@@ -209,6 +232,22 @@ Public Class StokOpnameTests
         End Using
     End Sub
 
+    ' A count made yesterday 20:00 and confirmed keeps what came in after it: the 10 received yesterday 23:59:59 and
+    ' 10 more today at 00:30, an earlier time of day on a later date.
+    <Fact>
+    Public Sub Confirmed_temporary_count_keeps_the_movements_after_its_time()
+        Dim id = Item()
+        Using f = Open()
+            Dim temp = BackToTemp(f, Count(f, 25, Date.Today.AddDays(-1).AddHours(20)))
+            Pos.Exec("INSERT INTO Penerimaan (Penerimaan_ID, Tanggal) VALUES (@p1, @p2)", "S" & Tag, Date.Today.ToString("yyyy-MM-dd") & " 00:30:00")
+            Pos.Exec("INSERT INTO PenerimaanDetail VALUES (@p1, @p2, 10, 'PCS', 0, @p3)", Generate_DetailID(conn, "PenerimaanDetail"), id, "S" & Tag)
+            Ui.Answering(Sub() Ui.Click(f, "ButtonTemp"))
+            Pick(f, f.DataGridTempLihat, "DataGridTempLihat", temp)
+            Ui.Answering(Sub() Ui.Click(f, "ButtonSave"))
+            Assert.Equal(45.0, Stock(id))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub Count_sheet_and_result_are_printed()
         Item()
@@ -232,6 +271,19 @@ Public Class StokOpnameTests
             Dim report As ADODB.Recordset = Nothing
             SQLCommand(main.conn_temp, report, "SELECT Field01, Field17, Field19, Field20 FROM Print")
             Assert.Equal({"ITEM " & Tag, "2000", "8", "-2"}, Enumerable.Range(0, 4).Select(Function(i) CStr(report.Fields(i).Value)))
+
+            ' the input panel's blank sheet of the filtered items
+            Ui.Answering(Sub() Ui.Click(f, "ButtonBuat"))
+            f.TextKode.Text = "BC" & Tag
+            Ui.Click(f, "ButtonFilter")
+            pages = Printed(Sub()
+                                Ui.Click(f, "ButtonPrint")
+                                Ui.Print(f.CrystalReportViewer)
+                            End Sub)
+            Assert.Contains("ReportStokOpname", pages(0))
+            Assert.DoesNotContain(so, pages(0))
+            SQLCommand(main.conn_temp, report, "SELECT Field01 FROM Print")
+            Assert.Equal("ITEM " & Tag, report.Fields(0).Value)
         End Using
     End Sub
 

@@ -16,6 +16,19 @@ Public Class Ui
         viewer.Controls.OfType(Of ToolStrip)().Single().Items(0).PerformClick()
     End Sub
 
+    ' Clicks a line of a grid as a person does on screen: the line is scrolled into view, the grid takes the focus
+    ' and the mouse goes down and up on the line's first cell.
+    Public Shared Sub ClickRow(g As DataGrid, row As Integer)
+        g.Refresh()
+        If TypeOf g Is NorroRel.MyDataGrid Then CType(g, NorroRel.MyDataGrid).ScrollToRow(row)
+        Dim cell = g.GetCellBounds(row, 0)
+        g.Focus()
+        Dim e As New MouseEventArgs(MouseButtons.Left, 1, cell.X + 2, cell.Y + 2, 0)
+        For Each m In {"OnMouseDown", "OnClick", "OnMouseUp"}
+            GetType(Control).GetMethod(m, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(g, {If(m = "OnClick", EventArgs.Empty, e)})
+        Next
+    End Sub
+
     ' A form's control by name; the designer declares them Friend, which late binding does not reach.
     Public Shared Function Part(form As Object, name As String) As Control
         Return CType(form.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(form), Control)
