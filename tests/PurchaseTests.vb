@@ -306,6 +306,12 @@ Public Class PurchaseTests
         Assert.Contains("ReportTransferAkt", pages(0))
         Assert.Contains("Keterangan = NOTE " & Tag, pages(0))
         Assert.Equal({"Editing Transfer Item/PURCHASE TESTER", "Creating Transfer/PURCHASE TESTER"}, LogOf(f, "ButtonLog").ToArray())
+
+        ' a click in a list that found nothing picks nothing
+        f.ComboTahun.Text = CStr(Date.Today.Year + 1)
+        Ui.Click(f, "ButtonCariPO")
+        Assert.Equal(0, Grid(f.DataGridPOLihat).Rows.Count)
+        Ui.Click(f, "DataGridPOLihat")
         f.Close()
     End Sub
 

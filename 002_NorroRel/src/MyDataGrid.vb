@@ -100,6 +100,12 @@ Public Class MyDataGrid
         Return Not (m.Msg = &H100 AndAlso NoDelete(CType(m.WParam.ToInt32(), Keys))) AndAlso MyBase.ProcessKeyPreview(m)
     End Function
 
+    ' A click in a list with no rows does nothing on Windows. Mono raises Click there, and the forms' Click
+    ' handlers read a current row that is not there.
+    Protected Overrides Sub OnClick(ByVal e As EventArgs)
+        If ListManager Is Nothing OrElse ListManager.Count > 0 Then MyBase.OnClick(e)
+    End Sub
+
     Protected Overrides Sub OnMouseDown(ByVal e As System.Windows.Forms.MouseEventArgs)
         ' The throw that MakeRows mends also leaves the grid's CurrentCell setter marked busy for good, so no
         ' click would move the current cell or the list's position. No setter runs while a click comes in.
