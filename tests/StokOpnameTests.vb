@@ -85,6 +85,16 @@ Public Class StokOpnameTests
         Return CStr(Value("SELECT TOP 1 StokOpname_ID FROM StokOpnameDetail D, Barang B, MasterBarang M WHERE D.Barang_ID = B.Barang_ID AND B.MasterBarang_ID = M.MasterBarang_ID AND M.Barcode = @p1 ORDER BY StokOpname_ID DESC", "BC" & Tag))
     End Function
 
+    ' Searches the finished counts of the item today and picks the count so.
+    Private Sub Find(f As NorroRel.FormStokOpname, so As String)
+        Ui.Answering(Sub() Ui.Click(f, "ButtonLihat"))
+        f.DateDari.Value = Date.Today
+        f.DateSampai.Value = Date.Today
+        f.TextKodeCari.Text = "BC" & Tag
+        Ui.Answering(Sub() Ui.Click(f, "ButtonCariPO"))
+        Pick(f, f.datagridpolihat, "datagridpolihat", so)
+    End Sub
+
     ' The finished count goes back to the temporary list; returns its temporary number.
     Private Function BackToTemp(f As NorroRel.FormStokOpname, count As String) As String
         f.TextPOID.Text = count
@@ -119,13 +129,8 @@ Public Class StokOpnameTests
         Dim id = Item()
         Using f = Open()
             Dim so = Count(f, 7)
-            Ui.Answering(Sub() Ui.Click(f, "ButtonLihat"))
-            f.DateDari.Value = Date.Today
-            f.DateSampai.Value = Date.Today
-            f.TextKodeCari.Text = "BC" & Tag
-            Ui.Answering(Sub() Ui.Click(f, "ButtonCariPO"))
+            Find(f, so)
             Assert.Equal(1, Grid(f.datagridpolihat).Rows.Count)
-            Pick(f, f.datagridpolihat, "datagridpolihat", so)
             Assert.Equal(7.0, IA(Grid(f.DataGridPODetail).Rows(0)("Jumlah")))
 
             Dim seen As New List(Of String)
@@ -155,14 +160,8 @@ Public Class StokOpnameTests
         Dim id = Item()
         Using f = Open()
             Dim so = Count(f, 7)
-            Ui.Answering(Sub() Ui.Click(f, "ButtonLihat"))
-            f.DateDari.Value = Date.Today
-            f.DateSampai.Value = Date.Today
-            f.TextKodeCari.Text = "BC" & Tag
-            For Each search In {1, 2}
-                Ui.Answering(Sub() Ui.Click(f, "ButtonCariPO"))
-                Pick(f, f.datagridpolihat, "datagridpolihat", so)
-            Next
+            Find(f, so)
+            Find(f, so)
             Ui.ClickRow(f.DataGridPODetail, 0)
             Assert.Equal("ITEM " & Tag, f.TextBarang.Text)
             Ui.Answering(Sub() Ui.Click(f, "ButtonReset"))
