@@ -16,7 +16,7 @@ Partial Class FormCariBarang
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FormCariBarang))
-        Me.DataGrid1 = New System.Windows.Forms.DataGrid
+        Me.DataGrid1 = New MyDataGrid
         Me.TextBarang = New System.Windows.Forms.TextBox
         Me.Label12 = New System.Windows.Forms.Label
         Me.TextBox1 = New System.Windows.Forms.TextBox
@@ -86,6 +86,7 @@ Partial Class FormCariBarang
         Me.DataGrid1.Location = New System.Drawing.Point(0, 72)
         Me.DataGrid1.Name = "DataGrid1"
         Me.DataGrid1.ReadOnly = True
+        Me.DataGrid1.EnterIsTab = False
         Me.DataGrid1.Size = New System.Drawing.Size(776, 264)
         Me.DataGrid1.TabIndex = 1
         '
@@ -735,7 +736,7 @@ Partial Class FormCariBarang
     Friend WithEvents PanelLihat As System.Windows.Forms.Panel
     Friend WithEvents ComboUnit As System.Windows.Forms.ComboBox
     Friend WithEvents Label4 As System.Windows.Forms.Label
-    Friend WithEvents DataGrid1 As System.Windows.Forms.DataGrid
+    Friend WithEvents DataGrid1 As MyDataGrid
     Friend WithEvents Label12 As System.Windows.Forms.Label
     Friend WithEvents TextBarang As System.Windows.Forms.TextBox
 End Class

@@ -30,8 +30,8 @@ Partial Public Class FormCariPO
     Friend WithEvents ComboSupplier As System.Windows.Forms.ComboBox
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents TextID As System.Windows.Forms.TextBox
-    Friend WithEvents DataGridPODetail As System.Windows.Forms.DataGrid
-    Friend WithEvents DataGridPO As System.Windows.Forms.DataGrid
+    Friend WithEvents DataGridPODetail As MyDataGrid
+    Friend WithEvents DataGridPO As MyDataGrid
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FormCariPO))
         Me.DataSet = New System.Data.DataSet
@@ -45,8 +45,8 @@ Partial Public Class FormCariPO
         Me.ComboSupplier = New System.Windows.Forms.ComboBox
         Me.Label2 = New System.Windows.Forms.Label
         Me.TextID = New System.Windows.Forms.TextBox
-        Me.DataGridPODetail = New System.Windows.Forms.DataGrid
-        Me.DataGridPO = New System.Windows.Forms.DataGrid
+        Me.DataGridPODetail = New MyDataGrid
+        Me.DataGridPO = New MyDataGrid
         Me.Label39 = New System.Windows.Forms.Label
         Me.Label47 = New System.Windows.Forms.Label
         CType(Me.DataSet, System.ComponentModel.ISupportInitialize).BeginInit()

@@ -21,7 +21,7 @@ Partial Public Class FormLog
     Friend WithEvents Label47 As System.Windows.Forms.Label
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FormLog))
-        Me.DataGridLog = New System.Windows.Forms.DataGrid
+        Me.DataGridLog = New MyDataGrid
         Me.ButtonTutup = New System.Windows.Forms.Button
         Me.Label39 = New System.Windows.Forms.Label
         Me.Label47 = New System.Windows.Forms.Label
@@ -119,5 +119,5 @@ Partial Public Class FormLog
     End Sub
 
     Friend WithEvents ButtonTutup As System.Windows.Forms.Button
-    Friend WithEvents DataGridLog As System.Windows.Forms.DataGrid
+    Friend WithEvents DataGridLog As MyDataGrid
 End Class

@@ -36,8 +36,8 @@ Partial Class FormPaket
     Friend WithEvents ButtonUbahProgram As System.Windows.Forms.Button
     Friend WithEvents PanelLihat As System.Windows.Forms.Panel
     Friend WithEvents TextPOID As System.Windows.Forms.TextBox
-    Friend WithEvents DataGridPaketDetail As System.Windows.Forms.DataGrid
-    Friend WithEvents DataGridPaketLihat As System.Windows.Forms.DataGrid
+    Friend WithEvents DataGridPaketDetail As MyDataGrid
+    Friend WithEvents DataGridPaketLihat As MyDataGrid
     Friend WithEvents ButtonEdit As System.Windows.Forms.Button
     Friend WithEvents ButtonDeleteEstimasi As System.Windows.Forms.Button
     Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
@@ -65,8 +65,8 @@ Partial Class FormPaket
         Me.Label12 = New System.Windows.Forms.Label
         Me.ButtonRepeat = New System.Windows.Forms.Button
         Me.TextPOID = New System.Windows.Forms.TextBox
-        Me.DataGridPaketDetail = New System.Windows.Forms.DataGrid
-        Me.DataGridPaketLihat = New System.Windows.Forms.DataGrid
+        Me.DataGridPaketDetail = New MyDataGrid
+        Me.DataGridPaketLihat = New MyDataGrid
         Me.ButtonEdit = New System.Windows.Forms.Button
         Me.ButtonDeleteEstimasi = New System.Windows.Forms.Button
         Me.Label39 = New System.Windows.Forms.Label

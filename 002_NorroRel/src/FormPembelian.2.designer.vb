@@ -18,7 +18,7 @@ Partial Class FormPembelian
         Me.Label3 = New System.Windows.Forms.Label
         Me.ButtonLog = New System.Windows.Forms.Button
         Me.ButtonCariPO = New System.Windows.Forms.Button
-        Me.DataGridPODetail = New System.Windows.Forms.DataGrid
+        Me.DataGridPODetail = New MyDataGrid
         Me.DataGridPOLihat = New MyDataGrid
         Me.ComboTahun = New System.Windows.Forms.ComboBox
         Me.ComboBulan = New System.Windows.Forms.ComboBox

@@ -45,7 +45,7 @@ Partial Public Class FormPembelian
     Friend WithEvents ButtonLihat As System.Windows.Forms.Button
     Friend WithEvents ButtonLog As System.Windows.Forms.Button
     Friend WithEvents ButtonCariPO As System.Windows.Forms.Button
-    Friend WithEvents DataGridPODetail As System.Windows.Forms.DataGrid
+    Friend WithEvents DataGridPODetail As MyDataGrid
     Friend WithEvents DataGridPOLihat As MyDataGrid
     Friend WithEvents ComboTahun As System.Windows.Forms.ComboBox
     Friend WithEvents ComboBulan As System.Windows.Forms.ComboBox

@@ -25,7 +25,7 @@ Partial Class FormPengeluaran
     Friend WithEvents ButtonLihat As System.Windows.Forms.Button
     Friend WithEvents ButtonLog As System.Windows.Forms.Button
     Friend WithEvents ButtonCariPO As System.Windows.Forms.Button
-    Friend WithEvents DataGridPODetail As System.Windows.Forms.DataGrid
+    Friend WithEvents DataGridPODetail As MyDataGrid
     Friend WithEvents DataGridPOLihat As MyDataGrid
     Friend WithEvents ComboTahun As System.Windows.Forms.ComboBox
     Friend WithEvents ComboBulan As System.Windows.Forms.ComboBox
@@ -96,7 +96,7 @@ Partial Class FormPengeluaran
         Me.Label3 = New System.Windows.Forms.Label
         Me.ButtonLog = New System.Windows.Forms.Button
         Me.ButtonCariPO = New System.Windows.Forms.Button
-        Me.DataGridPODetail = New System.Windows.Forms.DataGrid
+        Me.DataGridPODetail = New MyDataGrid
         Me.DataGridPOLihat = New MyDataGrid
         Me.ComboTahun = New System.Windows.Forms.ComboBox
         Me.ComboBulan = New System.Windows.Forms.ComboBox

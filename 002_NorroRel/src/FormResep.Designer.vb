@@ -31,8 +31,8 @@ Partial Class FormResep
     Friend WithEvents ButtonUbahProgram As System.Windows.Forms.Button
     Friend WithEvents PanelLihat As System.Windows.Forms.Panel
     Friend WithEvents TextPOID As System.Windows.Forms.TextBox
-    Friend WithEvents DataGridResepDetail As System.Windows.Forms.DataGrid
-    Friend WithEvents DataGridResepLihat As System.Windows.Forms.DataGrid
+    Friend WithEvents DataGridResepDetail As MyDataGrid
+    Friend WithEvents DataGridResepLihat As MyDataGrid
     Friend WithEvents ButtonEdit As System.Windows.Forms.Button
     Friend WithEvents ButtonDeleteEstimasi As System.Windows.Forms.Button
     Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
@@ -62,8 +62,8 @@ Partial Class FormResep
         Me.PanelLihat = New System.Windows.Forms.Panel
         Me.ButtonRepeat = New System.Windows.Forms.Button
         Me.TextPOID = New System.Windows.Forms.TextBox
-        Me.DataGridResepDetail = New System.Windows.Forms.DataGrid
-        Me.DataGridResepLihat = New System.Windows.Forms.DataGrid
+        Me.DataGridResepDetail = New MyDataGrid
+        Me.DataGridResepLihat = New MyDataGrid
         Me.ButtonEdit = New System.Windows.Forms.Button
         Me.ButtonDeleteEstimasi = New System.Windows.Forms.Button
         Me.Label39 = New System.Windows.Forms.Label

@@ -83,7 +83,7 @@ Partial Class FormStokOpname
         Me.ButtonCancel = New System.Windows.Forms.Button
         Me.panelbuat = New System.Windows.Forms.Panel
         Me.DataGridTempLihat = New NorroRel.MyDataGrid
-        Me.DataGridTempDetail = New System.Windows.Forms.DataGrid
+        Me.DataGridTempDetail = New MyDataGrid
         Me.TextTempID = New System.Windows.Forms.TextBox
         Me.ButtonEdit = New System.Windows.Forms.Button
         Me.ButtonCetakTemp = New System.Windows.Forms.Button

@@ -90,7 +90,7 @@ Partial Public Class FormStokOpname
     Friend WithEvents ButtonHapusTemp As System.Windows.Forms.Button
     Friend WithEvents ButtonEdit As System.Windows.Forms.Button
     Friend WithEvents TextTempID As System.Windows.Forms.TextBox
-    Friend WithEvents DataGridTempDetail As System.Windows.Forms.DataGrid
+    Friend WithEvents DataGridTempDetail As MyDataGrid
     Friend WithEvents DataGridTempLihat As NorroRel.MyDataGrid
     Friend WithEvents ButtonTemp As System.Windows.Forms.Button
     Friend WithEvents ButtonCetakTemp As System.Windows.Forms.Button

@@ -27,7 +27,7 @@ Partial Class FormStokRusak
     Friend WithEvents Label21 As System.Windows.Forms.Label
     Friend WithEvents Label22 As System.Windows.Forms.Label
     Friend WithEvents TextStokRusakID As System.Windows.Forms.TextBox
-    Friend WithEvents DataGridDetail As System.Windows.Forms.DataGrid
+    Friend WithEvents DataGridDetail As MyDataGrid
     Friend WithEvents ButtonLog As System.Windows.Forms.Button
     Friend WithEvents ButtonEdit As System.Windows.Forms.Button
     Friend WithEvents ButtonPrint As System.Windows.Forms.Button
@@ -63,7 +63,7 @@ Partial Class FormStokRusak
         Me.Label21 = New System.Windows.Forms.Label
         Me.Label22 = New System.Windows.Forms.Label
         Me.TextStokRusakID = New System.Windows.Forms.TextBox
-        Me.DataGridDetail = New System.Windows.Forms.DataGrid
+        Me.DataGridDetail = New MyDataGrid
         Me.ButtonLog = New System.Windows.Forms.Button
         Me.ButtonEdit = New System.Windows.Forms.Button
         Me.ButtonPrint = New System.Windows.Forms.Button

@@ -10,7 +10,7 @@ Partial Class FormSynchron
         End If
         MyBase.Dispose(disposing)
     End Sub
-    Friend WithEvents DataGridLog As System.Windows.Forms.DataGrid
+    Friend WithEvents DataGridLog As MyDataGrid
 
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
@@ -21,7 +21,7 @@ Partial Class FormSynchron
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FormSynchron))
-        Me.DataGridLog = New System.Windows.Forms.DataGrid
+        Me.DataGridLog = New MyDataGrid
         Me.ButtonSend = New System.Windows.Forms.Button
         Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog
         Me.Label39 = New System.Windows.Forms.Label

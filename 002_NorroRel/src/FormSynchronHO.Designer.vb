@@ -24,7 +24,7 @@ Partial Class FormSynchronHO
     Friend WithEvents CBMember As System.Windows.Forms.CheckBox
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
     Friend WithEvents Label47 As System.Windows.Forms.Label
-    Friend WithEvents DataGridLog As System.Windows.Forms.DataGrid
+    Friend WithEvents DataGridLog As MyDataGrid
 
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
@@ -32,7 +32,7 @@ Partial Class FormSynchronHO
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FormSynchronHO))
-        Me.DataGridLog = New System.Windows.Forms.DataGrid
+        Me.DataGridLog = New MyDataGrid
         Me.ButtonSend = New System.Windows.Forms.Button
         Me.Label39 = New System.Windows.Forms.Label
         Me.Label47 = New System.Windows.Forms.Label

@@ -55,15 +55,29 @@ Public Class MyDataGrid
     End Sub
 
     ' Entering the grid starts editing the current cell, which needs its row; a list filled while hidden is
-    ' entered before it is painted. A read-only grid of an empty list has no row: Mono's grid edits row 0 anyway
-    ' and fails after the Enter event is raised, marked as editing, so leaving the grid would fail too. Windows
-    ' edits nothing there.
+    ' entered before it is painted. A read-only grid of an empty list has no row: Mono's grid edits row 0 anyway,
+    ' on entering and on a key that moves to another column, and fails marked as editing, so leaving the grid
+    ' would fail too. Windows edits nothing there.
     Protected Overrides Sub OnEnter(ByVal e As EventArgs)
         MakeRows()
         Try
             MyBase.OnEnter(e)
-        Catch ex As IndexOutOfRangeException When ListManager IsNot Nothing AndAlso ListManager.Count = 0
-            GetType(DataGrid).GetField("is_editing", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(Me, False)
+        Catch ex As IndexOutOfRangeException When NoRowEdited()
+        End Try
+    End Sub
+
+    Private Function NoRowEdited() As Boolean
+        If ListManager Is Nothing OrElse ListManager.Count > 0 Then Return False
+        GetType(DataGrid).GetField("is_editing", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(Me, False)
+        Return True
+    End Function
+
+    ' A grid with no list yet, such as a detail grid before a line is picked, has nothing to end on leaving. Mono's
+    ' grid ends the list's edit anyway and fails after the Leave event is raised.
+    Protected Overrides Sub OnLeave(ByVal e As EventArgs)
+        Try
+            MyBase.OnLeave(e)
+        Catch ex As NullReferenceException When ListManager Is Nothing
         End Try
     End Sub
 
@@ -77,10 +91,15 @@ Public Class MyDataGrid
         End Select
         MyBase.OnMouseMove(e)
     End Sub
+
+    ' The item search's list leaves Return to its form, which picks the row with it.
+    Public Property EnterIsTab As Boolean = True
+
     Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
-        ' WParam holds the key code without modifiers, so Enter with Shift also becomes Tab.
-        If msg.WParam.ToInt32() = CInt(Keys.Enter) Then
-            SendKeys.Send("{Tab}")
+        ' WParam holds the key code without modifiers, so Enter with Shift also becomes Tab. The grid takes that Tab
+        ' itself, as it takes a typed one: Mono does not deliver a Tab sent with SendKeys to the grid.
+        If EnterIsTab AndAlso msg.WParam.ToInt32() = CInt(Keys.Enter) Then
+            ProcessDialogKey(Keys.Tab)
             Return True
         End If
         Return MyBase.ProcessCmdKey(msg, keyData)
@@ -93,7 +112,11 @@ Public Class MyDataGrid
     End Function
 
     Protected Overrides Function ProcessDialogKey(ByVal keyData As Keys) As Boolean
-        Return Not NoDelete(keyData) AndAlso MyBase.ProcessDialogKey(keyData)
+        Try
+            Return Not NoDelete(keyData) AndAlso MyBase.ProcessDialogKey(keyData)
+        Catch ex As IndexOutOfRangeException When NoRowEdited()
+            Return True
+        End Try
     End Function
 
     Protected Overrides Function ProcessKeyPreview(ByRef m As Message) As Boolean
