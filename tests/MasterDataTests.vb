@@ -503,4 +503,36 @@ Public Class MasterDataTests
             If r IsNot Nothing Then r.Close()
         End Try
     End Sub
+
+    ' Lists with no rows and grids with no list yet are entered, keyed in and left: the item search that finds
+    ' nothing, the recipe view that finds nothing and its detail grid before a pick. Return in a filled search
+    ' list still picks its row.
+    <Fact>
+    Public Sub EmptyListsAreEnteredKeyedAndLeft()
+        Dim s As New NorroRel.FormCariBarang(main, "FormPO", 0)
+        Dim r As New NorroRel.FormResep(main)
+        Try
+            s.Show()
+            s.TextBarang.Text = Tag & " none"
+            Run(s, "TextBarang_KeyDown", s.TextBarang, New KeyEventArgs(Keys.Down))
+            Assert.Same(s.DataGrid1, s.ActiveControl)
+            Assert.Equal({"Data is empty"}, Said(Sub() Run(s.DataGrid1, "OnDoubleClick", EventArgs.Empty)))
+            s.TextBarang.Text = ""
+            Run(s, "TextBarang_KeyDown", s.TextBarang, New KeyEventArgs(Keys.Down))
+            Dim first = s.TextBox1.Text
+            Ui.Key(s.DataGrid1, Keys.Return)
+            Assert.Equal({first, "True"}, {s.returnBarang, s.IsDisposed.ToString()})
+
+            r.Show()
+            r.TextCari.Text = Tag & " none"
+            Ui.Click(r, "ButtonLihat")
+            Assert.Same(r.DataGridResepLihat, r.ActiveControl)
+            Ui.Key(r.DataGridResepLihat, Keys.Tab)
+            r.ActiveControl = r.DataGridResepDetail
+            r.ActiveControl = r.TextCari
+        Finally
+            s.Close()
+            r.Close()
+        End Try
+    End Sub
 End Class

@@ -402,4 +402,31 @@ Public Class PurchaseTests
         f.ActiveControl = f.ButtonFilter
         f.Close()
     End Sub
+
+    ' A PO line typed cell by cell, Return taking the cursor on as Tab does.
+    <Fact>
+    Public Sub PoLineKeyedWithReturnIsSaved()
+        Dim master = Item()
+        Dim f As New NorroRel.FormPO(main)
+        f.Show()
+        f.ComboDari.Text = "SUP " & Tag
+        f.tCust.Rows.Add("", "ITEM " & Tag, "", "", "PCS", "")
+        f.ActiveControl = f.DataGridPO
+        CType(f.DataGridPO, DataGrid).CurrentCell = New DataGridCell(0, 3)
+        For Each typed In {"7", "", "9000"}
+            If typed <> "" Then
+                Dim box = CType(f.DataGridPO.TableStyles(0).GridColumnStyles(f.DataGridPO.CurrentCell.ColumnNumber), DataGridTextBoxColumn).TextBox
+                GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, {New KeyPressEventArgs(typed(0))})
+                box.Text = typed
+            End If
+            Dim column = f.DataGridPO.CurrentCell.ColumnNumber
+            Ui.Key(f.DataGridPO, Keys.Return)
+            Assert.NotEqual(column, f.DataGridPO.CurrentCell.ColumnNumber)
+        Next
+        f.ActiveControl = f.ButtonMasuk
+        Ui.Answering(Sub() Ui.Click(f, "ButtonMasuk"))
+        Dim line = Pos.Rows("SELECT d.Jumlah, d.Harga, d.Unit FROM PODetail d, PO p WHERE d.PO_ID = p.PO_ID AND p.Supplier_ID = @p1", Tag).Rows.Cast(Of DataRow)().Single()
+        Assert.Equal({"7", "9000", "PCS"}, line.ItemArray.Select(Function(v) CStr(v)).ToArray())
+        f.Close()
+    End Sub
 End Class

@@ -29,6 +29,11 @@ Public Class Ui
         Next
     End Sub
 
+    ' Presses a key on a control as the message loop hands it on: through the control's own key processing.
+    Public Shared Sub Key(c As Control, key As Keys)
+        c.PreProcessMessage(Message.Create(c.Handle, &H100, New IntPtr(key), IntPtr.Zero))
+    End Sub
+
     ' A form's control by name; the designer declares them Friend, which late binding does not reach.
     Public Shared Function Part(form As Object, name As String) As Control
         Return CType(form.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(form), Control)

@@ -57,9 +57,11 @@ Public Class MyDataGrid
     ' Entering the grid starts editing the current cell, which needs its row; a list filled while hidden is
     ' entered before it is painted. A read-only grid of an empty list has no row: Mono's grid edits row 0 anyway,
     ' on entering and on a key that moves to another column, and fails marked as editing, so leaving the grid
-    ' would fail too. Windows edits nothing there.
+    ' would fail too. Windows edits nothing there. A list filled from empty is entered with the grid's current row
+    ' as its current one, as a click makes it (OnMouseDown).
     Protected Overrides Sub OnEnter(ByVal e As EventArgs)
         MakeRows()
+        If ListManager IsNot Nothing AndAlso ListManager.Position < 0 Then MakeCurrent(CurrentCell.RowNumber)
         Try
             MyBase.OnEnter(e)
         Catch ex As IndexOutOfRangeException When NoRowEdited()
@@ -139,7 +141,10 @@ Public Class MyDataGrid
         ' filled, Mono leaves the list's position at -1 while the grid shows row 0 as current, and a click on that
         ' cell, or on no row, moves nothing. The clicked row, or else the grid's current one, is made current here.
         Dim hit = HitTest(e.X, e.Y)
-        Dim row = If(hit.Type = HitTestType.Cell OrElse hit.Type = HitTestType.RowHeader, hit.Row, CurrentCell.RowNumber)
+        MakeCurrent(If(hit.Type = HitTestType.Cell OrElse hit.Type = HitTestType.RowHeader, hit.Row, CurrentCell.RowNumber))
+    End Sub
+
+    Private Sub MakeCurrent(ByVal row As Integer)
         If ListManager IsNot Nothing AndAlso row < ListManager.Count AndAlso ListManager.Position <> row Then ListManager.Position = row
     End Sub
 
