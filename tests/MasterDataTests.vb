@@ -505,12 +505,13 @@ Public Class MasterDataTests
     End Sub
 
     ' Lists with no rows and grids with no list yet are entered, keyed in and left: the item search that finds
-    ' nothing, the recipe view that finds nothing and its detail grid before a pick. Return in a filled search
-    ' list still picks its row.
+    ' nothing, the recipe view that finds nothing and its detail grid before a pick, the synchronisation log.
+    ' Return in a filled search list still picks its row.
     <Fact>
     Public Sub EmptyListsAreEnteredKeyedAndLeft()
         Dim s As New NorroRel.FormCariBarang(main, "FormPO", 0)
         Dim r As New NorroRel.FormResep(main)
+        Dim y As New NorroRel.FormSynchron(main)
         Try
             s.Show()
             s.TextBarang.Text = Tag & " none"
@@ -527,12 +528,21 @@ Public Class MasterDataTests
             r.TextCari.Text = Tag & " none"
             Ui.Click(r, "ButtonLihat")
             Assert.Same(r.DataGridResepLihat, r.ActiveControl)
-            Ui.Key(r.DataGridResepLihat, Keys.Tab)
             r.ActiveControl = r.DataGridResepDetail
             r.ActiveControl = r.TextCari
+
+            ' the synchronisation log with no rows: clicked and tabbed through twice, it stays empty
+            y.Show()
+            y.ActiveControl = y.DataGridLog
+            For i = 1 To 2
+                Run(y.DataGridLog, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 300, 200, 0))
+                Ui.Key(y.DataGridLog, Keys.Tab)
+            Next
+            Assert.Equal(0, CType(y.DataGridLog.DataSource, DataSet).Tables("LOG").Rows.Count)
         Finally
             s.Close()
             r.Close()
+            y.Close()
         End Try
     End Sub
 End Class

@@ -225,6 +225,7 @@ Public Class PurchaseTests
 
         ' view, then edit 10 -> 8: the old receipt is reversed on stock and PO before the new one books
         Ui.Click(f, "ButtonLihat")
+        Ui.Click(f, "DataGridPOLihat") ' not searched yet: nothing happens
         f.ComboBulan.Text = ""
         f.ComboTahun.Text = CStr(Date.Today.Year)
         Ui.Click(f, "ButtonCariPO")
@@ -282,6 +283,7 @@ Public Class PurchaseTests
         Assert.Equal(3.0, Saldo(master, "Penjualan"))
 
         Ui.Click(f, "ButtonLihat")
+        Ui.Click(f, "DataGridPOLihat") ' not searched yet: nothing happens
         f.ComboBulan.Text = ""
         f.ComboTahun.Text = CStr(Date.Today.Year)
         Ui.Click(f, "ButtonCariPO")

@@ -55,24 +55,19 @@ Public Class MyDataGrid
     End Sub
 
     ' Entering the grid starts editing the current cell, which needs its row; a list filled while hidden is
-    ' entered before it is painted. A read-only grid of an empty list has no row: Mono's grid edits row 0 anyway,
-    ' on entering and on a key that moves to another column, and fails marked as editing, so leaving the grid
-    ' would fail too. Windows edits nothing there. A list filled from empty is entered with the grid's current row
-    ' as its current one, as a click makes it (OnMouseDown).
+    ' entered before it is painted. A read-only grid of an empty list has no row: Mono's grid edits row 0 anyway
+    ' and fails after the Enter event is raised, marked as editing, so leaving the grid would fail too. Windows
+    ' edits nothing there. A list filled from empty is entered with the grid's current row as its current one, as
+    ' a click makes it (OnMouseDown).
     Protected Overrides Sub OnEnter(ByVal e As EventArgs)
         MakeRows()
         If ListManager IsNot Nothing AndAlso ListManager.Position < 0 Then MakeCurrent(CurrentCell.RowNumber)
         Try
             MyBase.OnEnter(e)
-        Catch ex As IndexOutOfRangeException When NoRowEdited()
+        Catch ex As IndexOutOfRangeException When ListManager IsNot Nothing AndAlso ListManager.Count = 0
+            GetType(DataGrid).GetField("is_editing", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(Me, False)
         End Try
     End Sub
-
-    Private Function NoRowEdited() As Boolean
-        If ListManager Is Nothing OrElse ListManager.Count > 0 Then Return False
-        GetType(DataGrid).GetField("is_editing", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(Me, False)
-        Return True
-    End Function
 
     ' A grid with no list yet, such as a detail grid before a line is picked, has nothing to end on leaving. Mono's
     ' grid ends the list's edit anyway and fails after the Leave event is raised.
@@ -113,22 +108,21 @@ Public Class MyDataGrid
         Return (key And Keys.KeyCode) = Keys.Delete AndAlso TypeOf ListManager?.List Is System.ComponentModel.IBindingList AndAlso Not CType(ListManager.List, System.ComponentModel.IBindingList).AllowRemove
     End Function
 
+    ' A read-only grid of an empty list has no cell to move to. Mono's grid moves there anyway, edits the missing row
+    ' and adds a row to the list, and fails; the key is not handed to it there.
     Protected Overrides Function ProcessDialogKey(ByVal keyData As Keys) As Boolean
-        Try
-            Return Not NoDelete(keyData) AndAlso MyBase.ProcessDialogKey(keyData)
-        Catch ex As IndexOutOfRangeException When NoRowEdited()
-            Return True
-        End Try
+        If [ReadOnly] AndAlso ListManager IsNot Nothing AndAlso ListManager.Count = 0 Then Return True
+        Return Not NoDelete(keyData) AndAlso MyBase.ProcessDialogKey(keyData)
     End Function
 
     Protected Overrides Function ProcessKeyPreview(ByRef m As Message) As Boolean
         Return Not (m.Msg = &H100 AndAlso NoDelete(CType(m.WParam.ToInt32(), Keys))) AndAlso MyBase.ProcessKeyPreview(m)
     End Function
 
-    ' A click in a list with no rows does nothing on Windows. Mono raises Click there, and the forms' Click
-    ' handlers read a current row that is not there.
+    ' A click in a list with no rows, or in a grid with no list yet, does nothing on Windows. Mono raises Click
+    ' there, and the forms' Click handlers read a current row that is not there.
     Protected Overrides Sub OnClick(ByVal e As EventArgs)
-        If ListManager Is Nothing OrElse ListManager.Count > 0 Then MyBase.OnClick(e)
+        If ListManager IsNot Nothing AndAlso ListManager.Count > 0 Then MyBase.OnClick(e)
     End Sub
 
     Protected Overrides Sub OnMouseDown(ByVal e As System.Windows.Forms.MouseEventArgs)
