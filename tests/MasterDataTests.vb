@@ -505,13 +505,13 @@ Public Class MasterDataTests
     End Sub
 
     ' Lists with no rows and grids with no list yet are entered, keyed in and left: the item search that finds
-    ' nothing, the recipe view that finds nothing and its detail grid before a pick, the synchronisation log.
+    ' nothing, the recipe view that finds nothing and its detail grid before a pick, the PO list that finds nothing.
     ' Return in a filled search list still picks its row.
     <Fact>
     Public Sub EmptyListsAreEnteredKeyedAndLeft()
         Dim s As New NorroRel.FormCariBarang(main, "FormPO", 0)
         Dim r As New NorroRel.FormResep(main)
-        Dim y As New NorroRel.FormSynchron(main)
+        Dim y As New NorroRel.FormPO(main)
         Try
             s.Show()
             s.TextBarang.Text = Tag & " none"
@@ -531,14 +531,17 @@ Public Class MasterDataTests
             r.ActiveControl = r.DataGridResepDetail
             r.ActiveControl = r.TextCari
 
-            ' the synchronisation log with no rows: clicked and tabbed through twice, it stays empty
+            ' the PO list of a supplier with no PO: clicked and tabbed through twice, it stays empty
             y.Show()
-            y.ActiveControl = y.DataGridLog
+            Ui.Click(y, "ButtonLihat")
+            y.ComboDariLihat.Text = Tag & " none"
+            Ui.Click(y, "ButtonCariPO")
+            y.ActiveControl = y.DataGridPOLihat
             For i = 1 To 2
-                Run(y.DataGridLog, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 300, 200, 0))
-                Ui.Key(y.DataGridLog, Keys.Tab)
+                Run(y.DataGridPOLihat, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 300, 100, 0))
+                Ui.Key(y.DataGridPOLihat, Keys.Tab)
             Next
-            Assert.Equal(0, CType(y.DataGridLog.DataSource, DataSet).Tables("LOG").Rows.Count)
+            Assert.Equal(0, CType(y.DataGridPOLihat.DataSource, DataSet).Tables(y.DataGridPOLihat.DataMember).Rows.Count)
         Finally
             s.Close()
             r.Close()
