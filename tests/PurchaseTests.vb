@@ -283,7 +283,6 @@ Public Class PurchaseTests
         Assert.Equal(3.0, Saldo(master, "Penjualan"))
 
         Ui.Click(f, "ButtonLihat")
-        Ui.Click(f, "DataGridPOLihat") ' not searched yet: nothing happens
         f.ComboBulan.Text = ""
         f.ComboTahun.Text = CStr(Date.Today.Year)
         Ui.Click(f, "ButtonCariPO")
@@ -408,7 +407,7 @@ Public Class PurchaseTests
     ' A PO line typed cell by cell, Return taking the cursor on as Tab does.
     <Fact>
     Public Sub PoLineKeyedWithReturnIsSaved()
-        Dim master = Item()
+        Item()
         Dim f As New NorroRel.FormPO(main)
         f.Show()
         f.ComboDari.Text = "SUP " & Tag
