@@ -165,6 +165,7 @@ Public Class Barang
                     query = "select c.harga from conversibarang c left join masterbarang on c.masterbarang_id = masterbarang.masterbarang_id where nama = '" & Replace(Nama, "'", "''") & "' and unit1 = '" & Replace(satuanAkhir, "'", "''") & "' "
                     SQLCommand(conn, rs1, query)
                     If Not rs1.EOF Then HargaJual = IA(rs1.Fields("harga").Value)
+                    Satuan = satuanAkhir
                     ' The converted unit gets its own master, named with the full suffixed name
                     ' and using satuanAkhir as its unit.
                     MasterBarang_ID = Generate_ID(conn, "MasterBarang")
