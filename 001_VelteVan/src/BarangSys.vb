@@ -71,6 +71,7 @@ Public Class BarangSys
             StatusJual = IA(rs("StatusJual").Value)
             StatusOutOfOrder = IA(rs("StatusOutOfOrder").Value)
         End If
+        rs.Close()
     End Sub
     ''' <summary>
     ''' nouse only gives this overload a signature that differs from the MasterBarang_ID
@@ -106,6 +107,7 @@ Public Class BarangSys
             StatusJual = IA(rs("StatusJual").Value)
             StatusOutOfOrder = IA(rs("StatusOutOfOrder").Value)
         End If
+        rs.Close()
     End Sub
     ''' <summary>
     ''' Finds a master row that matches every given attribute, or inserts a new one. No BARANG row
@@ -186,6 +188,7 @@ Public Class BarangSys
                     "AND Grup = ? AND SubGrup = ? " & _
                     "AND Satuan = ? " & _
                     "ORDER BY MasterBarang_ID DESC "
+            rs.Close()
             rs = OpenQuery(query, Nama, Grup, SubGrup, Satuan)
             If Not rs.EOF Then
                 NamaLain = IP(rs("NamaLain").Value)
@@ -208,6 +211,7 @@ Public Class BarangSys
                     "" & StatusOutOfOrder & ",0)"
             ExecuteQuery(query, MasterBarang_ID, Nama, NamaLain, Grup, SubGrup, Barcode, Satuan, NilaiWarna)
         End If
+        rs.Close()
     End Sub
     ''' <summary>
     ''' Lookup by name, group and unit, with Modal kept as the last purchase price. StatusOutOfOrder
@@ -279,7 +283,9 @@ Public Class BarangSys
                 query = "INSERT INTO BARANG VALUES (?,?,0,'')"
                 ExecuteQuery(query, Barang_ID, MasterBarang_ID)
             End If
+            rs1.Close()
         End If
+        rs.Close()
     End Sub
     Public Sub Set_HargaBeli(ByVal JumlahBaru As Double, ByVal HargaBeliBaru As Double)
     End Sub
@@ -294,19 +300,23 @@ Public Class BarangSys
             ' Sets the price to mdl when the new stock would be zero. This also keeps the average
             ' below from dividing by zero.
             If Jumlah + total = 0 Then
+                HargaBeli = Math.Round(mdl)
                 query = "update masterbarang set hargabeli = " & Math.Round(mdl) & " where barcode = ? and nama = ? and grup = ? and satuan = ? "
             ElseIf Jumlah > 0 Then
                 If HargaBeli <> 0 Then
                     ' Weighted average of old stock and new purchase. Example: 10 units at 5000
                     ' plus 5 at 6000 gives (50000 + 30000) / 15 = 5333.33, rounded to 5333.
                     ' Math.Round defaults to round-half-to-even, so 2.5 becomes 2.
-                    query = "update masterbarang set hargabeli = " & Math.Round((HargaBeli * Jumlah + mdl * total) / (Jumlah + total)) & " where barcode = ? and nama = ? and grup = ? and satuan = ? "
+                    HargaBeli = Math.Round((HargaBeli * Jumlah + mdl * total) / (Jumlah + total))
+                    query = "update masterbarang set hargabeli = " & HargaBeli & " where barcode = ? and nama = ? and grup = ? and satuan = ? "
                 Else
+                    HargaBeli = Math.Round(mdl)
                     query = "update masterbarang set hargabeli = " & Math.Round(mdl) & " where barcode = ? and nama = ? and grup = ? and satuan = ? "
                 End If
             Else
                 ' When stock is zero or negative, the old price does not count and the new cost
                 ' becomes the price.
+                HargaBeli = Math.Round(mdl)
                 query = "update masterbarang set hargabeli = " & Math.Round(mdl) & " where barcode = ? and nama = ? and grup = ? and satuan = ? "
             End If
             ExecuteQuery(query, Barcode, Nama, Grup, Satuan)
@@ -327,6 +337,7 @@ Public Class BarangSys
             query = "INSERT INTO saldobarang(SaldoBarang_ID, Barang_ID, TahunBulan, Pembelian) " & _
                     "VALUES(" & Generate_DetailID(conn, "saldobarang") & ",?,?," & total & ")"
         End If
+        rs.Close()
         ExecuteQuery(query, Barang_ID, TahunBulan)
         query = "UPDATE barang SET Jumlah=Jumlah + " & total & " WHERE Barang_ID=?"
         ExecuteQuery(query, Barang_ID)
@@ -356,6 +367,7 @@ Public Class BarangSys
             query = "INSERT INTO saldobarang(SaldoBarang_ID, Barang_ID, TahunBulan, Retur) " & _
                     "VALUES(" & Generate_DetailID(conn, "saldobarang") & ",?,?," & total & ")"
         End If
+        rs.Close()
         ExecuteQuery(query, Barang_ID, TahunBulan)
         ' A return takes stock out, just like a sale.
         query = "UPDATE barang SET Jumlah = Jumlah - " & total & " WHERE Barang_ID=?"
@@ -376,6 +388,7 @@ Public Class BarangSys
             query = "INSERT INTO saldobarang(SaldoBarang_ID, Barang_ID, TahunBulan, Penjualan) " & _
                     "VALUES(" & Generate_DetailID(conn, "saldobarang") & ",?,?," & total & ")"
         End If
+        rs.Close()
         ExecuteQuery(query, Barang_ID, TahunBulan)
         query = "UPDATE barang SET Jumlah = Jumlah - " & total & " WHERE Barang_ID=?"
         ExecuteQuery(query, Barang_ID)
@@ -395,6 +408,7 @@ Public Class BarangSys
             query = "INSERT INTO saldobarang(SaldoBarang_ID, Barang_ID, TahunBulan, Refund) " & _
                     " VALUES(" & Generate_DetailID(conn, "saldobarang") & ",?,?," & total & ")"
         End If
+        rs.Close()
         ExecuteQuery(query, Barang_ID, TahunBulan)
         query = "UPDATE barang SET Jumlah = Jumlah + " & total & " WHERE Barang_ID=?"
         ExecuteQuery(query, Barang_ID)
