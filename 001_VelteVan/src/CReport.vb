@@ -36,6 +36,7 @@ Public Class CReport
                 ' "*Re-Print #2*".
                 jml = IA(rs("JUMLAH").Value) + 1
             End If
+            rs.Close()
             ' The report passed in must contain a text object named "TextPrint".
             Dim objField As TextObject = rpt.ReportDefinition.ReportObjects.Item("TextPrint")
             If jml = 1 Then
@@ -59,6 +60,7 @@ Public Class CReport
                     "AND MODUL = '" & IP(modul) & "' "
             SQLCommand(conn, rs, Sqls)
             If rs.EOF Then
+                rs.Close()
                 ' The column list from AN must match these three values in this order.
                 Sqls = "INSERT INTO [PRINT] (" & AN(conn, "PRINT") & ") VALUES " & _
                        "('" & Replace(modulID, "'", "''") & "','" & Replace(modul, "'", "''") & "',1)"
@@ -66,6 +68,7 @@ Public Class CReport
             Else
                 ' Relies on the first column returned by SELECT * being PRINT_ID.
                 Sqls = "UPDATE [PRINT] SET JUMLAH = JUMLAH + 1 WHERE PRINT_ID = " & rs(0).Value
+                rs.Close()
                 conn.Execute(Sqls)
             End If
         End If
