@@ -101,7 +101,7 @@ Public Class DataGridButtonColumn
         Private Sub tmrRedraw_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tmrRedraw.Tick
             tmrRedraw.Enabled = False
             Dim r As Rectangle
-            r = DataGridTableStyle.DataGrid.GetCellBounds(ptRedraw.X, ptRedraw.Y)
+            r = DataGridTableStyle.DataGrid.GetCellBounds(ptRedraw.Y, ptRedraw.X)
             DataGridTableStyle.DataGrid.Invalidate(r)
         End Sub  'tmrRedraw_Tick
 
@@ -111,9 +111,9 @@ Public Class DataGridButtonColumn
             Dim pt As Point
             pt = New Point(e.X, e.Y)
             With dg.HitTest(pt)
-                ' Fires only when the release lands on a cell in the column last pressed. The row
-                ' comes from the release point, so it can differ from the pressed row.
-                If .Column = c And .Type = System.Windows.Forms.DataGrid.HitTestType.Cell Then
+                ' Fires only when the release lands on a cell in the column last pressed, and that
+                ' column is this one. The row comes from the release point, so it can differ from the pressed row.
+                If .Column = c And c = DataGridTableStyle.GridColumnStyles.IndexOf(Me) And .Type = System.Windows.Forms.DataGrid.HitTestType.Cell Then
                     RaiseEvent Click(Me, New DataGridColumnClickArgs( _
                         .Row, c))
                 End If
@@ -151,8 +151,9 @@ Public Class DataGridButtonColumn
                     ' band spans the full grid width from 2 px above the cell, and its height is
                     ' r.Top + 3: a cell at y 40 gives a band from 38 that is 43 px high.
                     Dim rcDC As Graphics = dg.CreateGraphics
-                    rcDC.FillRectangle(New SolidBrush( _
-                        Color.LightGray), New Rectangle(0, r.Y - 2, dg.Width, r.Top + 3))
+                    Dim br As New SolidBrush(Color.LightGray)
+                    rcDC.FillRectangle(br, New Rectangle(0, r.Y - 2, dg.Width, r.Top + 3))
+                    br.Dispose()
                     rcDC.Dispose()
                 End If
 
@@ -161,8 +162,10 @@ Public Class DataGridButtonColumn
                     Dim r As Rectangle  'for this column and row
                     r = dg.GetCellBounds(.Row, .Column)
                     Dim rcDC As Graphics = dg.CreateGraphics
-                    rcDC.FillRectangle(New SolidBrush( _
-                        Color.LightGray), New Rectangle(0, r.Y - 2, dg.Width, r.Top + 3))
+                    Dim br As New SolidBrush(Color.LightGray)
+                    rcDC.FillRectangle(br, New Rectangle(0, r.Y - 2, dg.Width, r.Top + 3))
+                    br.Dispose()
+                    rcDC.Dispose()
                 End If
             End With
         End Sub 'DG_mouseDown
