@@ -40,13 +40,16 @@ Public Class FormPassword
         SQLCommand(conn, rs, query)
 
         If rs.EOF Then
+            rs.Close()
             WarningMsgBox("Cound not find the user or wrong password")
             Exit Sub
         End If
 
         query = "SELECT " & Level & " FROM UserLevel WHERE Level = '" & IP(rs.Fields("Level").Value) & "' "
+        rs.Close()
         SQLCommand(conn, RsUser, query)
-        If RsUser.Fields(0).Value = 0 Then WarningMsgBox("User does not have authorization!") : Exit Sub
+        If RsUser.Fields(0).Value = 0 Then RsUser.Close() : WarningMsgBox("User does not have authorization!") : Exit Sub
+        RsUser.Close()
         Answer = True
         Me.Close()
 
