@@ -774,6 +774,9 @@ Partial Public Class FormPenjualan
             End If
         End If
 
+        If rsBarang.State = ObjectStateEnum.adStateOpen Then rsBarang.Close()
+        If rs2.State = ObjectStateEnum.adStateOpen Then rs2.Close()
+
     End Sub
 
 End Class
