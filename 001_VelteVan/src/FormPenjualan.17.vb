@@ -17,7 +17,9 @@ Partial Public Class FormPenjualan
             ' exists.
             query = "select catatan from transaksidetail where transaksidetail_id = '" & Replace(IP(TextID.Text), "'", "''") & "' "
             SQLCommand(conn, rs, query)
-            TextNotes.Text = IP(rs("catatan").Value)
+            If Not rs.EOF Then
+                TextNotes.Text = IP(rs("catatan").Value)
+            End If
         End If
     End Sub
 
