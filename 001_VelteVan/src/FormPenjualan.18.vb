@@ -25,12 +25,13 @@ Partial Public Class FormPenjualan
                 "left join masterbarang on barang.masterbarang_id = masterbarang.masterbarang_id " & _
                 "where transaksidetail_id = '" & EscapeSqlText(TextID.Text) & "' and transaksi_id = '" & EscapeSqlText(idTransaksi) & "' "
         SQLCommand(conn, rs, query)
+        If rs.EOF Then Exit Sub
         LabelPilihan.Text = rs.Fields("nama").Value
         LabelHarga.Text = "Rp." & Angka(IA(rs.Fields("harga").Value))
         TextKategoriPilih.Text = rs.Fields("grup").Value
         TextFoodPilih.Text = rs.Fields("nama").Value
         TextJumlahPilih.Text = rs.Fields("jumlah").Value
-        TextNotesPilih.Text = rs.Fields("catatan").Value
+        TextNotesPilih.Text = Convert.ToString(rs.Fields("catatan").Value)
     End Sub
 
     ''' <summary>
@@ -303,6 +304,7 @@ Partial Public Class FormPenjualan
                     "and statusmain = 1 and statusvisible = 1 " & _
                     "and statuschange <> 'NONE' "
             SQLCommand(conn, rs, query)
+            If rs.EOF Then Exit Sub
             ' SAME GROUP offers every active item in the main item's grup, plus the sellable unit
             ' conversions of those items marked with " *". SAME DEPARTMENT also requires the same
             ' subgrup. Only these two values build a candidate list.
@@ -328,9 +330,9 @@ Partial Public Class FormPenjualan
             End Select
 
             ' TextUtama is the offset of the first of the two main buttons. It moves by 2 and
-            ' wraps to 0 once the next page would pass the end, so with 5 candidates it runs 0, 2,
-            ' 4, 0.
-            If IA(TextUtama.Text) + 2 > rs2.RecordCount Then
+            ' wraps to 0 once the next page would start at or past the end, so with 5 candidates it
+            ' runs 0, 2, 4, 0.
+            If IA(TextUtama.Text) + 2 >= rs2.RecordCount Then
                 TextUtama.Text = "0"
             Else
                 TextUtama.Text = IA(TextUtama.Text) + 2
@@ -384,7 +386,7 @@ Partial Public Class FormPenjualan
 
             ' Each slot has six buttons, so the offset moves by 6 and wraps the same way. With 14
             ' candidates TextP1 runs 0, 6, 12, 0.
-            If IA(TextP1.Text) + 6 > rs2.RecordCount Then
+            If IA(TextP1.Text) + 6 >= rs2.RecordCount Then
                 TextP1.Text = "0"
             Else
                 TextP1.Text = IA(TextP1.Text) + 6
