@@ -54,8 +54,8 @@ Partial Public Class FormPenjualan
             End If
 
             ' Substitutes page six at a time and wrap to 0. With 14 substitutes the offset goes 0,
-            ' 6, 12, then back to 0 because 18 > 14.
-            If IA(TextP2.Text) + 6 > rs.RecordCount Then
+            ' 6, 12, then back to 0 because 18 >= 14.
+            If IA(TextP2.Text) + 6 >= rs.RecordCount Then
                 TextP2.Text = "0"
             Else
                 TextP2.Text = IA(TextP2.Text) + 6
@@ -110,7 +110,7 @@ Partial Public Class FormPenjualan
             End If
 
             ' Same six-at-a-time wrap as the second component, kept in TextP3.
-            If IA(TextP3.Text) + 6 > rs.RecordCount Then
+            If IA(TextP3.Text) + 6 >= rs.RecordCount Then
                 TextP3.Text = "0"
             Else
                 TextP3.Text = IA(TextP3.Text) + 6
@@ -134,8 +134,8 @@ Partial Public Class FormPenjualan
         SQLCommand(conn, cek, query)
 
         ' Components page three at a time and wrap to 0. With 7 components TextP goes 0, 3, 6,
-        ' then back to 0 because 9 > 7.
-        If IA(TextP.Text) + 3 > cek.Fields(0).Value Then
+        ' then back to 0 because 9 >= 7.
+        If IA(TextP.Text) + 3 >= cek.Fields(0).Value Then
             TextP.Text = "0"
         Else
             TextP.Text = IA(TextP.Text) + 3
