@@ -289,7 +289,7 @@ Partial Public Class FormPenjualan
         If rs.Fields("statusinventory").Value = 1 Then
             ' Only recorded here: the kitchen print (PrintBon) already booked the ingredient's stock.
             Ingre = New Barang(rs.Fields("nama").Value, conn, False)
-            query = "INSERT INTO transaksiresepdetail (" & AN(conn, "transaksiresepdetail") & ") VALUES ('" & Ingre.Barang_ID & "'," & Jml & ",'" & ResepID & "','" & IP(TextIDPrint.Text) & "')"
+            query = "INSERT INTO transaksiresepdetail (" & AN(conn, "transaksiresepdetail") & ") VALUES ('" & Ingre.Barang_ID & "'," & Jml.ToString(System.Globalization.CultureInfo.InvariantCulture) & ",'" & ResepID & "','" & IP(TextIDPrint.Text) & "')"
             conn.Execute(query)
         ElseIf rs.Fields("statusresep").Value = 1 Then
             query = "select resep_id from resep where masterbarang_id = '" & MBID & "' "
