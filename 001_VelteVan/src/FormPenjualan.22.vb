@@ -18,6 +18,7 @@ Partial Public Class FormPenjualan
         Dim conn_sql2 As New SqlConnection("Data Source=" + IPServer + "\SQLEXPRESS;Initial Catalog=settleUP;User Id=root;Password=YOUR_PASSWORD;")
 
 
+        Try
         Dim rd As SqlDataReader
         Dim rd2 As SqlDataReader
         Dim rd5 As SqlDataReader
@@ -320,6 +321,8 @@ Partial Public Class FormPenjualan
                 End While
             End If
 
+            query = "DELETE FROM PRINT"
+            conn_temp.Execute(query)
             ' Rows with an empty location or a zero ticket flag are never put on a ticket.
             query = "select * from print2 where field02 = '" & rs3.Fields("field02").Value & "' and field02 <> '' and field18 = 1 "
             SQLCommand(conn_temp, rs2, query)
@@ -339,12 +342,18 @@ Partial Public Class FormPenjualan
                 query = "select transaksi.*, karyawan.nama karyawan from transaksi left join karyawan on transaksi.karyawan_id = karyawan.karyawan_id where transaksi_id = '" & tidSql & "' "
                 SQLCommand2(conn_sql, rd, query)
                 If rd.Read Then
+                    pv = New ParameterDiscreteValue
+                    pvs = New ParameterValues
                     pv.Value = IP(rd("karyawan"))
                     pvs.Add(pv)
                     cc.DataDefinition.ParameterFields("PIC").ApplyCurrentValues(pvs)
+                    pv = New ParameterDiscreteValue
+                    pvs = New ParameterValues
                     pv.Value = rd.Item("idhari")
                     pvs.Add(pv)
                     cc.DataDefinition.ParameterFields("Meja").ApplyCurrentValues(pvs)
+                    pv = New ParameterDiscreteValue
+                    pvs = New ParameterValues
                     pv.Value = LabelNama.Text
                     pvs.Add(pv)
                     cc.DataDefinition.ParameterFields("Nama").ApplyCurrentValues(pvs)
@@ -381,6 +390,8 @@ Partial Public Class FormPenjualan
                             pesanprinter = pesanprinter & IP(rd2("Email"))
                         End If
                     End If
+                    pv = New ParameterDiscreteValue
+                    pvs = New ParameterValues
                     pv.Value = pesanprinter
                     pvs.Add(pv)
                     cc.DataDefinition.ParameterFields("Info").ApplyCurrentValues(pvs)
@@ -407,12 +418,18 @@ Partial Public Class FormPenjualan
             query = "select transaksi.*, karyawan.nama karyawan from transaksi left join karyawan on transaksi.karyawan_id = karyawan.karyawan_id where transaksi_id = '" & tidSql & "' "
             SQLCommand2(conn_sql, rd, query)
             If rd.Read Then
+                pv = New ParameterDiscreteValue
+                pvs = New ParameterValues
                 pv.Value = IP(rd("karyawan"))
                 pvs.Add(pv)
                 crl.DataDefinition.ParameterFields("PIC").ApplyCurrentValues(pvs)
+                pv = New ParameterDiscreteValue
+                pvs = New ParameterValues
                 pv.Value = rd.Item("idhari")
                 pvs.Add(pv)
                 crl.DataDefinition.ParameterFields("Meja").ApplyCurrentValues(pvs)
+                pv = New ParameterDiscreteValue
+                pvs = New ParameterValues
                 pv.Value = LabelNama.Text
                 pvs.Add(pv)
                 crl.DataDefinition.ParameterFields("Nama").ApplyCurrentValues(pvs)
@@ -446,6 +463,8 @@ Partial Public Class FormPenjualan
                         pesanprinter = pesanprinter & IP(rd2("Email"))
                     End If
                 End If
+                pv = New ParameterDiscreteValue
+                pvs = New ParameterValues
                 pv.Value = pesanprinter
                 pvs.Add(pv)
                 crl.DataDefinition.ParameterFields("Info").ApplyCurrentValues(pvs)
@@ -454,6 +473,11 @@ Partial Public Class FormPenjualan
 
         End If
         Cursor = Cursors.Default
+        Finally
+            conn_sql3.Dispose()
+            conn_sql.Dispose()
+            conn_sql2.Dispose()
+        End Try
     End Sub
 
 End Class
