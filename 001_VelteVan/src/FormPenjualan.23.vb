@@ -283,7 +283,7 @@ Partial Public Class FormPenjualan
         ' Wraps to the first page once the next offset would pass the number of programs. Example
         ' with 14 programs: offset 6 moves to 12 (ranks 13 and 14), then 12 + 6 = 18 > 14 resets
         ' it to 0.
-        If IA(TextPromo.Text) + 6 > rs.Fields(0).Value Then
+        If IA(TextPromo.Text) + 6 >= rs.Fields(0).Value Then
             TextPromo.Text = "0"
         Else
             TextPromo.Text = IA(TextPromo.Text) + 6
@@ -446,7 +446,7 @@ Partial Public Class FormPenjualan
         query = "select count(distinct tipepembayaran) from tipepembayaran where statusaktif = 1 "
         SQLCommand(conn, rs, query)
         ' Wraps to the first page the same way as ButtonNextPromo_Click.
-        If IA(TextPay.Text) + 6 > rs.Fields(0).Value Then
+        If IA(TextPay.Text) + 6 >= rs.Fields(0).Value Then
             TextPay.Text = "0"
         Else
             TextPay.Text = IA(TextPay.Text) + 6
@@ -544,6 +544,8 @@ Partial Public Class FormPenjualan
                         ' If approval is declined, cash becomes the selected type again.
                         TextPayPilih.Text = "CASH"
                         PanelNumpad.Visible = False
+                        PanelDenomination.Visible = True
+                        Call Display_Pay()
                     End If
                 End If
 
