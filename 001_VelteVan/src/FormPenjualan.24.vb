@@ -11,6 +11,7 @@ Partial Public Class FormPenjualan
 		query = "select pembayaran_id FROM Pembayaran WHERE Transaksi_ID = '" & Replace(TextIDC.Text, "'", "''") & "' and nosplit = '" & Replace(TextBayar.Text, "'", "''") & "' "
 		SQLCommand(conn, recordset, query)
 		If Not recordset.EOF Then
+			recordset.Close()
 			query = "INSERT INTO pembayaran VALUES ('" & Nomor & "','" & Tanggal & " " & Jam & "','" & Replace(TextIDC.Text, "'", "''") & "'," & IA(TextBayar.Text) & ",'" & Replace(ComboBayar.Text, "'", "''") & "','','','','" & Replace(Keterangan, "'", "''") & "','" & IP(TextNotesBayar.Text) & "'," & IA(TextGrandTotalC.Text) - IA(TextBayarC.Text) & ",0,'" & userLevel.PegawaiID & "','')"
             ExecuteQuery(conn, query)
 
@@ -35,6 +36,7 @@ Partial Public Class FormPenjualan
                 Call_PrintC()
             End If
         Else
+			recordset.Close()
 			query = "update transaksidetail set statusfoc = 1 where transaksi_id = '" & IP(TextIDC.Text) & "' "
 			ExecuteQuery(conn, query)
 
@@ -77,6 +79,7 @@ Partial Public Class FormPenjualan
             Counter = Counter + 1
             recordset1.Move(1)
         Loop
+        recordset1.Close()
     End Sub
     Private Sub Create_Cash(ByVal rs As ADODB.Recordset, ByVal counter As Integer)
         Dim recordset As New ADODB.Recordset
