@@ -237,9 +237,9 @@ Partial Public Class FormPenjualan
                 End If
 
 
-                ' The total uses the parent row's quantity times the component price, while the
-                ' printed line carries the component's own quantity.
-                TextTotalC.Text = Angka(IA(TextTotalC.Text) + (IA(rs.Fields("jumlah").Value) * hrg))
+                ' The total uses the component's own quantity times the component price, the
+                ' same quantity the printed line carries.
+                TextTotalC.Text = Angka(IA(TextTotalC.Text) + (IA(rsMaster.Fields("jumlah").Value) * hrg))
                 If (TextBayar.Text = "" Or (TextBayar.Text <> "" And IA(rs.Fields("nosplit").Value) = IA(TextBayar.Text))) Then
                     query = "" & _
                     "insert into print values ('','" & _
