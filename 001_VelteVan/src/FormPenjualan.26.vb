@@ -88,6 +88,7 @@ Partial Public Class FormPenjualan
                     Set_Discount(program_ID)
                 End If
             End If
+            RS.Close()
 
         End If
         ' The details reload on every path, even while approval is still pending.
