@@ -125,9 +125,11 @@ Partial Public Class FormPenjualan
                                     iDiscount = (IA(rs.Fields("harga").Value) - IA(rs2.Fields("HargaBeliTerakhir").Value)) / IA(rs.Fields("harga").Value) * 100
                                 End If 'up 30
 
-                                query = "update transaksidetail set diskon = " & iDiscount & " " & _
-                                    "where transaksidetail_id = '" & rs.Fields("transaksidetail_id").Value & "' "
-                                ExecuteQuery(conn, query)
+                                If Not bPackageItemSpecial OrElse Not IsDBNull(rs4.Fields(0).Value) Then
+                                    query = "update transaksidetail set diskon = " & iDiscount.ToString(System.Globalization.CultureInfo.InvariantCulture) & " " & _
+                                        "where transaksidetail_id = '" & rs.Fields("transaksidetail_id").Value & "' "
+                                    ExecuteQuery(conn, query)
+                                End If
                             End If
                         End If
 
@@ -139,7 +141,7 @@ Partial Public Class FormPenjualan
                             SQLCommand(conn, rs2, query)
                             If IA(rs2.Fields("HargaBeliTerakhir").Value) > 0 Then
                                 iDiscount = (IA(rs.Fields("harga").Value) - IA(rs2.Fields("HargaBeliTerakhir").Value)) / IA(rs.Fields("harga").Value) * 100
-                                query = "update transaksidetail set diskon = " & iDiscount & " " & _
+                                query = "update transaksidetail set diskon = " & iDiscount.ToString(System.Globalization.CultureInfo.InvariantCulture) & " " & _
                                     "where transaksidetail_id = '" & rs.Fields("transaksidetail_id").Value & "' "
                                 ExecuteQuery(conn, query)
                             End If
@@ -199,9 +201,9 @@ Partial Public Class FormPenjualan
                                     ' without any unit conversion.
                                     query = "select HargaBeliTerakhir from MasterBarang where nama = '" & Replace(rs3.Fields("nama").Value & "", "'", "''") & "' "
                                     SQLCommand(conn, rs2, query)
-                                    If IA(rs2.Fields("HargaBeliTerakhir").Value) > 0 Then
+                                    If IA(rs2.Fields("HargaBeliTerakhir").Value) > 0 AndAlso IA(rs3.Fields("harga").Value) <> 0 Then
                                         iDiscount = (IA(rs3.Fields("harga").Value) - IA(rs2.Fields("HargaBeliTerakhir").Value)) / IA(rs3.Fields("harga").Value) * 100
-                                        query = "update transaksipaketdetail set diskon = " & iDiscount & " " & _
+                                        query = "update transaksipaketdetail set diskon = " & iDiscount.ToString(System.Globalization.CultureInfo.InvariantCulture) & " " & _
                                             "where transaksipaketdetail_id = '" & rs3.Fields("transaksipaketdetail_id").Value & "' "
                                         ExecuteQuery(conn, query)
                                     End If
@@ -212,9 +214,9 @@ Partial Public Class FormPenjualan
                                 If Not rs2.EOF Then
                                     query = "select HargaBeliTerakhir from MasterBarang where nama = '" & Replace(rs3.Fields("nama").Value & "", "'", "''") & "' "
                                     SQLCommand(conn, rs2, query)
-                                    If IA(rs2.Fields("HargaBeliTerakhir").Value) > 0 Then
+                                    If IA(rs2.Fields("HargaBeliTerakhir").Value) > 0 AndAlso IA(rs3.Fields("harga").Value) <> 0 Then
                                         iDiscount = (IA(rs3.Fields("harga").Value) - IA(rs2.Fields("HargaBeliTerakhir").Value)) / IA(rs3.Fields("harga").Value) * 100
-                                        query = "update transaksipaketdetail set diskon = " & iDiscount & " " & _
+                                        query = "update transaksipaketdetail set diskon = " & iDiscount.ToString(System.Globalization.CultureInfo.InvariantCulture) & " " & _
                                             "where transaksipaketdetail_id = '" & rs3.Fields("transaksipaketdetail_id").Value & "' "
                                         ExecuteQuery(conn, query)
                                     End If
