@@ -114,8 +114,10 @@ Partial Public Class FormPenjualan
 
                 rs2.Move(1)
             Loop
+            rs2.Close()
             rs.Move(1)
         Loop
+        rs.Close()
 
         ' This runs only after both copy loops finish. It removes the source bill header and its
         ' detail, package, recipe and payment rows.
