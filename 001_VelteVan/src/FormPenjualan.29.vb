@@ -43,6 +43,7 @@ Partial Public Class FormPenjualan
                 TextBayarC.Text += (-1 * IA(TextKembaliC.Text))
                 TextKembaliC.Text = Angka(IA(TextBayarC.Text) - IA(TextGrandTotalC.Text))
             End If
+            rs.Close()
         End If
         PrintBon(TextIDC.Text, True)
         PrintBill(TextIDC.Text, TextBayar.Text)
