@@ -189,7 +189,7 @@ Partial Public Class FormPenjualan
         cc.DataDefinition.ParameterFields("PPN").ApplyCurrentValues(pd)
 
         Dim keterangan As String = ""
-        If rs1.Fields("keterangan").Value <> "" Then
+        If IP(rs1.Fields("keterangan").Value) <> "" Then
             keterangan = IP(rs1.Fields("keterangan").Value)
         End If
 
