@@ -424,7 +424,7 @@ Partial Public Class FormPenjualan
                 If barangItem.Jumlah <> jumlah Then
                     ' The values must follow the column order returned by AN for StokOpnameDetail:
                     ' item id, count, difference, count number.
-                    query = "INSERT INTO StokOpnameDetail (" & AN(conn, "StokOpnameDetail") & ") VALUES ('" & barangItem.Barang_ID & "'," & Str(CDbl(jumlah)) & "," & (barangItem.Jumlah - jumlah) & ",'" & newNomor & "')"
+                    query = "INSERT INTO StokOpnameDetail (" & AN(conn, "StokOpnameDetail") & ") VALUES ('" & barangItem.Barang_ID & "'," & Str(CDbl(jumlah)) & "," & Str(CDbl(barangItem.Jumlah - jumlah)) & ",'" & newNomor & "')"
                     conn.Execute(query)
 
                     barangItem.AddPenjualan(barangItem.Jumlah - jumlah, Now.Date)
