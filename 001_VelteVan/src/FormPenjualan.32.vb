@@ -552,7 +552,7 @@ Partial Public Class FormPenjualan
                 End If
             End If
 
-            query = "select sum((jumlah * harga) * (1 - (diskon / 100 * harga))) from transaksidetail left join transaksi on transaksidetail.transaksi_id = transaksi.transaksi_id left join pembayaran on transaksi.transaksi_id = pembayaran.transaksi_id where transaksi.statusselesai = 1 AND TIPEPEMBAYARAN = '" & Replace(rs!TIPEPEMBAYARAN & "", "'", "''") & "' "
+            query = "select sum((jumlah * harga) * (1 - (diskon / 100))) from transaksidetail left join transaksi on transaksidetail.transaksi_id = transaksi.transaksi_id left join pembayaran on transaksi.transaksi_id = pembayaran.transaksi_id where transaksi.statusselesai = 1 AND TIPEPEMBAYARAN = '" & Replace(rs!TIPEPEMBAYARAN & "", "'", "''") & "' "
             ' Bills settled with a zero payment add nothing to BAYAR, so their line values are
             ' added to the FOC amount here instead.
             query = query + "and pembayaran.jumlahbayar = 0 "
@@ -566,7 +566,7 @@ Partial Public Class FormPenjualan
             ' check is made before reading it.
             qfocamount = qfocamount + IA(rs2(0).Value)
 
-            query = "select sum((jumlah * harga) * (1 - (diskon / 100 * harga))) from transaksipaketdetail left join transaksi on transaksipaketdetail.transaksi_id = transaksi.transaksi_id left join pembayaran on transaksi.transaksi_id = pembayaran.transaksi_id where transaksi.statusselesai = 1 AND TIPEPEMBAYARAN = '" & Replace(rs!TIPEPEMBAYARAN & "", "'", "''") & "' "
+            query = "select sum((jumlah * harga) * (1 - (diskon / 100))) from transaksipaketdetail left join transaksi on transaksipaketdetail.transaksi_id = transaksi.transaksi_id left join pembayaran on transaksi.transaksi_id = pembayaran.transaksi_id where transaksi.statusselesai = 1 AND TIPEPEMBAYARAN = '" & Replace(rs!TIPEPEMBAYARAN & "", "'", "''") & "' "
             query = query + "and pembayaran.jumlahbayar = 0 "
             If tp = "X" Or tp = "Y" Then
                 query = query + "AND transaksi.STATUSPOSTING = 0 "
@@ -639,7 +639,7 @@ Partial Public Class FormPenjualan
                 End If
             End If
             If savarjenispembayar = "FOC" Then
-                query = "select sum((jumlah * harga) * (1 - (diskon / 100 * harga))) from transaksidetail left join transaksi on transaksidetail.transaksi_id = transaksi.transaksi_id left join pembayaran on transaksi.transaksi_id = pembayaran.transaksi_id where transaksi.statusselesai = 1 AND TIPEPEMBAYARAN = '" & Replace(rs!TIPEPEMBAYARAN & "", "'", "''") & "' "
+                query = "select sum((jumlah * harga) * (1 - (diskon / 100))) from transaksidetail left join transaksi on transaksidetail.transaksi_id = transaksi.transaksi_id left join pembayaran on transaksi.transaksi_id = pembayaran.transaksi_id where transaksi.statusselesai = 1 AND TIPEPEMBAYARAN = '" & Replace(rs!TIPEPEMBAYARAN & "", "'", "''") & "' "
                 query = query + "and pembayaran.jumlahbayar = 0 "
                 If tp = "X" Or tp = "Y" Then
                     query = query + "AND transaksi.STATUSPOSTING = 0 "
@@ -650,7 +650,7 @@ Partial Public Class FormPenjualan
                 If Not rs2.EOF Then
                     savarnilai = savarnilai + IA(rs2(0).Value)
                 End If
-                query = "select sum((jumlah * harga) * (1 - (diskon / 100 * harga))) from transaksipaketdetail left join transaksi on transaksipaketdetail.transaksi_id = transaksi.transaksi_id left join pembayaran on transaksi.transaksi_id = pembayaran.transaksi_id where transaksi.statusselesai = 1 AND TIPEPEMBAYARAN = '" & Replace(rs!TIPEPEMBAYARAN & "", "'", "''") & "' "
+                query = "select sum((jumlah * harga) * (1 - (diskon / 100))) from transaksipaketdetail left join transaksi on transaksipaketdetail.transaksi_id = transaksi.transaksi_id left join pembayaran on transaksi.transaksi_id = pembayaran.transaksi_id where transaksi.statusselesai = 1 AND TIPEPEMBAYARAN = '" & Replace(rs!TIPEPEMBAYARAN & "", "'", "''") & "' "
                 query = query + "and pembayaran.jumlahbayar = 0 "
                 If tp = "X" Or tp = "Y" Then
                     query = query + "AND transaksi.STATUSPOSTING = 0 "
@@ -837,6 +837,7 @@ Partial Public Class FormPenjualan
                     conn_temp.Execute(query)
                 End If
             End If
+            rs10.Close()
 
             'L
             query = "SELECT 'SIZE [L]' GRUP FROM OpenItem LEFT JOIN MasterBarang O ON OpenItem.IndukBarang_ID = O.MasterBarang_ID  WHERE OpenItem.MasterBarang_ID = '" & Replace(rs100.Item("MASTERBARANG_ID") & "", "'", "''") & "' " _
@@ -856,7 +857,9 @@ Partial Public Class FormPenjualan
                     conn_temp.Execute(query)
                 End If
             End If
+            rs10.Close()
         End While
+        rs100.Close()
 
         ' The NET SIZE rows repeat the size counts without FOC lines (STATUSFOC = 0).
         query = "SELECT 'NET SIZE [R]' GRUP, SUM(TD.JUMLAH), SUM(TD.JUMLAH * (TD.HARGA * ABS(STATUSFOC - 1)) * (1-(TD.DISKON/100))) HARGA FROM TRANSAKSI T LEFT JOIN TRANSAKSIPAKETDETAIL TD ON T.TRANSAKSI_ID = TD.TRANSAKSI_ID LEFT JOIN BARANG B ON TD.BARANG_ID = B.BARANG_ID LEFT JOIN MASTERBARANG MB ON B.MASTERBARANG_ID = MB.MASTERBARANG_ID WHERE STATUSFOC = 0 AND MB.STATUSOPENITEM = 0 AND MB.NAMA like '%\[R%' escape '\' AND NAMA like '%R\]' escape '\' AND T.STATUSSELESAI = 1 "
@@ -965,6 +968,7 @@ Partial Public Class FormPenjualan
                     conn_temp.Execute(query)
                 End If
             End If
+            rs10.Close()
 
             query = "SELECT 'NET SIZE [L]' GRUP FROM OpenItem LEFT JOIN MasterBarang O ON OpenItem.IndukBarang_ID = O.MasterBarang_ID  WHERE OpenItem.MasterBarang_ID = '" & Replace(rs100.Item("MASTERBARANG_ID") & "", "'", "''") & "' " _
                 & "AND O.NAMA like '%\[L%' escape '\' AND O.NAMA like '%L\]' escape '\' "
@@ -983,7 +987,11 @@ Partial Public Class FormPenjualan
                     conn_temp.Execute(query)
                 End If
             End If
+            rs10.Close()
         End While
+        rs100.Close()
+        sqlrs1.Close()
+        sqlrs2.Close()
 
         query = "SELECT TOP 1 FIELD01 FROM PRINT "
         SQLCommand(conn_temp, rs3, query)
