@@ -24,6 +24,9 @@ Partial Public Class FormPenjualan
         query = "DELETE FROM Print"
         conn_temp.Execute(query)
 
+        query = "DELETE FROM PRINT2"
+        conn_temp.Execute(query)
+
         Cursor = Cursors.WaitCursor
 
         ' The right outer join keeps every MASTERBARANG row, and items with no sale on the day
@@ -97,6 +100,8 @@ Partial Public Class FormPenjualan
         SQLCommand2(Con, rd, query)
 
         ' Only the first BRANCH row is used. An empty table leaves the location blank.
+        IDValue = New ParameterDiscreteValue
+        curParamValue = New ParameterValues
         If rd.Read Then
             IDValue.Value = rd.Item("NAME") & vbCrLf & rd.Item("ADDRESS")
         Else
