@@ -371,6 +371,11 @@ Partial Public Class FormPenjualan
             Calculate_Netto()
         Catch ex As Exception
             ShowMsgBox(ex.ToString)
+        Finally
+            If da1 IsNot Nothing Then da1.Close()
+            If da IsNot Nothing Then da.Close()
+            dbConn2.Dispose()
+            dbConn.Dispose()
         End Try
 
         Try
