@@ -25,12 +25,16 @@ Public Class FormProgress
             Dim response As System.Net.HttpWebResponse = request.GetResponse
             reader = New System.IO.StreamReader(response.GetResponseStream)
             sContent = reader.ReadToEnd
+            reader.Close()
+            response.Close()
 
             If sContent.ToUpper.IndexOf(" " & GID.ToUpper & " ") >= 0 Then
                 request = HttpWebRequest.Create(My.Settings.UpdateSite & "Version.txt")
                 response = request.GetResponse
                 reader = New System.IO.StreamReader(response.GetResponseStream)
                 Dim sContentVer As String = reader.ReadToEnd
+                reader.Close()
+                response.Close()
                 Dim sVer As String = formMain.LabelVer.Text
                 If sContentVer.Contains(sVer) Then
                     Exit Sub
@@ -75,11 +79,18 @@ Public Class FormProgress
 
     Public Sub client_DownloadFileCompleted(ByVal sender As Object, ByVal e As AsyncCompletedEventArgs)
         Try
+            If e.Error IsNot Nothing OrElse e.Cancelled Then
+                formMain.onupdate = False
+                Me.Visible = False
+                Exit Sub
+            End If
             Dim request As System.Net.HttpWebRequest = HttpWebRequest.Create(My.Settings.UpdateSite & "Build.txt")
             Dim response As System.Net.HttpWebResponse = request.GetResponse
             Dim reader As System.IO.StreamReader
             reader = New System.IO.StreamReader(response.GetResponseStream)
             Dim sContentBuild As String = reader.ReadToEnd
+            reader.Close()
+            response.Close()
             Dim rs As New Recordset
             Dim strsql As String = "select id from log where modul = 'HO' "
             SQLCommand(formMain.conn, rs, strsql)
@@ -94,6 +105,7 @@ Public Class FormProgress
                 StatusUpdate = True
                 StartDatabase()
             End If
+            rs.Close()
         Catch ex As Exception
             formMain.onupdate = False
             Me.Visible = False
@@ -126,13 +138,13 @@ Public Class FormProgress
 
     Public Sub db_DownloadFileCompleted(ByVal sender As Object, ByVal e As AsyncCompletedEventArgs)
         Try
-            If StatusUpdate = True Then
+            If e.Error Is Nothing AndAlso Not e.Cancelled AndAlso StatusUpdate = True Then
                 Dim MsgWarningApa As New FormWarningBorder
                 MsgWarningApa.LabelJudul.Text = "Attention"
                 MsgWarningApa.TextKeterangan.Text = "There's update, do you want to close the program and do the update?"
-                MsgWarningApa.Show()
+                MsgWarningApa.ShowDialog()
                 If MsgWarningApa.Answer Then
-                    Shell(System.IO.Directory.GetCurrentDirectory & "\Updater.exe", AppWinStyle.NormalFocus)
+                    Shell(Application.StartupPath & "\Updater.exe", AppWinStyle.NormalFocus)
                 End If
             End If
             formMain.onupdate = False

@@ -1,4 +1,4 @@
-' The update question (FormProgress): the message form with a border, shown modeless.
+' The update question (FormProgress): the message form with a border, shown modal.
 Public Class FormWarningBorder
     Inherits FormWarning
 
