@@ -10,8 +10,9 @@ Module Module1
     Public LID As String
 
     Public Sub Set_Connection()
+        Dim xfile As FileStream = Nothing
         Try
-            Dim xfile As FileStream = New FileStream(Directory.GetCurrentDirectory() + "\connect.osn", FileMode.Open, FileAccess.Read)
+            xfile = New FileStream(Directory.GetCurrentDirectory() + "\connect.osn", FileMode.Open, FileAccess.Read)
             Dim s As New StreamReader(xfile)
 
             IPServer = s.ReadLine
@@ -33,6 +34,8 @@ Module Module1
             WarningMsgBox(ex.Message)
 
             Application.Exit()
+        Finally
+            If xfile IsNot Nothing Then xfile.Close()
         End Try
     End Sub
 
@@ -487,10 +490,12 @@ Module Module1
 
             Else
                 sFungsi = SAngka
+                HasilBilanganKoma = Angka_Ratusan(SAngka)
             End If
 
             If sPecahan <> "" Then
                 sFungsi &= "," & sPecahan
+                If HasilBilanganKoma <> "" Then HasilBilanganKoma &= "Koma " & sPecahan
             End If
 
             If HasilBilanganKoma <> "" Then
@@ -504,7 +509,7 @@ Module Module1
         End If
     End Function
     Public Function IT(ByVal a) 'InputTime (Buat Inputan DB)
-        If IsDBNull(a) Or a = "" Then
+        If IsDBNull(a) OrElse a = "" Then
             IT = "NULL"
         Else
             IT = "'" & Replace(a, "'", "''") & "'"
@@ -512,7 +517,7 @@ Module Module1
     End Function
 
     Public Function IST(ByVal a) 'InputTime (Buat Inputan DB)
-        If IsDBNull(a) Or a = "" Then
+        If IsDBNull(a) OrElse a = "" Then
             IST = "IS NULL"
         Else
             IST = "= '" & Replace(a, "'", "''") & "'"
@@ -636,6 +641,7 @@ Module Module1
             x = IA(rs.Fields(0).Value)
             hasil = x + 1
         End If
+        rs.Close()
         Return hasil
     End Function
 
@@ -666,6 +672,7 @@ Module Module1
             Generate_ID = constrot & cs
 
         End If
+        rs.Close()
         Generate_ID = GID & "-" & Generate_ID
 
     End Function
@@ -701,6 +708,7 @@ Module Module1
             Generate_Nomor = Generate_Nomor & cs
 
         End If
+        rs.Close()
 
     End Function
 
@@ -712,8 +720,10 @@ Module Module1
 
         SQLCommand(conn, rs, s)
 
-        If Not rs.EOF Then Return rs.Fields(0).Value
-        Return ""
+        Dim hasil As Object = ""
+        If Not rs.EOF Then hasil = rs.Fields(0).Value
+        rs.Close()
+        Return hasil
 
     End Function
     Public Function Cari_Nama(ByVal conn As ADODB.Connection, ByVal db As String, ByVal field As String, ByVal id As String)
@@ -724,8 +734,10 @@ Module Module1
 
         SQLCommand(conn, rs, s)
 
-        If Not rs.EOF Then Return rs.Fields(0).Value
-        Return ""
+        Dim hasil As Object = ""
+        If Not rs.EOF Then hasil = rs.Fields(0).Value
+        rs.Close()
+        Return hasil
 
     End Function
     Public Sub Cari_Perbedaan3(ByVal conn As ADODB.Connection, ByVal rsA As ADODB.Recordset, ByVal rsB As ADODB.Recordset, ByRef perubahan As String)
