@@ -29,6 +29,7 @@ Module PrintModule
             Else
                 JML1 = IA(rs.Fields("JUMLAH").Value) + 1
             End If
+            rs.Close()
         End If
     End Sub
 
@@ -51,6 +52,7 @@ Module PrintModule
                 SQLstr = "UPDATE [PRINT] SET JUMLAH = JUMLAH + 1 WHERE PRINT_ID = " & rs.Fields(0).Value
                 cn.Execute(SQLstr)
             End If
+            rs.Close()
         End If
     End Sub
     Public Function Print_Stiker(ByVal Nama As String, ByVal Item As String, ByVal Paket1 As String, ByVal Paket2 As String, ByVal Paket3 As String) As String
