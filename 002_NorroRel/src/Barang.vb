@@ -321,15 +321,15 @@ Public Class Barang
         ' There is one saldobarang row per Barang_ID and TahunBulan. A new row is inserted with
         ' only Pembelian set.
         If rs.EOF = False Then
-            query = "UPDATE saldobarang SET Pembelian = Pembelian + " & unit & " WHERE Barang_ID = '" & SqlText(Barang_ID) & "' AND TahunBulan='" & tempTahunBulan & "'"
+            query = "UPDATE saldobarang SET Pembelian = Pembelian + " & unit.ToString(System.Globalization.CultureInfo.InvariantCulture) & " WHERE Barang_ID = '" & SqlText(Barang_ID) & "' AND TahunBulan='" & tempTahunBulan & "'"
         Else
-            query = "INSERT INTO saldobarang(SaldoBarang_ID, Barang_ID, TahunBulan, Pembelian) VALUES(" & Generate_DetailID(conn, "saldobarang") & ",'" & SqlText(Barang_ID) & "','" & tempTahunBulan & "'," & unit & ")"
+            query = "INSERT INTO saldobarang(SaldoBarang_ID, Barang_ID, TahunBulan, Pembelian) VALUES(" & Generate_DetailID(conn, "saldobarang") & ",'" & SqlText(Barang_ID) & "','" & tempTahunBulan & "'," & unit.ToString(System.Globalization.CultureInfo.InvariantCulture) & ")"
         End If
         conn.Execute(query)
 
         ' The database is changed relative to its current Jumlah, and the in-memory Jumlah is then
         ' moved by the same amount.
-        query = "UPDATE barang SET Jumlah=Jumlah + " & unit & " WHERE Barang_ID='" & SqlText(Barang_ID) & "'"
+        query = "UPDATE barang SET Jumlah=Jumlah + " & unit.ToString(System.Globalization.CultureInfo.InvariantCulture) & " WHERE Barang_ID='" & SqlText(Barang_ID) & "'"
         conn.Execute(query)
         Jumlah += unit
     End Sub
@@ -363,14 +363,14 @@ Public Class Barang
         SQLCommand(conn, rs, query)
         ' As in AddPembelian, a new monthly row is inserted with only Penjualan set.
         If rs.EOF = False Then
-            query = "UPDATE saldobarang SET Penjualan = Penjualan + " & unit & " WHERE Barang_ID='" & SqlText(Barang_ID) & "' AND TahunBulan='" & tempTahunBulan & "'"
+            query = "UPDATE saldobarang SET Penjualan = Penjualan + " & unit.ToString(System.Globalization.CultureInfo.InvariantCulture) & " WHERE Barang_ID='" & SqlText(Barang_ID) & "' AND TahunBulan='" & tempTahunBulan & "'"
         Else
-            query = "INSERT INTO saldobarang(SaldoBarang_ID, Barang_ID, TahunBulan, Penjualan) VALUES(" & Generate_DetailID(conn, "saldobarang") & ",'" & SqlText(Barang_ID) & "','" & tempTahunBulan & "'," & unit & ")"
+            query = "INSERT INTO saldobarang(SaldoBarang_ID, Barang_ID, TahunBulan, Penjualan) VALUES(" & Generate_DetailID(conn, "saldobarang") & ",'" & SqlText(Barang_ID) & "','" & tempTahunBulan & "'," & unit.ToString(System.Globalization.CultureInfo.InvariantCulture) & ")"
         End If
         conn.Execute(query)
 
         ' Nothing here stops the stock from going below zero.
-        query = "UPDATE barang SET Jumlah = Jumlah - " & unit & " WHERE Barang_ID='" & SqlText(Barang_ID) & "'"
+        query = "UPDATE barang SET Jumlah = Jumlah - " & unit.ToString(System.Globalization.CultureInfo.InvariantCulture) & " WHERE Barang_ID='" & SqlText(Barang_ID) & "'"
         conn.Execute(query)
         Jumlah -= unit
     End Sub
