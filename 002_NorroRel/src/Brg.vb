@@ -172,13 +172,13 @@ Public Class Brg
                 ' There is one saldobarang row per item per month, and the first sale of the month
                 ' creates it.
                 If Not rs.EOF Then
-                    query = "UPDATE saldobarang SET Penjualan = Penjualan + " & total & " WHERE Barang_ID='" & Barang_ID & "' AND TahunBulan='" & TahunBulan & "'"
+                    query = "UPDATE saldobarang SET Penjualan = Penjualan + " & total.ToString(System.Globalization.CultureInfo.InvariantCulture) & " WHERE Barang_ID='" & Barang_ID & "' AND TahunBulan='" & TahunBulan & "'"
                 Else
-                    query = "INSERT INTO saldobarang(SaldoBarang_ID, Barang_ID, TahunBulan, Penjualan) VALUES(" & Generate_DetailID(conn, "saldobarang") & ",'" & Barang_ID & "','" & TahunBulan & "'," & total & ")"
+                    query = "INSERT INTO saldobarang(SaldoBarang_ID, Barang_ID, TahunBulan, Penjualan) VALUES(" & Generate_DetailID(conn, "saldobarang") & ",'" & Barang_ID & "','" & TahunBulan & "'," & total.ToString(System.Globalization.CultureInfo.InvariantCulture) & ")"
                 End If
                 conn.Execute(query)
 
-                query = "UPDATE barang SET Jumlah = Jumlah - " & total & " WHERE Barang_ID='" & Barang_ID & "'"
+                query = "UPDATE barang SET Jumlah = Jumlah - " & total.ToString(System.Globalization.CultureInfo.InvariantCulture) & " WHERE Barang_ID='" & Barang_ID & "'"
                 conn.Execute(query)
                 ' Keeps the in-memory quantity equal to the row just updated.
                 Me.Jumlah = Me.Jumlah - total
