@@ -35,6 +35,7 @@ Public Class CReport : Inherits CrystalReportViewer
             Else
                 ln = IA(RPrint.Fields("JUMLAH").Value) + 1
             End If
+            RPrint.Close()
 
             With rpt.ReportDefinition.ReportObjects
                 ' The report must contain a text object named TextPrint.
@@ -69,6 +70,7 @@ Public Class CReport : Inherits CrystalReportViewer
                        RPrint.Fields(0).Value
                 conn.Execute(SSQL)
             End If
+            RPrint.Close()
         End If
 
 
@@ -91,6 +93,7 @@ Public Class CReport : Inherits CrystalReportViewer
                        RPrint.Fields(0).Value
                 conn.Execute(SSQL)
             End If
+            RPrint.Close()
         End If
 
         ' The count is written before the base print runs, so it has already grown if printing
