@@ -44,7 +44,8 @@ Public Class DataGridComboBoxColumn : Inherits DataGridTextBoxColumn
 
         _rowNum = rowNum
         _source = source
-        _isEditing = True
+        _isEditing = Not readOnly1
+        If readOnly1 Then Return
 
         ' The combo takes the text box's parent, position and width to cover the cell, but keeps
         ' its own height.
@@ -97,10 +98,12 @@ Public Class DataGridComboBoxColumn : Inherits DataGridTextBoxColumn
                 Invalidate()
             End If
 
-            ' Hides even when nothing changed. Any exception here is discarded.
+            ' Hides even when nothing changed. Any exception here is discarded and the combo hidden.
             ColumnComboBox.Hide()
 
         Catch ex As Exception
+            _isEditing = False
+            ColumnComboBox.Hide()
         End Try
 
 
