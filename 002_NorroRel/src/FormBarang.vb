@@ -143,6 +143,9 @@ Partial Public Class FormBarang
     Private Sub DataGridBarang_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridBarang.DoubleClick
         Dim cm As System.Windows.Forms.CurrencyManager
         cm = Me.BindingContext(DataGridBarang.DataSource, DataGridBarang.DataMember)
+        If cm.Position < 0 Then
+            Exit Sub
+        End If
         Dim dv As DataView
         dv = cm.List
         ' The row comes from the bound view through the currency manager, so the position matches
