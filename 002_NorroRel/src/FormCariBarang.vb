@@ -400,6 +400,7 @@ Public Class FormCariBarang
             TextMerk.SelectionStart = Len(IsiKode)
             TextMerk.SelectionLength = Len(TextMerk.Text)
         End If
+        rs.Close()
     End Sub
 
     Private Sub TextMerk_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextMerk.KeyDown
@@ -436,6 +437,7 @@ Public Class FormCariBarang
             ComboUnit.SelectionStart = Len(IsiKode)
             ComboUnit.SelectionLength = Len(ComboUnit.Text)
         End If
+        rs.Close()
     End Sub
 
     Private Sub ComboUnit_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ComboUnit.KeyDown
