@@ -89,6 +89,7 @@ Partial Public Class FormCariPO
         query = "SELECT TOP 1 NAMA FROM " & KS & " WHERE NAMA Like '" & IP(tam) & "' "
         SQLCommand(conn, rs, query)
         If rs.EOF = True Then
+            rs.Close()
             query = "SELECT TOP 1 NAMA FROM " & KS & " WHERE NAMA Like '" & IP(tam) & "%' "
             SQLCommand(conn, rs, query)
         End If
@@ -99,6 +100,7 @@ Partial Public Class FormCariPO
             ComboSupplier.SelectionStart = Len(tam)
             ComboSupplier.SelectionLength = Len(ComboSupplier.Text)
         End If
+        rs.Close()
     End Sub
     Private Sub ComboSupplier_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ComboSupplier.KeyDown
         If e.KeyCode = Keys.Back Or e.KeyCode = Keys.Delete Or e.KeyCode = Keys.Space Then
@@ -159,6 +161,7 @@ Partial Public Class FormCariPO
         Dim nC As Integer
         Dim r As DataRow
         nC = CType(Me.BindingContext(DataGridPO.DataSource, DataGridPO.DataMember), CurrencyManager).Position
+        If nC < 0 Then Exit Sub
         r = CType(CType(BindingContext(DataGridPO.DataSource, DataGridPO.DataMember), CurrencyManager).List, DataView).Item(nC).Row
         ' The column indexes rely on the same ID, Qty, name order.
         returnID = r(0).ToString
@@ -179,6 +182,7 @@ Partial Public Class FormCariPO
         Dim nC As Integer
         Dim r As DataRow
         nC = CType(Me.BindingContext(DataGridPO.DataSource, DataGridPO.DataMember), CurrencyManager).Position
+        If nC < 0 Then Exit Sub
         r = CType(CType(BindingContext(DataGridPO.DataSource, DataGridPO.DataMember), CurrencyManager).List, DataView).Item(nC).Row
 
         Fill_DataGrid(r(0).ToString)
@@ -188,8 +192,10 @@ Partial Public Class FormCariPO
     Sub Fill_DataGrid(ByVal poid As String)
         If DB = "PO" Then
             query = "SELECT Barcode, Nama Item,Grup, P.Unit, Harga 'Price', Jumlah 'Order', Jumlah - JumlahDatang - JumlahBatal 'Remains' "
-            ' Only lines not yet fully received are listed.
-            query = query & "FROM PODetail AS P LEFT JOIN MasterBarang AS B ON P.BarangMaster_ID = B.MasterBarang_ID WHERE P.PO_ID = @poid AND Jumlah > JumlahDatang ORDER BY PODetail_ID "
+            ' Only lines not yet fully received or cancelled are listed.
+            query = query & "FROM PODetail AS P LEFT JOIN MasterBarang AS B ON P.BarangMaster_ID = B.MasterBarang_ID WHERE P.PO_ID = @poid AND Jumlah > JumlahDatang + JumlahBatal ORDER BY PODetail_ID "
+        Else
+            Exit Sub
         End If
         dsDetail.Clear()
         DataGridPODetail.TableStyles.Clear()
