@@ -87,15 +87,15 @@ Public Class FormCariResep
                 End If
 
                 If TextBox1.Text <> "" Then
-                    query = "select * from barang where kode = '" & IP(TextBox2.Text) & "' " & _
-                            "and barang = '" & IP(TextBox1.Text) & "' "
+                    query = "select * from masterbarang where masterbarang_id = '" & IP(TextBox2.Text) & "' " & _
+                            "and nama = '" & IP(TextBox1.Text) & "' "
                     SQLCommand(conn, rs1, query)
                     If Not rs1.EOF Then
-                        returnKode = IP(rs1("kode").Value)
-                        returnBarang = IP(rs1("barang").Value)
-                        returnMerk = IP(rs1("merk").Value)
-                        returnGrup = IP(rs1("grup").Value)
-                        returnUnit = IP(rs1("unit").Value)
+                        returnKode = rs1("masterbarang_id").Value.ToString
+                        returnBarang = rs1("nama").Value.ToString
+                        returnMerk = ""
+                        returnGrup = rs1("grup").Value.ToString
+                        returnUnit = rs1("satuan").Value.ToString
 
                         Me.Close()
                     End If
@@ -189,9 +189,9 @@ Public Class FormCariResep
 
             returnKode = Row(0).ToString
             returnBarang = Row(1).ToString
-            returnMerk = Row(2).ToString
+            returnMerk = ""
             returnGrup = Row(3).ToString
-            returnUnit = Row(4).ToString
+            returnUnit = Row(6).ToString
 
             Me.Close()
         Catch ex As Exception
@@ -229,9 +229,9 @@ Public Class FormCariResep
                 If TextBarang.Text <> "" Then
                     returnKode = Row(0).ToString
                     returnBarang = Row(1).ToString
-                    returnMerk = Row(2).ToString
+                    returnMerk = ""
                     returnGrup = Row(3).ToString
-                    returnUnit = Row(4).ToString
+                    returnUnit = Row(6).ToString
                 End If
 
                 Close()
@@ -263,6 +263,7 @@ Public Class FormCariResep
                     TextMerk.SelectionStart = Len(ix)
                     TextMerk.SelectionLength = Len(TextMerk.Text)
                 End If
+                If rs.State = ObjectStateEnum.adStateOpen Then rs.Close()
             End If
         End If
     End Sub
@@ -299,6 +300,7 @@ Public Class FormCariResep
                     ComboUnit.SelectionStart = Len(ix)
                     ComboUnit.SelectionLength = Len(ComboUnit.Text)
                 End If
+                If rs.State = ObjectStateEnum.adStateOpen Then rs.Close()
             End If
         End If
     End Sub
