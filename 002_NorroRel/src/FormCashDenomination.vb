@@ -169,6 +169,7 @@ Public Class FormCashDenomination
             conn.Execute(query)
             ShowMsgBox("Data is updated")
         End If
+        rs2.Close()
         Call Clear_Set()
         ButtonTambahCash.Visible = True
         ButtonSetCash.Visible = False
