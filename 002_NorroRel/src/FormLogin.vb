@@ -72,6 +72,7 @@ Public Class FormLogin
         cmdLogin.Parameters.Append(TextParameter(cmdLogin, TextPassword.Text))
         rs = cmdLogin.Execute()
         If rs.EOF = True Then
+            rs.Close()
             MsgBox("Can't find your username/password")
             TextUsername.Text = ""
             TextPassword.Text = ""
@@ -83,6 +84,7 @@ Public Class FormLogin
         level = IP(rs.Fields("Level").Value)
         user = IP(rs.Fields("User").Value)
         Dim levelValue As String = Convert.ToString(rs.Fields("Level").Value)
+        rs.Close()
 
         query = "SELECT * FROM UserLevel WHERE Level = ? and data = 1 "
         Dim cmdLevel As New ADODB.Command
@@ -91,11 +93,13 @@ Public Class FormLogin
         cmdLevel.Parameters.Append(TextParameter(cmdLevel, levelValue))
         rs = cmdLevel.Execute()
         If rs.EOF = True Then
+            rs.Close()
             MsgBox("User does not have authorization")
             TextPassword.Text = ""
             Highlight_Text(TextUsername)
             Exit Sub
         End If
+        rs.Close()
         Me.Close()
     End Sub
 
