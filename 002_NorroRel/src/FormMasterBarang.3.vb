@@ -315,6 +315,8 @@ Partial Public Class FormMasterBarang
                 myGridTableStyle.GridColumnStyles(24).Width = 0
             End If
 
+        Catch ex As SqlException
+            ShowMsgBox(ex.Message)
         Catch ex As Exception
         End Try
 
@@ -545,13 +547,8 @@ Partial Public Class FormMasterBarang
         Dim MasterBarangID, unit1, unit2 As String
         nRow = 0
 
-        ' The inserts use the ID found by the name in TextSetNama, while the delete uses TextMBID.
-        ' If several items share the name, the first row returned wins.
-        query = "select MasterBarang_ID from masterbarang where nama = '" & IP(TextSetNama.Text) & "' "
-        SQLCommand(conn, rs1, query)
-        ' If no item has this name, rs1 is at EOF and reading the field raises an error before any
-        ' insert.
-        MasterBarangID = rs1.Fields(0).Value
+        ' The inserts use the ID the delete uses: the item loaded for editing.
+        MasterBarangID = TextMBID.Text
 
         While nRow < myCurrencyManager.Count
             tRow = MyDataView(nRow).Row
