@@ -85,7 +85,7 @@ Partial Public Class FormMasterBarang
         Dim itemID As String
         itemID = rs.Fields(0).Value
         If Not rs.EOF Then
-            If CBAktif.CheckState = CheckState.Checked And ComboItem.Text <> "" Then
+            If CBOpen.CheckState = CheckState.Checked And ComboItem.Text <> "" Then
                 query = "INSERT INTO OpenItem " & _
                         "VALUES('" & itemID & "','" & IP(TextItem.Text) & "'," & IA(TextJumlah.Text) & ",1 ) "
 
