@@ -183,6 +183,7 @@ Partial Public Class FormMasterBarang
             Else
                 ComboItem.Text = ""
             End If
+            FormSearchItem.Dispose()
         End If
     End Sub
 
