@@ -103,8 +103,10 @@ Public Class FormMeja
         Else
             query = "select top 1 level from meja order by level desc "
             SQLCommand(conn, rs, query)
-            TextLevel.Text = rs.Fields("level").Value
-            Display_MejaLevel(TextLevel.Text)
+            If Not rs.EOF Then
+                TextLevel.Text = rs.Fields("level").Value
+                Display_MejaLevel(TextLevel.Text)
+            End If
         End If
     End Sub
     Private Sub ButtonLevelNext_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonLevelNext.Click
@@ -120,8 +122,10 @@ Public Class FormMeja
         Else
             query = "select top 1 level from meja order by level "
             SQLCommand(conn, rs, query)
-            TextLevel.Text = rs.Fields("level").Value
-            Display_MejaLevel(TextLevel.Text)
+            If Not rs.EOF Then
+                TextLevel.Text = rs.Fields("level").Value
+                Display_MejaLevel(TextLevel.Text)
+            End If
         End If
     End Sub
     Private Sub Aktif_Click(ByVal sender As Object, ByVal e As System.EventArgs)
