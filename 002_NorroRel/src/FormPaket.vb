@@ -265,7 +265,7 @@ Public Class FormPaket
             If StatusBuka = 0 Then
                 ' The search dialog starts from whatever text is in the cell. Its choice replaces
                 ' the cell only when something was returned.
-                Dim FormBarang As FormCariBarang = New FormCariBarang(formMain, IP(row.Item("Barang").ToString), 1)
+                Using FormBarang As FormCariBarang = New FormCariBarang(formMain, IP(row.Item("Barang").ToString), 1)
                 FormBarang.LabelJudul.Text = "Bundle Item"
                 FormBarang.TextBarang.Text = IP(dv.Item(cm.Position).Row("Barang").ToString)
                 FormBarang.ShowDialog()
@@ -276,6 +276,7 @@ Public Class FormPaket
                     "SATUAN, STATUSPAKET, STATUSINVENTORY, STATUSOPENITEM, STATUSRESEP FROM MASTERBARANG WHERE STATUSAKTIF = 1"
                     SQLCommand(conn, rs1, query)
                 End If
+                End Using
             End If
 
             ' This second unit lookup picks up the unit of a name chosen in the dialog just above.
@@ -468,7 +469,7 @@ Public Class FormPaket
             SQLCommand(conn, rs, query)
             brgid = rs.Fields("MasterBarang_ID").Value
 
-            query = "INSERT INTO PAKETDETAIL VALUES (" & Generate_DetailID(conn, "PAKETDETAIL") & ", '" & SqlText(brgid) & "'," & qty & ", " & _
+            query = "INSERT INTO PAKETDETAIL VALUES (" & Generate_DetailID(conn, "PAKETDETAIL") & ", '" & SqlText(brgid) & "'," & qty.ToString(System.Globalization.CultureInfo.InvariantCulture) & ", " & _
             IA(v) & ", '" & SqlText(remark) & "', " & IA(m) & ",'" & SqlText(unit) & "', '" & SqlText(TextNomorPO.Text) & "')"
             conn.Execute(query)
         Next
@@ -673,7 +674,7 @@ Public Class FormPaket
         If TextPOID.Text = "" Then
             ShowMsgBox("Please select the data")
         Else
-            query = "SELECT ProgramDiscount.* FROM ProgramDiscount WHERE ProgramDiscount_ID = '" & SqlText(TextPOID.Text) & "' "
+            query = "SELECT PAKET.* FROM PAKET WHERE PAKET_ID = '" & SqlText(TextPOID.Text) & "' "
             SQLCommand(conn, rsProgramDisc, query)
             If rsProgramDisc.EOF Then
                 WarningMsgBox("Data " & TextPOID.Text & " tidak dapat ditemukan")
@@ -725,9 +726,9 @@ Public Class FormPaket
         Else
             If AskMsgBox("Erase?") Then
                 Try
-                    query = "DELETE FROM ProgramDiscount WHERE ProgramDiscount_ID = '" & SqlText(IP(TextPOID.Text)) & "' "
+                    query = "DELETE FROM PAKET WHERE PAKET_ID = '" & SqlText(IP(TextPOID.Text)) & "' "
                     conn.Execute(query)
-                    query = "DELETE FROM ProgramDiscountDetail WHERE ProgramDiscount_ID = '" & SqlText(IP(TextPOID.Text)) & "' "
+                    query = "DELETE FROM PAKETDETAIL WHERE PAKET_ID = '" & SqlText(IP(TextPOID.Text)) & "' "
                     conn.Execute(query)
 
                     ShowMsgBox("Erased.")
