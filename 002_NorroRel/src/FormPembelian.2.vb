@@ -319,6 +319,12 @@ Partial Public Class FormPembelian
         Dim POID As String = frmCariPO.returnID
 
         If POID <> "" Then
+            ' TextNoID keeps the PO IDs space-separated. A repeated ID asks for confirmation and
+            ' is not appended a second time.
+            If TextNoID.Text.IndexOf(POID) >= 0 Then
+                If AskMsgBox("PO " & POID & " have been included, would be include again?") = False Then Exit Sub
+            End If
+
             ' When not editing, the PO's supplier and outstanding lines are loaded. When editing,
             ' the PO must belong to the current supplier, and its lines are not loaded.
             If LabelEdit.Visible = False Then
@@ -329,13 +335,7 @@ Partial Public Class FormPembelian
                 Exit Sub
             End If
 
-            ' TextNoID keeps the PO IDs space-separated. A repeated ID asks for confirmation and
-            ' is not appended a second time.
-            If TextNoID.Text.IndexOf(POID) >= 0 Then
-                If AskMsgBox("PO " & POID & " have been included, would be include again?") = False Then Exit Sub
-            Else
-                TextNoID.Text &= POID & " "
-            End If
+            If TextNoID.Text.IndexOf(POID) < 0 Then TextNoID.Text &= POID & " "
         End If
 
         ' Totals are recomputed even when the search dialog returned no PO.
@@ -396,6 +396,7 @@ Partial Public Class FormPembelian
     Private Sub DataGridPO_CurrentCellChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DataGridPO.CurrentCellChanged
         Try
             Dim RS As New ADODB.Recordset
+            If DataGridPO.DataSource Is Nothing Then Exit Sub
 
             ' Each assignment to DataGridPO.CurrentCell in this handler raises CurrentCellChanged
             ' again, so the handler is re-entered before the current call finishes.
@@ -479,15 +480,15 @@ Partial Public Class FormPembelian
             End If
 
             ' From the group column onward, the unit list is rebuilt for the current row's item.
-            ' It combines both sides of every conversion plus the item's base unit. UNION ALL
-            ' keeps a unit that appears in more than one part.
+            ' It combines both sides of every conversion plus the item's base unit. UNION lists
+            ' a unit that appears in more than one part only once.
             If DataGridPO.CurrentCell.ColumnNumber > 1 Then
                 ComboTextCol_Unit.ColumnComboBox.Items.Clear()
                 If IP(myDataView(myCurrencyManager.Position).Row("Nama")) <> "" Then
                     query = "(SELECT DISTINCT Unit1 Unit FROM ConversiBarang LEFT JOIN MasterBarang ON ConversiBarang.MasterBarang_ID = MasterBarang.MasterBarang_ID WHERE NAMA = '" & Replace(IP(myDataView(myCurrencyManager.Position).Row("Nama")), "'", "''") & "' )"
-                    query &= "UNION ALL "
+                    query &= "UNION "
                     query &= "(SELECT DISTINCT Unit2 Unit FROM ConversiBarang LEFT JOIN MasterBarang ON ConversiBarang.MasterBarang_ID = MasterBarang.MasterBarang_ID WHERE NAMA = '" & Replace(IP(myDataView(myCurrencyManager.Position).Row("Nama")), "'", "''") & "' )"
-                    query &= "UNION ALL "
+                    query &= "UNION "
                     query &= "(SELECT SATUAN Unit FROM MASTERBARANG WHERE NAMA = '" & Replace(IP(myDataView(myCurrencyManager.Position).Row("Nama")), "'", "''") & "' )"
                     query &= "ORDER BY Unit "
                     SQLCommand(conn, RS, query)
@@ -511,6 +512,7 @@ Partial Public Class FormPembelian
 
             Hitung_Harga()
         Catch ex As Exception
+            WarningMsgBox(Err.Description)
         End Try
     End Sub
 
