@@ -30,7 +30,7 @@ Partial Public Class FormPembelian
 
         TextTotalItem.Text = Angka(CurrencyManager1.Count)
 
-        Sum *= (1 - CDbl(TextDiscount.Text) / 100)
+        Sum *= (1 - CDbl(IA(TextDiscount.Text)) / 100)
 
         Sum += IA(TextTambahan.Text)
 
@@ -364,20 +364,24 @@ Partial Public Class FormPembelian
         sListPO = po_id.Split(sList)
 
         Dim i As Integer
+        Dim lastID As String = ""
 
         For i = 0 To sListPO.Length - 1
             query = "SELECT POD.* FROM PODETAIL POD, MasterBarang B WHERE POD.BarangMaster_ID = B.MasterBarang_ID AND PO_ID = '" & IP(sListPO(i)) & "' " & _
                     "AND Nama = '" & Nama & "' AND Grup = '" & Grup & "' AND Satuan = '" & Satuan & "' "
             SQLCommand(conn, rs, query)
+            ' A line books on the first matching PO line that still awaits goods (a reversal on the
+            ' first that has received some); when none does, the last match takes it.
             While Not rs.EOF
-
-                query = "UPDATE PODETAIL SET JUMLAHDATANG = JUMLAHDATANG + " & jumlah & " " & _
-                        "WHERE PODETAIL_ID = " & rs!PODETAIL_ID.Value
-
-                conn.Execute(query)
+                lastID = rs!PODETAIL_ID.Value
+                If (jumlah > 0 And IA(rs!JUMLAH.Value) > IA(rs!JUMLAHDATANG.Value)) Or (jumlah < 0 And IA(rs!JUMLAHDATANG.Value) > 0) Then Exit For
                 rs.Move(1)
             End While
         Next
+        If lastID = "" Then Exit Sub
+
+        query = "UPDATE PODETAIL SET JUMLAHDATANG = JUMLAHDATANG + " & jumlah & " WHERE PODETAIL_ID = " & lastID
+        conn.Execute(query)
     End Sub
 
     Private Sub ComboDariLihat_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboDariLihat.TextChanged
