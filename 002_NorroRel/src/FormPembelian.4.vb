@@ -100,9 +100,9 @@ Partial Public Class FormPembelian
 
         TextNomorPenerimaan.Text = rs("Penerimaan_ID").Value
         DateTimeTanggal.Value = rs("TANGGAL").Value
-        TextNoSuratJalan.Text = rs("NOSURATJALAN").Value
+        TextNoSuratJalan.Text = IP(rs("NOSURATJALAN").Value)
         TextNoID.Text = rs("PO_ID").Value
-        TextKeterangan.Text = rs("KETERANGAN").Value
+        TextKeterangan.Text = IP(rs("KETERANGAN").Value)
 
         ' The supplier name is reached through the receipt's PO.
         query = "SELECT NAMA FROM PO, SUPPLIER WHERE PO.SUPPLIER_ID = SUPPLIER.SUPPLIER_ID AND PO_ID = '" & SqlText(rs("PO_ID").Value) & "' "
@@ -251,6 +251,7 @@ Partial Public Class FormPembelian
         SQLCommand(conn, rs2, query)
 
         If rs2.EOF Then
+            Me.Cursor = Cursors.Default
             ShowMsgBox("Data not found")
             Exit Sub
         End If
