@@ -1229,12 +1229,15 @@ Public Class FormPengeluaran
         If Not Check_Value() Then Exit Sub
 
         Dim msg As String
+        Dim inTrans As Boolean = False
 
         Try
 
             'Catat Log jika akan mengupdate data pengeluaran
             msg = "Editing Transfer Item"
             DataGridPO_CurrentCellChanged(sender, e)
+            conn.BeginTrans()
+            inTrans = True
             ' Stock is reversed from the rows still stored under this number, so this must run
             ' before the two DELETEs below. After them there would be nothing left to undo, and
             ' Save_Value would book the stock a second time.
@@ -1246,6 +1249,8 @@ Public Class FormPengeluaran
             Run_Query(conn, query, TextNomorTransfer.Text)
 
             Save_Value()
+            conn.CommitTrans()
+            inTrans = False
 
             Insert_Log(conn, msg, formMain.userLevel.nama, "Transfer", TextNomorTransfer.Text)
             ShowMsgBox("Tranfer Item is successfully updated")
@@ -1256,6 +1261,7 @@ Public Class FormPengeluaran
 
         Catch ex As Exception
 
+            If inTrans Then conn.RollbackTrans()
             ShowMsgBox("Error when updating Transfer Item data. " & ex.ToString)
 
         End Try
@@ -1392,6 +1398,11 @@ Public Class FormPengeluaran
             Next
         Catch ex As System.Drawing.Printing.InvalidPrinterException
         End Try
+
+        If Not TypeOf cc Is ReportTransferAkt Then
+            ShowMsgBox("Please select data")
+            Exit Sub
+        End If
 
         cc.PrintOptions.PaperSize = ukur
         ' One copy, no collation; pages 0 to 0 ask for all pages.

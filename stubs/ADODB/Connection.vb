@@ -36,6 +36,19 @@ Public Class Connection
         End Using
     End Sub
 
+    Public Function BeginTrans() As Integer
+        Execute("BEGIN TRANSACTION")
+        Return 1
+    End Function
+
+    Public Sub CommitTrans()
+        Execute("COMMIT TRANSACTION")
+    End Sub
+
+    Public Sub RollbackTrans()
+        Execute("ROLLBACK TRANSACTION")
+    End Sub
+
     Public Sub Close()
         If excel IsNot Nothing Then
             excel.Save()
