@@ -129,7 +129,7 @@ Partial Public Class FormPrint
             ' gross, discount, free-of-charge, tax, service, total.
             query = "INSERT INTO Print VALUES (" &
                     "'" & Format(CDate(rs.Fields("TANGGAL").Value), "dd/MM/yyyy") &
-                    "','','','','','','','','','','','','','0'," & disc & "," & discount & "," & omset & "," & last_disc & "," & last_discount & "," & total & ")"
+                    "','','','','','','','','','','','','','0'," & Str(disc) & "," & Str(discount) & "," & Str(omset) & "," & Str(last_disc) & "," & Str(last_discount) & "," & Str(total) & ")"
             conn_temp.Execute(query)
 
             jenistransaksi = ""
@@ -146,7 +146,7 @@ Partial Public Class FormPrint
                 jenistransaksi = IP(rs1.Fields("TIPE").Value)
                 query = "INSERT INTO Print VALUES (" &
                         "'" & Format(CDate(rs.Fields("TANGGAL").Value), "dd/MM/yyyy") & "','" &
-                        "',?,'','','','','','','','','','','1'," & IA(rs1.Fields("JUMLAH").Value) & ",0,0,0,0,0)"
+                        "',?,'','','','','','','','','','','1'," & Str(IA(rs1.Fields("JUMLAH").Value)) & ",0,0,0,0,0)"
 
                 ExecuteTemp(query, jenistransaksi)
 
@@ -168,7 +168,7 @@ Partial Public Class FormPrint
         Do Until rs1.EOF
             jenisbayar = IP(rs1.Fields("TIPE").Value)
             query = "INSERT INTO Print VALUES (" &
-                    "'','',?,'','','','','','','','','','','2'," & IA(rs1.Fields("JUMLAH").Value) & ",0,0,0,0,0)"
+                    "'','',?,'','','','','','','','','','','2'," & Str(IA(rs1.Fields("JUMLAH").Value)) & ",0,0,0,0,0)"
 
             ExecuteTemp(query, jenisbayar)
 
