@@ -142,6 +142,9 @@ Partial Public Class FormPrint
                           "FROM TRANSAKSI T LEFT JOIN TRANSAKSIDETAIL TD ON T.TRANSAKSI_ID = TD.TRANSAKSI_ID LEFT JOIN BARANG B ON TD.BARANG_ID = B.BARANG_ID " & _
                           "LEFT JOIN MASTERBARANG MB ON B.MASTERBARANG_ID = MB.MASTERBARANG_ID WHERE CONVERT(VARCHAR(10),tanggalout, 20) >= '" & Format_Date(dari) & "' " & _
                           "AND CONVERT(VARCHAR(10),tanggalout, 20) <= '" & Format_Date(sampai) & "' AND BARCODE = '" & _kode & "' AND MB.NAMA = '" & _nama & "' AND MB.GRUP = '" & _grup & "' AND STATUSFOC = 1 AND T.STATUSSELESAI = 1 AND HARGA <> 0 "
+                If program <> "" Then
+                    query &= "AND T.PROGRAMDISCOUNT_ID IN (SELECT PROGRAMDISCOUNT_ID FROM PROGRAMDISCOUNT WHERE Program = '" & Replace(program, "'", "''") & "') "
+                End If
                 query &= "GROUP BY BARCODE, MB.NAMA, GRUP ORDER BY GRUP, MB.NAMA "
                 SQLCommand(conn, rs1, query)
                 ' With no FOC lines there is no row, and foc_harga keeps its 0.
@@ -155,6 +158,9 @@ Partial Public Class FormPrint
                         "FROM TRANSAKSI T LEFT JOIN TRANSAKSIDETAIL TD ON T.TRANSAKSI_ID = TD.TRANSAKSI_ID LEFT JOIN BARANG B ON TD.BARANG_ID = B.BARANG_ID " & _
                         "LEFT JOIN MASTERBARANG MB ON B.MASTERBARANG_ID = MB.MASTERBARANG_ID WHERE CONVERT(VARCHAR(10),tanggalout, 20) >= '" & Format_Date(dari) & "' " & _
                         "AND CONVERT(VARCHAR(10),tanggalout, 20) <= '" & Format_Date(sampai) & "' AND BARCODE = '" & _kode & "' AND MB.NAMA = '" & _nama & "' AND MB.GRUP = '" & _grup & "' AND STATUSFOC = 1 AND TD.DISKON <> 0 AND T.STATUSSELESAI = 1 AND HARGA <> 0 "
+                If program <> "" Then
+                    query &= "AND T.PROGRAMDISCOUNT_ID IN (SELECT PROGRAMDISCOUNT_ID FROM PROGRAMDISCOUNT WHERE Program = '" & Replace(program, "'", "''") & "') "
+                End If
                 query &= "GROUP BY BARCODE, MB.NAMA, GRUP ORDER BY GRUP, MB.NAMA "
                 SQLCommand(conn, rs1, query)
                 If Not rs1.EOF Then
@@ -166,7 +172,7 @@ Partial Public Class FormPrint
                 ' The column order is group, barcode, name, twelve blanks, quantity, gross,
                 ' discount, FOC value, 0, 0. It must match the bundle INSERT below.
                 query = "INSERT INTO Print VALUES ('" & _grup & "','" & _kode & "','" & _nama & "','','','','','','','','','','','',"
-                query &= jum & "," & qty & "," & disc & "," & foc_harga & ",0,0)"
+                query &= jum.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & qty.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & disc.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & foc_harga.ToString(System.Globalization.CultureInfo.InvariantCulture) & ",0,0)"
                 conn_temp.Execute(query)
                 .Move(1)
             End While
@@ -216,6 +222,9 @@ Partial Public Class FormPrint
                           "FROM TRANSAKSI T LEFT JOIN TRANSAKSIPAKETDETAIL TD ON T.TRANSAKSI_ID = TD.TRANSAKSI_ID LEFT JOIN BARANG B ON TD.BARANG_ID = B.BARANG_ID " & _
                           "LEFT JOIN MASTERBARANG MB ON B.MASTERBARANG_ID = MB.MASTERBARANG_ID WHERE STATUSOPENITEM = 0 AND CONVERT(VARCHAR(10),tanggalout, 20) >= '" & Format_Date(dari) & "' " & _
                           "AND CONVERT(VARCHAR(10),tanggalout, 20) <= '" & Format_Date(sampai) & "' AND BARCODE = '" & _kode & "' AND MB.NAMA = '" & _nama & "' AND MB.GRUP = '" & _grup & "' AND STATUSFOC = 1 AND T.STATUSSELESAI = 1 AND TD.HARGA <> 0 "
+                If program <> "" Then
+                    query &= "AND T.PROGRAMDISCOUNT_ID IN (SELECT PROGRAMDISCOUNT_ID FROM PROGRAMDISCOUNT WHERE Program = '" & Replace(program, "'", "''") & "') "
+                End If
                 query &= "GROUP BY BARCODE, MB.NAMA, GRUP ORDER BY GRUP, MB.NAMA "
                 SQLCommand(conn, rs1, query)
                 If Not rs1.EOF Then
@@ -226,6 +235,9 @@ Partial Public Class FormPrint
                         "FROM TRANSAKSI T LEFT JOIN TRANSAKSIPAKETDETAIL TD ON T.TRANSAKSI_ID = TD.TRANSAKSI_ID LEFT JOIN BARANG B ON TD.BARANG_ID = B.BARANG_ID " & _
                         "LEFT JOIN MASTERBARANG MB ON B.MASTERBARANG_ID = MB.MASTERBARANG_ID WHERE STATUSOPENITEM = 0 AND CONVERT(VARCHAR(10),tanggalout, 20) >= '" & Format_Date(dari) & "' " & _
                         "AND CONVERT(VARCHAR(10),tanggalout, 20) <= '" & Format_Date(sampai) & "' AND BARCODE = '" & _kode & "' AND MB.NAMA = '" & _nama & "' AND MB.GRUP = '" & _grup & "' AND STATUSFOC = 1 AND TD.DISKON <> 0 AND T.STATUSSELESAI = 1 AND TD.HARGA <> 0 "
+                If program <> "" Then
+                    query &= "AND T.PROGRAMDISCOUNT_ID IN (SELECT PROGRAMDISCOUNT_ID FROM PROGRAMDISCOUNT WHERE Program = '" & Replace(program, "'", "''") & "') "
+                End If
                 query &= "GROUP BY BARCODE, MB.NAMA, GRUP ORDER BY GRUP, MB.NAMA "
                 SQLCommand(conn, rs1, query)
                 If Not rs1.EOF Then
@@ -233,7 +245,7 @@ Partial Public Class FormPrint
                 End If
 
                 query = "INSERT INTO Print VALUES ('" & _grup & "','" & _kode & "','" & _nama & "','','','','','','','','','','','',"
-                query &= qty & "," & hsl & "," & disc & "," & foc_harga & ",0,0)"
+                query &= qty.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & hsl.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & disc.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & foc_harga.ToString(System.Globalization.CultureInfo.InvariantCulture) & ",0,0)"
                 conn_temp.Execute(query)
                 .Move(1)
             End While
