@@ -125,6 +125,8 @@ Partial Public Class FormPrint
         pdv.Value = Format(dari, "d") & " - " & Format(sampai, "d")
         pvs.Add(pdv)
         report.DataDefinition.ParameterFields("ID").ApplyCurrentValues(pvs)
+        pdv = New CrystalDecisions.Shared.ParameterDiscreteValue
+        pvs = New CrystalDecisions.Shared.ParameterValues
         pdv.Value = perGrup
         pvs.Add(pdv)
         report.DataDefinition.ParameterFields("TIPE").ApplyCurrentValues(pvs)
@@ -147,7 +149,7 @@ Partial Public Class FormPrint
         ' Only completed transactions count. The date range rule is the same as in the item
         ' report.
         query = "SELECT CONVERT(VARCHAR(10),tanggalout, 20) TANGGAL, SUM(TOTAL) FROM TRANSAKSI T WHERE CONVERT(VARCHAR(10),tanggalout, 20) >= '" & Format_Date(dari) & "' AND CONVERT(VARCHAR(10),tanggalout, 20) <= '" & Format_Date(sampai) & "' AND T.STATUSSELESAI = 1 "
-        query = query & "GROUP BY TANGGALOUT ORDER BY TANGGALOUT "
+        query = query & "GROUP BY CONVERT(VARCHAR(10),tanggalout, 20) ORDER BY CONVERT(VARCHAR(10),tanggalout, 20) "
         SQLCommand(conn, rs, query)
         While Not rs.EOF
             query = "INSERT INTO Print VALUES ('" & rs.Fields("TANGGAL").Value & "','','','','','','','','','','','','','',"
