@@ -41,14 +41,14 @@ Partial Public Class FormPrint
 
             If detail = True Then
                 '' === PRINT DETAIL
-                If lastx.IndexOf(rs.Fields("TRANSAKSI_ID").Value) < 0 Then
+                If lastx.IndexOf("'" & rs.Fields("TRANSAKSI_ID").Value & "'") < 0 Then
                     query = "SELECT T.TRANSAKSI_ID, IDHARI, T.TANGGALOUT, KARYAWAN.NAMA KASIR,STATUSFOC,DISKON,(TD.JUMLAH*TD.HARGA*((DISKON/100))) XDISKON, BARCODE, MB.NAMA, GRUP, TD.JUMLAH JUMLAH, (TD.JUMLAH*TD.HARGA) GROSS, (TD.JUMLAH*TD.HARGA*((DISKON/100))) DISCOUNT FROM TRANSAKSI T " & "LEFT JOIN TRANSAKSIDETAIL TD ON T.TRANSAKSI_ID = TD.TRANSAKSI_ID " & "LEFT JOIN KARYAWAN ON T.KASIR_ID  = KARYAWAN.KARYAWAN_ID " & "LEFT JOIN BARANG B ON TD.BARANG_ID = B.BARANG_ID " & "LEFT JOIN MASTERBARANG MB ON B.MASTERBARANG_ID = MB.MASTERBARANG_ID "
                     query = query & "WHERE T.TRANSAKSI_ID = '" & SqlText(rs.Fields("TRANSAKSI_ID").Value) & "' " & "AND T.STATUSSELESAI = 1 AND HARGA <> 0 "
                     SQLCommand(conn, rs2, query)
                     While rs2.EOF = False
-                        Dim barcode As String = rs2.Fields("BARCODE").Value
-                        Dim item As String = rs2.Fields("NAMA").Value
-                        Dim grup As String = rs2.Fields("GRUP").Value
+                        Dim barcode As String = Convert.ToString(rs2.Fields("BARCODE").Value)
+                        Dim item As String = Convert.ToString(rs2.Fields("NAMA").Value)
+                        Dim grup As String = Convert.ToString(rs2.Fields("GRUP").Value)
                         Dim jumlah As Double = IA(rs2.Fields("JUMLAH").Value)
                         Dim gross As Double = IA(rs2.Fields("GROSS").Value)
                         Dim disc As Double = IA(rs2.Fields("DISCOUNT").Value)
@@ -68,9 +68,9 @@ Partial Public Class FormPrint
                     query = query & "WHERE STATUSOPENITEM = 0 AND T.TRANSAKSI_ID = '" & SqlText(rs.Fields("TRANSAKSI_ID").Value) & "' " & "AND T.STATUSSELESAI = 1 AND HARGA <> 0 "
                     SQLCommand(conn, rs2, query)
                     While rs2.EOF = False
-                        Dim barcode As String = rs2.Fields("BARCODE").Value
-                        Dim item As String = rs2.Fields("NAMA").Value
-                        Dim grup As String = rs2.Fields("GRUP").Value
+                        Dim barcode As String = Convert.ToString(rs2.Fields("BARCODE").Value)
+                        Dim item As String = Convert.ToString(rs2.Fields("NAMA").Value)
+                        Dim grup As String = Convert.ToString(rs2.Fields("GRUP").Value)
 
                         Dim jumlah As Double = IA(rs2.Fields("JUMLAH").Value)
                         Dim gross As Double = IA(rs2.Fields("GROSS").Value)
@@ -91,7 +91,7 @@ Partial Public Class FormPrint
                 End If
             End If
 
-            If lastx.IndexOf(rs.Fields("TRANSAKSI_ID").Value) < 0 Then
+            If lastx.IndexOf("'" & rs.Fields("TRANSAKSI_ID").Value & "'") < 0 Then
                 lastx = lastx & "'" & rs.Fields("TRANSAKSI_ID").Value & "'"
             End If
 
