@@ -191,9 +191,11 @@ Public Class FormPrinterName
             query = "select * from PRINTERNAME where PRINTERNAME = ? "
             rs1 = CreateCommand(query, IP(TextPrinterName.Text)).Execute()
             If rs1.EOF = False Then
+                rs1.Close()
                 ShowMsgBox("Printer name is already exist")
                 Exit Sub
             End If
+            rs1.Close()
 
             ' With no column list, the values must follow the table's own column order.
             query = "INSERT INTO PRINTERNAME VALUES (?,?,?," & IA(CBAktif.CheckState) & ")"
@@ -227,17 +229,17 @@ Public Class FormPrinterName
         If TextPrinterName.Text = "" Or TextLocation.Text = "" Then
             ShowMsgBox("Printer name and Location cannot be empty")
         Else
-            query = "select PRINTERNAME from PRINTERNAME where PRINTERNAME = ? "
-            tempGrup = CreateCommand(query, IP(TextPrinterName.Text)).Execute()
+            query = "select PRINTERNAME from PRINTERNAME where PRINTERNAME = ? AND PRINTERNAME <> ? "
+            tempGrup = CreateCommand(query, IP(TextPrinterName.Text), IP(TextPrinterNameBefore.Text)).Execute()
 
-            ' If the entered name exists, only location, note and status change. If not, the row
-            ' found by the loaded name and location is renamed.
+            ' If the entered name belongs to another printer, nothing changes. If not, the row
+            ' found by the loaded name and location is updated and renamed.
             If tempGrup.EOF = False Then
-                query = "UPDATE PRINTERNAME SET LOCATION= ?, CATATAN= ?, STATUSAKTIF= " & IA(CBAktif.CheckState) & "  WHERE PRINTERNAME = ? " & _
-                        "AND LOCATION = ? "
-                CreateCommand(query, IP(TextLocation.Text), IP(TextNote.Text), IP(TextPrinterName.Text), IP(TextLocationBefore.Text)).Execute()
-                ShowMsgBox("Data is updated")
+                tempGrup.Close()
+                ShowMsgBox("Printer name is already exist")
+                Exit Sub
             Else
+                tempGrup.Close()
                 query = "UPDATE PRINTERNAME SET PRINTERNAME= ?,LOCATION= ?, CATATAN= ?, STATUSAKTIF= " & IA(CBAktif.CheckState) & "  WHERE PRINTERNAME = ? " & _
                         "AND LOCATION = ? "
                 CreateCommand(query, IP(TextPrinterName.Text), IP(TextLocation.Text), IP(TextNote.Text), IP(TextPrinterNameBefore.Text), IP(TextLocationBefore.Text)).Execute()
