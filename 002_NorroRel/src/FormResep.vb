@@ -256,13 +256,17 @@ Public Class FormResep
     End Function
     Private Sub ButtonMasuk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonMasuk.Click
         If Check_Value() Then
+            Dim inTrans As Boolean = False
             Try
                 TextNomorPO.Text = Generate_ID(conn, "Resep")
+                conn.BeginTrans() : inTrans = True
                 Insert_Value()
+                conn.CommitTrans() : inTrans = False
                 Clear_Data()
                 TextNomorPO.Text = Generate_ID(conn, "Resep")
                 ShowMsgBox("Recipe successfully input")
             Catch ex As Exception
+                If inTrans Then conn.RollbackTrans()
                 WarningMsgBox("Error while input recipe. " + ex.Message)
             End Try
         End If
@@ -277,7 +281,7 @@ Public Class FormResep
         query = "SELECT MASTERBARANG_ID FROM MASTERBARANG WHERE NAMA = '" & IP(ComboResep.Text) & "'"
         SQLCommand(conn, rs, query)
         If rs.EOF Then
-            ShowMsgBox("Item not found") : ComboResep.Select() : Exit Sub
+            ComboResep.Select() : Throw New Exception("Item not found")
         End If
         barangid = rs("MasterBarang_ID").Value
 
@@ -300,6 +304,7 @@ Public Class FormResep
             '     SELECTING BARANG FROM      '
             query = "SELECT MASTERBARANG_ID FROM MASTERBARANG WHERE NAMA = '" & IP(barang) & "'"
             SQLCommand(conn, rs, query)
+            If rs.EOF Then Throw New Exception("Item " & barang & " not found")
             barangid = rs("MasterBarang_ID").Value
 
             '   INSERTING RESEPDETAIL      '
@@ -459,7 +464,7 @@ Public Class FormResep
     Private Sub ButtonRepeat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonRepeat.Click
         Dim rs As New ADODB.Recordset
         If TextPOID.Text = "" Then ShowMsgBox("Please select the data") : Exit Sub
-        query = "SELECT ProgramDiscount.* FROM ProgramDiscount WHERE ProgramDiscount_ID = '" + TextPOID.Text + "' "
+        query = "SELECT RESEP.* FROM RESEP WHERE RESEP_ID = '" + TextPOID.Text + "' "
         SQLCommand(conn, rs, query)
         If rs.EOF Then WarningMsgBox("Data " + TextPOID.Text + " tidak dapat ditemukan") : Exit Sub
         ButtonBuat_Click(sender, e)
@@ -478,6 +483,7 @@ Public Class FormResep
         '          SELECTING RESEPDETAIL      '
         query = "SELECT R.*, NAMA FROM RESEPDETAIL R LEFT JOIN MASTERBARANG M ON R.MASTERBARANG_ID = M.MASTERBARANG_ID WHERE RESEP_ID = '" + TextPOID.Text + "' ORDER BY RESEPDETAIL_ID "
         SQLCommand(conn, rs2, query)
+        tCust.Rows.Clear()
         Do While Not rs2.EOF = True
             dr = tCust.NewRow()
             dr("BARANG") = IP(rs2("NAMA").Value)
@@ -495,9 +501,9 @@ Public Class FormResep
         If IP(TextPOID.Text) = "" Then ShowMsgBox("Please select the data") : Exit Sub
         If AskMsgBox("Erase?") Then
             Try
-                query = "DELETE FROM ProgramDiscount WHERE ProgramDiscount_ID = '" & IP(TextPOID.Text) & "' "
+                query = "DELETE FROM RESEP WHERE RESEP_ID = '" & IP(TextPOID.Text) & "' "
                 conn.Execute(query)
-                query = "DELETE FROM ProgramDiscountDetail WHERE ProgramDiscount_ID = '" & IP(TextPOID.Text) & "' "
+                query = "DELETE FROM RESEPDETAIL WHERE RESEP_ID = '" & IP(TextPOID.Text) & "' "
                 conn.Execute(query)
                 ShowMsgBox("Erased.")
                 Cari_PO()
@@ -508,15 +514,19 @@ Public Class FormResep
     End Sub
     Private Sub ButtonUbahProgram_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonUbahProgram.Click
         If Check_Value() Then
+            Dim inTrans As Boolean = False
             Try
+                conn.BeginTrans() : inTrans = True
                 query = "DELETE FROM RESEP WHERE RESEP_ID = '" + TextNomorPO.Text + "' "
                 conn.Execute(query)
                 query = "DELETE FROM RESEPDETAIL WHERE RESEP_ID = '" + TextNomorPO.Text + "' "
                 conn.Execute(query)
                 Insert_Value()
+                conn.CommitTrans() : inTrans = False
                 ButtonBatal_Click(sender, e)
                 ShowMsgBox("Recipe successfully updated")
             Catch ex As Exception
+                If inTrans Then conn.RollbackTrans()
                 WarningMsgBox("Error while editing. " + ex.Message)
             End Try
         End If
