@@ -340,7 +340,7 @@ Partial Public Class FormStokOpname
         Dim v As DataView = myCurrencyManager.List
         Dim c As Integer
         For c = 0 To myCurrencyManager.Count - 1
-            If IP(v(c).Row(0).ToString) = Kode Then
+            If IP(v(c).Row("Kode").ToString) = Kode Then
                 Return False
             End If
         Next
@@ -419,7 +419,7 @@ Partial Public Class FormStokOpname
         Dim c As Integer
         For c = 0 To myCurrencyManager.Count - 1
             ' The row at posA is skipped so the row being edited is not compared with itself.
-            If c <> posA AndAlso IP(v(c).Row(1).ToString) = Nama Then
+            If c <> posA AndAlso IP(v(c).Row("Nama").ToString) = Nama Then
                 WarningMsgBox("Barang sudah ada di tabel")
                 Return False
             End If
