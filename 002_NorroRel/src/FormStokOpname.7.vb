@@ -64,7 +64,7 @@ Partial Public Class FormStokOpname
                     'jika jumlah per jadwal bukan per barang maka dihapus if ini
                     If TextKodeJadwal.Text = "" Then
 
-                        If JumlahPerJadwal = Ceiling + 1 Then
+                        If JumlahPerJadwal = Ceiling + 1 AndAlso i < CurrencyManagerJ.Count - 1 Then
                             ID = Generate_ID(conn, "JadwalStokOpname")
                             NomorJadwal = NomorJadwal + 1
                             JumlahPerJadwal = 1
@@ -82,6 +82,7 @@ Partial Public Class FormStokOpname
         Catch ex As Exception
             conn.Execute("ROLLBACK")
             WarningMsgBox("Error ditemukan pada saat menyimpan StokOpname. " + ex.Message)
+            Exit Sub
         End Try
 
         ShowMsgBox("Data berhasil dimasukkan")
