@@ -269,6 +269,9 @@ Public Class FormSynchronHO
                 ' the latest run's.
                 System.IO.File.Copy("SU.osn", HODirectory & "\SU.osn", True)
                 System.IO.File.Copy("Build.txt", HODirectory & "\Build.txt", True)
+            Else
+                ShowMsgBox("Head office directory not found: " & HODirectory)
+                Exit Sub
             End If
             ' Delete File
             If System.IO.File.Exists("Build.txt") Then System.IO.File.Delete("Build.txt")
