@@ -47,6 +47,9 @@ Public Class FormTipePembayaran
                 isKeyProcessed = True
                 Lihat_Panel()
         End Select
+        If Not isKeyProcessed Then
+            Return MyBase.ProcessCmdKey(msg, keyData)
+        End If
         Return isKeyProcessed
     End Function
 
