@@ -200,14 +200,14 @@ Public Class Barang
                 query = "SELECT * FROM saldobarang WHERE Barang_ID='" & Barang_ID & "' AND TahunBulan='" & tahunBulan & "'"
                 SQLCommand(conn, rs, query)
                 If Not rs.EOF Then
-                    query = "UPDATE saldobarang SET Penjualan = Penjualan + " & CStr(total) & " WHERE Barang_ID='" & Barang_ID & "' AND TahunBulan='" & tahunBulan & "'"
+                    query = "UPDATE saldobarang SET Penjualan = Penjualan + " & total.ToString(System.Globalization.CultureInfo.InvariantCulture) & " WHERE Barang_ID='" & Barang_ID & "' AND TahunBulan='" & tahunBulan & "'"
                 Else
-                    query = "INSERT INTO saldobarang(SaldoBarang_ID, Barang_ID, TahunBulan, Penjualan) VALUES(" & Generate_DetailID(conn, "saldobarang") & ",'" & Barang_ID & "','" & tahunBulan & "'," & CStr(total) & ")"
+                    query = "INSERT INTO saldobarang(SaldoBarang_ID, Barang_ID, TahunBulan, Penjualan) VALUES(" & Generate_DetailID(conn, "saldobarang") & ",'" & Barang_ID & "','" & tahunBulan & "'," & total.ToString(System.Globalization.CultureInfo.InvariantCulture) & ")"
                 End If
                 conn.Execute(query)
                 ' The stored quantity and the in-memory Jumlah are both reduced, so this object
                 ' stays in step with the row.
-                query = "UPDATE barang SET Jumlah = Jumlah - " & CStr(total) & " WHERE Barang_ID='" & Barang_ID & "'"
+                query = "UPDATE barang SET Jumlah = Jumlah - " & total.ToString(System.Globalization.CultureInfo.InvariantCulture) & " WHERE Barang_ID='" & Barang_ID & "'"
                 conn.Execute(query)
 
                 Jumlah = Jumlah - total
