@@ -148,7 +148,7 @@ Partial Public Class FormPenjualan
         ' comes from the database.
         TextIDC.Text = rs.Fields("transaksi_id").Value
         LabelIDHariKasir.Text = rs.Fields("IDHari").Value
-        TextOtorisasi.Text = rs.Fields("keterangan").Value
+        TextOtorisasi.Text = rs.Fields("keterangan").Value & ""
 
         If Meja = "" Then
             PanelSplit.Visible = False
