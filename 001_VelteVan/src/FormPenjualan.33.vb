@@ -396,7 +396,7 @@ Partial Public Class FormPenjualan
 
             ' Adds the line values of today's transactions paid with this type where the payment
             ' amount is 0. Detail lines come first, then package lines.
-            query = "select sum((jumlah * harga) * (1 - (diskon / 100 * harga))) " & _
+            query = "select sum((jumlah * harga) * (1 - (diskon / 100))) " & _
                     "from transaksidetail " & _
                     "left join transaksi on transaksidetail.transaksi_id = transaksi.transaksi_id " & _
                     "left join pembayaran on transaksi.transaksi_id = pembayaran.transaksi_id " & _
@@ -411,7 +411,7 @@ Partial Public Class FormPenjualan
             ' it.
             AutoVoucherAmount = AutoVoucherAmount + IA(rs2.Fields(0).Value)
 
-            query = "select sum((jumlah * harga) * (1 - (diskon / 100 * harga))) " & _
+            query = "select sum((jumlah * harga) * (1 - (diskon / 100))) " & _
                     "from transaksipaketdetail " & _
                     "left join transaksi on transaksipaketdetail.transaksi_id = transaksi.transaksi_id " & _
                     "left join pembayaran on transaksi.transaksi_id = pembayaran.transaksi_id " & _
@@ -479,7 +479,7 @@ Partial Public Class FormPenjualan
             End If
 
             If Criteria = "FOC" Then
-                query = "select sum((jumlah * harga) * (1 - (diskon / 100 * harga))) " & _
+                query = "select sum((jumlah * harga) * (1 - (diskon / 100))) " & _
                         "from transaksidetail " & _
                         "left join transaksi on transaksidetail.transaksi_id = transaksi.transaksi_id " & _
                         "left join pembayaran on transaksi.transaksi_id = pembayaran.transaksi_id " & _
@@ -492,7 +492,7 @@ Partial Public Class FormPenjualan
                 If rs2.EOF = False Then
                     NetVoucherQty = NetVoucherQty + IA(rs2.Fields(0).Value)
                 End If
-                query = "select sum((jumlah * harga) * (1 - (diskon / 100 * harga))) " & _
+                query = "select sum((jumlah * harga) * (1 - (diskon / 100))) " & _
                         "from transaksipaketdetail " & _
                         "left join transaksi on transaksipaketdetail.transaksi_id = transaksi.transaksi_id " & _
                         "left join pembayaran on transaksi.transaksi_id = pembayaran.transaksi_id " & _
@@ -821,6 +821,8 @@ Partial Public Class FormPenjualan
                 End If
             End If
         End While
+        conn2.Close()
+        conn3.Close()
         'End open item 
 
         '-------------------- Send Email 

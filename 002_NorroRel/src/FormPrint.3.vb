@@ -547,7 +547,7 @@ Partial Public Class FormPrint
 
             'notfoc
 
-            query = "select sum((jumlah * harga) * (1 - (diskon / 100 * harga))) from transaksidetail left join transaksi on transaksidetail.transaksi_id = transaksi.transaksi_id left join pembayaran on transaksi.transaksi_id = pembayaran.transaksi_id where transaksi.statusselesai = 1 AND TIPEPEMBAYARAN = '" & sqlText(rs.Fields("TIPEPEMBAYARAN").Value) & "' " & _
+            query = "select sum((jumlah * harga) * (1 - (diskon / 100))) from transaksidetail left join transaksi on transaksidetail.transaksi_id = transaksi.transaksi_id left join pembayaran on transaksi.transaksi_id = pembayaran.transaksi_id where transaksi.statusselesai = 1 AND TIPEPEMBAYARAN = '" & sqlText(rs.Fields("TIPEPEMBAYARAN").Value) & "' " & _
                     "and pembayaran.jumlahbayar = 0 "
             If tp = "X" Or tp = "Y" Then
                 query = query + "AND transaksi.STATUSPOSTING = 0 "
@@ -561,7 +561,7 @@ Partial Public Class FormPrint
             SQLCommand(conn, rs1, query)
             FOCBAYAR = FOCBAYAR + IA(rs1.Fields(0).Value)
 
-            query = "select sum((jumlah * harga) * (1 - (diskon / 100 * harga))) from transaksipaketdetail left join transaksi on transaksipaketdetail.transaksi_id = transaksi.transaksi_id left join pembayaran on transaksi.transaksi_id = pembayaran.transaksi_id where transaksi.statusselesai = 1 AND TIPEPEMBAYARAN = '" & sqlText(rs.Fields("TIPEPEMBAYARAN").Value) & "' " & _
+            query = "select sum((jumlah * harga) * (1 - (diskon / 100))) from transaksipaketdetail left join transaksi on transaksipaketdetail.transaksi_id = transaksi.transaksi_id left join pembayaran on transaksi.transaksi_id = pembayaran.transaksi_id where transaksi.statusselesai = 1 AND TIPEPEMBAYARAN = '" & sqlText(rs.Fields("TIPEPEMBAYARAN").Value) & "' " & _
                     "and pembayaran.jumlahbayar = 0 "
             If tp = "X" Or tp = "Y" Then
                 query = query + "AND transaksi.STATUSPOSTING = 0 "
@@ -647,7 +647,7 @@ Partial Public Class FormPrint
             ' Same as the FOC pass above: the FOC category also gets the item value of bills whose
             ' payment of this type is zero.
             If tipe = "FOC" Then
-                query = "select sum((jumlah * harga) * (1 - (diskon / 100 * harga))) from transaksidetail left join transaksi on transaksidetail.transaksi_id = transaksi.transaksi_id left join pembayaran on transaksi.transaksi_id = pembayaran.transaksi_id where transaksi.statusselesai = 1 AND TIPEPEMBAYARAN = '" & sqlText(rs.Fields("TIPEPEMBAYARAN").Value) & "' " & _
+                query = "select sum((jumlah * harga) * (1 - (diskon / 100))) from transaksidetail left join transaksi on transaksidetail.transaksi_id = transaksi.transaksi_id left join pembayaran on transaksi.transaksi_id = pembayaran.transaksi_id where transaksi.statusselesai = 1 AND TIPEPEMBAYARAN = '" & sqlText(rs.Fields("TIPEPEMBAYARAN").Value) & "' " & _
                      "and pembayaran.jumlahbayar = 0 "
                 If tp = "X" Or tp = "Y" Then
                     query = query + "AND transaksi.STATUSPOSTING = 0 "
@@ -660,7 +660,7 @@ Partial Public Class FormPrint
                     jumlah = jumlah + IA(rs1.Fields(0).Value)
                 End If
 
-                query = "select sum((jumlah * harga) * (1 - (diskon / 100 * harga))) from transaksipaketdetail left join transaksi on transaksipaketdetail.transaksi_id = transaksi.transaksi_id left join pembayaran on transaksi.transaksi_id = pembayaran.transaksi_id where transaksi.statusselesai = 1 AND TIPEPEMBAYARAN = '" & sqlText(rs.Fields("TIPEPEMBAYARAN").Value) & "' " & _
+                query = "select sum((jumlah * harga) * (1 - (diskon / 100))) from transaksipaketdetail left join transaksi on transaksipaketdetail.transaksi_id = transaksi.transaksi_id left join pembayaran on transaksi.transaksi_id = pembayaran.transaksi_id where transaksi.statusselesai = 1 AND TIPEPEMBAYARAN = '" & sqlText(rs.Fields("TIPEPEMBAYARAN").Value) & "' " & _
                      "and pembayaran.jumlahbayar = 0 "
                 If tp = "X" Or tp = "Y" Then
                     query = query + "AND transaksi.STATUSPOSTING = 0 "
@@ -1028,6 +1028,8 @@ Partial Public Class FormPrint
                 End If
             End If
         End While
+        cn.Close()
+        cn_open.Close()
 
 
 
