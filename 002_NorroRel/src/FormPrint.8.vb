@@ -87,6 +87,8 @@ Partial Public Class FormPrint
 
         query = "SELECT * FROM BRANCH "
         SQLCommand(conn, rs1, query)
+        ParamDiscreteValueID = New ParameterDiscreteValue()
+        ParamFieldsID = New ParameterValues()
         ParamDiscreteValueID.Value = rs1.Fields("NAME").Value & vbNewLine & rs1.Fields("ADDRESS").Value
         ParamFieldsID.Add(ParamDiscreteValueID)
         report.DataDefinition.ParameterFields("Lokasi").ApplyCurrentValues(ParamFieldsID)
