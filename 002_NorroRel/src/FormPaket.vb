@@ -409,15 +409,19 @@ Public Class FormPaket
 
     Private Sub ButtonMasuk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonMasuk.Click
         If Check_Value() = True Then
+            Dim inTrans As Boolean = False
             Try
                 ' The ID is generated just before inserting. It is generated again after
                 ' Clear_Data so the hidden TextNomorPO is ready for the next entry.
                 TextNomorPO.Text = Generate_ID(conn, "Paket")
+                conn.BeginTrans() : inTrans = True
                 Insert_Value()
+                conn.CommitTrans() : inTrans = False
                 Clear_Data()
                 TextNomorPO.Text = Generate_ID(conn, "Paket")
                 ShowMsgBox("Menu Bundle successfully input")
             Catch ex As Exception
+                If inTrans Then conn.RollbackTrans()
                 WarningMsgBox("Error while input Menu Bundle. " & ex.Message)
             End Try
         End If
@@ -742,7 +746,9 @@ Public Class FormPaket
     Private Sub ButtonUbahProgram_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonUbahProgram.Click
 
         If Check_Value() = True Then
+            Dim inTrans As Boolean = False
             Try
+                conn.BeginTrans() : inTrans = True
                 ' An update is a delete plus a reinsert under the same PAKET_ID, so detail rows
                 ' get new PAKETDETAIL_IDs. Check_Value has already excluded this ID from the
                 ' duplicate test.
@@ -753,10 +759,12 @@ Public Class FormPaket
                 conn.Execute(query)
 
                 Insert_Value()
+                conn.CommitTrans() : inTrans = False
 
                 ButtonBatal_Click(sender, e)
                 ShowMsgBox("Data successfully changed")
             Catch ex As Exception
+                If inTrans Then conn.RollbackTrans()
                 WarningMsgBox("Error while editing. " & ex.Message)
             End Try
         End If
