@@ -92,12 +92,13 @@ Partial Public Class FormPenjualan
             TextLevel.Text = rs.Fields("level").Value
             Display_MejaLevel(TextLevel.Text)
         Else
-            ' Wraps around to the highest level when none is lower. This relies on meja having at
-            ' least one row, since Fields on an empty recordset throws.
+            ' Wraps around to the highest level when none is lower.
             query = "select top 1 level from meja order by level desc "
             SQLCommand(conn, rs, query)
-            TextLevel.Text = rs.Fields("level").Value
-            Display_MejaLevel(TextLevel.Text)
+            If Not rs.EOF Then
+                TextLevel.Text = rs.Fields("level").Value
+                Display_MejaLevel(TextLevel.Text)
+            End If
         End If
     End Sub
 
@@ -111,12 +112,13 @@ Partial Public Class FormPenjualan
             TextLevel.Text = rs.Fields("level").Value
             Display_MejaLevel(TextLevel.Text)
         Else
-            ' Wraps around to the lowest level when none is higher, with the same need for at
-            ' least one meja row.
+            ' Wraps around to the lowest level when none is higher.
             query = "select top 1 level from meja order by level "
             SQLCommand(conn, rs, query)
-            TextLevel.Text = rs.Fields("level").Value
-            Display_MejaLevel(TextLevel.Text)
+            If Not rs.EOF Then
+                TextLevel.Text = rs.Fields("level").Value
+                Display_MejaLevel(TextLevel.Text)
+            End If
         End If
     End Sub
 
