@@ -365,9 +365,9 @@ Partial Public Class FormPO
                 ' The list is built from both sides of each conversion pair plus the master unit.
                 ' The name is passed three times because the query has three "?" marks.
                 query = "(SELECT DISTINCT Unit1 Unit FROM ConversiBarang LEFT JOIN MasterBarang ON ConversiBarang.MasterBarang_ID = MasterBarang.MasterBarang_ID WHERE NAMA = ? )"
-                query &= "UNION ALL "
+                query &= "UNION "
                 query &= "(SELECT DISTINCT Unit2 Unit FROM ConversiBarang LEFT JOIN MasterBarang ON ConversiBarang.MasterBarang_ID = MasterBarang.MasterBarang_ID WHERE NAMA = ? )"
-                query &= "UNION ALL "
+                query &= "UNION "
                 query &= "(SELECT SATUAN Unit FROM MASTERBARANG WHERE NAMA = ? )"
                 query &= "ORDER BY Unit "
                 rsi = Open_Query(conn, query, IP(dvLihat(cmLihat.Position).Row("Nama")), IP(dvLihat(cmLihat.Position).Row("Nama")), IP(dvLihat(cmLihat.Position).Row("Nama")))
@@ -1052,6 +1052,7 @@ Partial Public Class FormPO
         query = "SELECT * FROM PO WHERE PO_ID = ? "
         rsPO = Open_Query(conn, query, id)
         If rsPO.EOF Then
+            Me.Cursor = Cursors.Default
             ShowMsgBox("Data not found")
             Exit Sub
         End If
@@ -1171,8 +1172,11 @@ Partial Public Class FormPO
         Catch ex As InvalidPrinterException
         End Try
 
-        ' cc is a ReportPO only after Print has run. Until then it is a plain Object, and this
-        ' late-bound call has no report to act on.
+        If Not TypeOf cc Is ReportPO Then
+            ShowMsgBox("Please select data")
+            Exit Sub
+        End If
+
         cc.PrintOptions.PaperSize = CType(paperkind, CrystalDecisions.Shared.PaperSize)
 
         cc.PrintToPrinter(1, False, 0, 0)

@@ -309,8 +309,11 @@ Partial Public Class FormPembelian
         Catch ex As System.Drawing.Printing.InvalidPrinterException
         End Try
 
-        ' cc is assigned only in Print, so a report must have been shown before this button is
-        ' used.
+        If Not TypeOf cc Is ReportPembelianAkt Then
+            ShowMsgBox("Please select data")
+            Exit Sub
+        End If
+
         cc.PrintOptions.PaperSize = papersizetoSet
         cc.PrintToPrinter(1, False, 0, 0)
         CRViewer2.PrintReport()
