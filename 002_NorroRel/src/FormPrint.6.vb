@@ -46,9 +46,9 @@ Partial Public Class FormPrint
         query = query & "ORDER BY TANGGALOUT "
         SQLCommand(conn, rs, query)
         While Not rs.EOF
-            BARCODE = rs.Fields("BARCODE").Value
-            NAMA = rs.Fields("NAMA").Value
-            GRUPITEM = rs.Fields("GRUP").Value
+            BARCODE = Convert.ToString(rs.Fields("BARCODE").Value)
+            NAMA = Convert.ToString(rs.Fields("NAMA").Value)
+            GRUPITEM = Convert.ToString(rs.Fields("GRUP").Value)
             JUMLAH = IA(rs.Fields("JUMLAH").Value)
             GROSS = IA(rs.Fields("GROSS").Value)
             DISCOUNT = IA(rs.Fields("DISCOUNT").Value)
@@ -69,10 +69,10 @@ Partial Public Class FormPrint
             ' group, barcode, name, IDHARI, date, cashier, eight blanks, then quantity, gross,
             ' discount, net and two zeros.
             query = "INSERT INTO Print VALUES ('" & Replace(GRUPITEM, "'", "''") & "','" & Replace(BARCODE, "'", "''") & "','" & Replace(NAMA, "'", "''") & "','" & IA(rs.Fields("IDHARI").Value) & "','" & rs.Fields("TANGGALOUT").Value & "','" & Replace(IP(rs.Fields("KASIR").Value), "'", "''") & "','','','','','','','','',"
-            query = query & JUMLAH & ","
-            query = query & GROSS & ","
-            query = query & DISCOUNT & ","
-            query = query & NET & ",0,0)"
+            query = query & JUMLAH.ToString(System.Globalization.CultureInfo.InvariantCulture) & ","
+            query = query & GROSS.ToString(System.Globalization.CultureInfo.InvariantCulture) & ","
+            query = query & DISCOUNT.ToString(System.Globalization.CultureInfo.InvariantCulture) & ","
+            query = query & NET.ToString(System.Globalization.CultureInfo.InvariantCulture) & ",0,0)"
             conn_temp.Execute(query)
             rs.Move(1)
         End While
@@ -92,9 +92,9 @@ Partial Public Class FormPrint
         query = query & "ORDER BY TANGGALOUT "
         SQLCommand(conn, rs, query)
         While Not rs.EOF
-            aBARCODE = rs.Fields("BARCODE").Value
-            aNAMA = rs.Fields("NAMA").Value
-            aGRUP = rs.Fields("GRUP").Value
+            aBARCODE = Convert.ToString(rs.Fields("BARCODE").Value)
+            aNAMA = Convert.ToString(rs.Fields("NAMA").Value)
+            aGRUP = Convert.ToString(rs.Fields("GRUP").Value)
             aJUMLAH = IA(rs.Fields("JUMLAH").Value)
             aGROSS = IA(rs.Fields("GROSS").Value)
             aDISCOUNT = IA(rs.Fields("DISCOUNT").Value)
@@ -108,10 +108,10 @@ Partial Public Class FormPrint
             End If
 
             query = "INSERT INTO Print VALUES ('" & Replace(aGRUP, "'", "''") & "','" & Replace(aBARCODE, "'", "''") & "','" & Replace(aNAMA, "'", "''") & "','" & IA(rs.Fields("IDHARI").Value) & "','" & rs.Fields("TANGGALOUT").Value & "','" & Replace(IP(rs.Fields("KASIR").Value), "'", "''") & "','','','','','','','','',"
-            query = query & aJUMLAH & ","
-            query = query & aGROSS & ","
-            query = query & aDISCOUNT & ","
-            query = query & aNET & ",0,0)"
+            query = query & aJUMLAH.ToString(System.Globalization.CultureInfo.InvariantCulture) & ","
+            query = query & aGROSS.ToString(System.Globalization.CultureInfo.InvariantCulture) & ","
+            query = query & aDISCOUNT.ToString(System.Globalization.CultureInfo.InvariantCulture) & ","
+            query = query & aNET.ToString(System.Globalization.CultureInfo.InvariantCulture) & ",0,0)"
             conn_temp.Execute(query)
             rs.Move(1)
         End While
