@@ -90,7 +90,7 @@ Public Class PurchaseTests
         f.ComboDari.Text = "SUP " & Tag
         f.tCust.Rows.Add("", "ITEM " & Tag, "", "10", "PCS", "1500")
         Ui.Answering(Sub() Ui.Click(f, "ButtonMasuk"))
-        Return CStr(Value("SELECT PO_ID FROM PO WHERE Supplier_ID = @p1", Tag))
+        Return CStr(Value("SELECT MAX(PO_ID) FROM PO WHERE Supplier_ID = @p1", Tag))
     End Function
 
     <Fact>
@@ -186,15 +186,7 @@ Public Class PurchaseTests
         Dim f As New NorroRel.FormPembelian(main)
         f.Show()
         ' the PO is picked in FormCariPO by its number, double-clicked in the list
-        Ui.Answering(Sub() Ui.Click(f, "ButtonAmbilPO"), other:=Sub(d)
-                                                                      Dim c = TryCast(d, NorroRel.FormCariPO)
-                                                                      If c Is Nothing OrElse c.TextID.Text <> "" Then Return
-                                                                      c.TextID.Text = po
-                                                                      Ui.Click(c, "ButtonCari")
-                                                                      Assert.Equal(1, Grid(c.DataGridPO).Rows.Count)
-                                                                      c.BindingContext(c.DataGridPO.DataSource, c.DataGridPO.DataMember).Position = 0
-                                                                      GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c.DataGridPO, {EventArgs.Empty})
-                                                                  End Sub)
+        TakePo(f, po)
         Assert.Equal(po & " ", f.TextNoID.Text)
         Assert.Equal("SUP " & Tag, f.ComboDari.Text)
         Dim lines = Grid(f.DataGridPO)
@@ -250,6 +242,43 @@ Public Class PurchaseTests
         Assert.Equal(1, CInt(Value("SELECT Jumlah FROM [PRINT] WHERE ID = @p1 AND Modul = 'Penerimaan'", receipt)))
         Assert.Equal({"Editing Purchasing/PURCHASE TESTER", "Creating Purchasing/PURCHASE TESTER"}, LogOf(f, "ButtonLog").ToArray())
         f.Close()
+    End Sub
+
+    ' Two POs of the same item taken into one receipt: each PO's line gets its own 10, and a PO taken a second
+    ' time and not included again lists its lines once.
+    <Fact>
+    Public Sub ReceivingTwoPosBooksEachPoItsOwnQuantity()
+        Item()
+        Dim fpo As New NorroRel.FormPO(main)
+        fpo.Show()
+        Dim po1 = NewPo(fpo)
+        Dim po2 = NewPo(fpo)
+        fpo.Close()
+
+        Dim f As New NorroRel.FormPembelian(main)
+        f.Show()
+        TakePo(f, po1)
+        TakePo(f, po1, yes:=False)
+        Assert.Equal(1, Grid(f.DataGridPO).Rows.Count)
+        TakePo(f, po2)
+        Assert.Equal(po1 & " " & po2 & " ", f.TextNoID.Text)
+        Ui.Answering(Sub() Ui.Click(f, "ButtonMasuk"))
+        Assert.Equal({10.0, 10.0}, Pos.Rows("SELECT JumlahDatang FROM PODetail WHERE PO_ID IN (@p1, @p2) ORDER BY PO_ID", po1, po2).Rows.Cast(Of DataRow).Select(Function(r) CDbl(IA(r(0)))).ToArray())
+        f.Close()
+    End Sub
+
+    ' ButtonAmbilPO: the PO is picked in FormCariPO by its number, double-clicked in the list; the question asked
+    ' when it was taken before is answered yes or no.
+    Private Shared Sub TakePo(f As NorroRel.FormPembelian, po As String, Optional yes As Boolean = True)
+        Ui.Answering(Sub() Ui.Click(f, "ButtonAmbilPO"), yes, other:=Sub(d)
+                                                                           Dim c = TryCast(d, NorroRel.FormCariPO)
+                                                                           If c Is Nothing OrElse c.TextID.Text <> "" Then Return
+                                                                           c.TextID.Text = po
+                                                                           Ui.Click(c, "ButtonCari")
+                                                                           Assert.Equal(1, Grid(c.DataGridPO).Rows.Count)
+                                                                           c.BindingContext(c.DataGridPO.DataSource, c.DataGridPO.DataMember).Position = 0
+                                                                           GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c.DataGridPO, {EventArgs.Empty})
+                                                                       End Sub)
     End Sub
 
     ' Stock on hand for an item: received through FormPembelian's own grid, without a PO.
