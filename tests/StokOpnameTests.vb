@@ -298,11 +298,14 @@ Public Class StokOpnameTests
             Assert.Contains(Grid(f.DataGridJadwal).Rows.Cast(Of DataRow), Function(r) CStr(r(0)) = "BC" & Tag)
 
             f.DateTimeJadwal.Value = Date.Today
+            Dim headers = IA(Value("SELECT COUNT(*) FROM JadwalStokOpname"))
             Dim pages = Printed(Sub()
                                     Ui.Answering(Sub() Ui.Click(f, "ButtonMasukJadwal"))
                                     Ui.Print(main.frmPrint.CrystalReportViewer)
                                 End Sub)
             Dim plan = CStr(Value("SELECT JadwalStokOpname_ID FROM JadwalStokOpnameDetail WHERE Barang_ID = @p1", id))
+            ' finished in 1 day: one header holds every item, no empty one after the last
+            Assert.Equal(headers + 1, IA(Value("SELECT COUNT(*) FROM JadwalStokOpname")))
             Assert.Equal("B", Value("SELECT Lokasi_ID FROM JadwalStokOpname WHERE JadwalStokOpname_ID = @p1", plan))
             Assert.Contains("ReportJadwalStokOpname", pages(0))
             Assert.Contains("Lokasi = OUTLET", pages(0))

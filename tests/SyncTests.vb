@@ -95,6 +95,16 @@ Public Class SyncTests
         ' The text files and the package are removed from the current folder afterwards.
         Assert.False(IO.File.Exists("Master.txt"))
         Assert.False(IO.File.Exists("SU.osn"))
+
+        ' With the head-office folder missing, the package stays here and DONE is not said.
+        VelteVan.Module1.HODirectory = ho & "-missing"
+        Using f = SyncData.FromMenu(Of NorroRel.FormSynchronHO)(main.MenuSynchronHO)
+            seen = SyncData.Answering({True, True}, Sub() f.ButtonSend.PerformClick())
+        End Using
+        Dim kept = IO.File.Exists("SU.osn")
+        IO.File.Delete("SU.osn")
+        Assert.Equal({"Do you to synchron data?", "Head office directory not found: " & ho & "-missing"}, seen)
+        Assert.True(kept)
     End Sub
 
     Private Class RowComparer
