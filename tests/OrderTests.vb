@@ -239,6 +239,10 @@ Public Class OrderTests
         Dim other = {f.ButtonUtama1, f.ButtonUtama2}.First(Function(b) b.Visible AndAlso b.Text = Pos.Food2)
         Ui.Click(f, other.Name)
         Assert.Equal("B-902", Pos.Rows("SELECT Barang_ID FROM TransaksiPaketDetail WHERE Transaksi_ID = @p1 AND StatusMain = 1", tid).Rows(0)(0))
+        ' the notes panel also opens on a component's line
+        SelectLine(Pos.Rows("SELECT TransaksiPaketDetail_ID FROM TransaksiPaketDetail WHERE Transaksi_ID = @p1 AND StatusMain = 0", tid).Rows(0)(0).ToString)
+        Ui.Click(f, "ButtonNotes")
+        Assert.True(f.PanelNotes.Visible)
     End Sub
 
     ' J18: the guest's name on the order screen is typed anew.
