@@ -77,12 +77,12 @@ Public Class CashierTests
         Ui.Answering(Sub() Ui.Click(f, name), pin:=Pos.Pin)
     End Sub
 
-    ' A payment type's button, paging on with Next as the cashier does.
-    Private Sub PayType(name As String)
+    ' A payment type's button, paging on with Next as the cashier does; a PIN form goes to answer when one is given.
+    Private Sub PayType(name As String, Optional answer As Action(Of Form) = Nothing)
         For n = 1 To 5
             Dim b = {f.ButtonPay1, f.ButtonPay2, f.ButtonPay3, f.ButtonPay4, f.ButtonPay5, f.ButtonPay6}.FirstOrDefault(Function(x) x.Visible AndAlso x.Text = name)
             If b IsNot Nothing Then
-                Ui.Answering(Sub() Pos.Press(b), pin:=Pos.Pin)
+                Ui.Answering(Sub() Pos.Press(b), pin:=If(answer Is Nothing, Pos.Pin, Nothing), other:=answer)
                 Return
             End If
             Ui.Click(f, "ButtonNextPay")
@@ -258,10 +258,14 @@ Public Class CashierTests
         Assert.Equal(0, f.BindingContext(f.DataGridPembayaran.DataSource, f.DataGridPembayaran.DataMember).Count)
     End Sub
 
-    ' J32: FOC of the whole bill with a supervisor's PIN.
+    ' J32: FOC of the whole bill with a supervisor's PIN; when the supervisor declines, cash is chosen again.
     <Fact>
     Public Sub PaysTheWholeBillFreeOfCharge()
         Dim id = Order(Table1, Pos.Food1, Pos.Drink)
+        PayType(Foc, Sub(x) Ui.Click(x, "ButtonBatal"))
+        Assert.False(Finished(id))
+        Assert.Equal("CASH", f.TextPayPilih.Text)
+        Assert.True(f.PanelDenomination.Visible)
         PayType(Foc)
         Assert.True(Finished(id))
         Assert.Equal(0.0, CDbl(Value("SELECT Total FROM Transaksi WHERE Transaksi_ID = @p1", id)))
