@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports VelteVan
 
-' The cashier jobs of the point of sale (J24-J36): from an order on a table of its own to the paid, printed
+' The cashier jobs of the point of sale: from an order on a table of its own to the paid, printed
 ' and booked bill, through FormPenjualan's own handlers. Its master data (payment types, cash notes,
 ' promotions, a recipe item) is made here once, with ids of its own (B-96x, 99xx).
 <Collection("db")>
@@ -45,7 +45,7 @@ Public Class CashierTests
         f = Pos.Open()
     End Sub
 
-    ' An order on the table with the given items, and the cashier screen opened for it (J24).
+    ' An order on the table with the given items, and the cashier screen opened for it.
     Private Function Order(table As String, ParamArray items As String()) As String
         Dim id = Pos.OpenTable(f, table, "CASHIER GUEST")
         ' a new order's id can be one an ended test order had: its payments are not the new guest's
@@ -115,7 +115,6 @@ Public Class CashierTests
         Return CInt(Value("SELECT StatusSelesai FROM Transaksi WHERE Transaksi_ID = @p1", id)) = 1
     End Function
 
-    ' J24
     <Fact>
     Public Sub OpensTheCashierScreenForTheOrder()
         Dim id = Order(Table1, Pos.Food1, Pos.Drink)
@@ -128,7 +127,6 @@ Public Class CashierTests
         Assert.Equal("B-001", Value("SELECT Kasir_ID FROM Transaksi WHERE Transaksi_ID = @p1", id))
     End Sub
 
-    ' J25
     <Fact>
     Public Sub GoesBackToOrderEntryAndClosesTheCashierScreen()
         Order(Table1, Pos.Food1)
@@ -143,7 +141,7 @@ Public Class CashierTests
         Assert.Equal("", f.TextPassword.Text)
     End Sub
 
-    ' G22: a user without the cashier right hides the cashier button; the next cashier gets it back.
+    ' A user without the cashier right hides the cashier button; the next cashier gets it back.
     <Fact>
     Public Sub CashierButtonComesBackForTheNextCashier()
         Pos.Exec("UPDATE UserLevel SET Kasir = 0 WHERE Level = 'ADMIN'")
@@ -158,7 +156,7 @@ Public Class CashierTests
         Assert.True(f.ButtonKasir.Visible)
     End Sub
 
-    ' J26: a programme discounts its lines and stays marked when the screen opens again; one that
+    ' A programme discounts its lines and stays marked when the screen opens again; one that
     ' needs authorisation asks for a note first.
     <Fact>
     Public Sub AppliesAPromotionAndItsAuthorisationNote()
@@ -178,7 +176,7 @@ Public Class CashierTests
         Assert.Equal("B-962", Value("SELECT ProgramDiscount_ID FROM Transaksi WHERE Transaksi_ID = @p1", id))
     End Sub
 
-    ' J27: card opens the numpad, cash the notes, a voucher with a charge pays itself.
+    ' Card opens the numpad, cash the notes, a voucher with a charge pays itself.
     <Fact>
     Public Sub ChoosesThePaymentType()
         Dim id = Order(Table1, Pos.Food1, Pos.Food1, Pos.Food1)
@@ -193,7 +191,7 @@ Public Class CashierTests
         Assert.Equal("-32,500", f.TextKembaliC.Text)
     End Sub
 
-    ' J28: a note button puts its value up, Other Amount clears it for the numpad.
+    ' A note button puts its value up, Other Amount clears it for the numpad.
     <Fact>
     Public Sub PaysWithCashNotesOrOtherAmount()
         Order(Table1, Pos.Food1)
@@ -205,7 +203,7 @@ Public Class CashierTests
         Assert.Equal("", f.TextTotalBayar.Text)
     End Sub
 
-    ' J29: the numpad types the amount, or the payment note once the note box is chosen (G18).
+    ' The numpad types the amount, or the payment note once the note box is chosen.
     <Fact>
     Public Sub TypesTheAmountAndThePaymentNote()
         Dim id = Order(Table1, Pos.Food1)
@@ -224,7 +222,7 @@ Public Class CashierTests
         Assert.Equal(10000.0, CDbl(p("JumlahBayar")))
     End Sub
 
-    ' J30/J33: part payments, then the rest: change booked, bill printed, transaction finalised.
+    ' Part payments, then the rest: change booked, bill printed, transaction finalised.
     <Fact>
     Public Sub SettlesThePaymentsAndFinishesTheBill()
         Dim id = Order(Table1, Pos.Food1)
@@ -242,7 +240,6 @@ Public Class CashierTests
         Assert.True(f.PanelLevel.Visible)
     End Sub
 
-    ' J31
     <Fact>
     Public Sub VoidsAPayment()
         Dim id = Order(Table1, Pos.Food1)
@@ -258,7 +255,7 @@ Public Class CashierTests
         Assert.Equal(0, f.BindingContext(f.DataGridPembayaran.DataSource, f.DataGridPembayaran.DataMember).Count)
     End Sub
 
-    ' J32: FOC of the whole bill with a supervisor's PIN; when the supervisor declines, cash is chosen again.
+    ' FOC of the whole bill with a supervisor's PIN; when the supervisor declines, cash is chosen again.
     <Fact>
     Public Sub PaysTheWholeBillFreeOfCharge()
         Dim id = Order(Table1, Pos.Food1, Pos.Drink)
@@ -272,7 +269,7 @@ Public Class CashierTests
         Assert.Equal(2, CInt(Value("SELECT COUNT(*) FROM TransaksiDetail WHERE Transaksi_ID = @p1 AND StatusFOC = 1", id)))
     End Sub
 
-    ' J32: a company FOC takes a note and pays only what is still open.
+    ' A company FOC takes a note and pays only what is still open.
     <Fact>
     Public Sub PaysTheRestFreeOfChargeForACompany()
         Dim id = Order(Table1, Pos.Food1)
@@ -289,7 +286,7 @@ Public Class CashierTests
         Assert.Equal(17500.0, CDbl(p("JumlahBayar")))
     End Sub
 
-    ' J33 (G24): finalising books a recipe's ingredients once, as the kitchen print already did.
+    ' Finalising books a recipe's ingredients once, as the kitchen print already did.
     <Fact>
     Public Sub FinalisingBooksRecipeIngredientsOnce()
         Dim id = Order(Table1, Soto)
@@ -301,7 +298,7 @@ Public Class CashierTests
         Assert.Equal(0.25, CDbl(Value("SELECT Jumlah FROM TransaksiResepDetail WHERE Transaksi_ID = @p1 AND Barang_ID = 'B-962'", id)), 6)
     End Sub
 
-    ' J34/J35: a line dragged to bill 1 is paid on its own; the ungrouped rest then closes the order.
+    ' A line dragged to bill 1 is paid on its own; the ungrouped rest then closes the order.
     <Fact>
     Public Sub SplitsTheBillAndPaysEachSplit()
         Dim id = Order(Table1, Pos.Food1, Pos.Drink)
@@ -322,7 +319,7 @@ Public Class CashierTests
         Assert.True(Finished(id))
     End Sub
 
-    ' J35 (G15): with every line in a split, paying the whole order on the All view still prints and finalises it.
+    ' With every line in a split, paying the whole order on the All view still prints and finalises it.
     <Fact>
     Public Sub PaysAllSplitsTogether()
         Dim id = Order(Table1, Pos.Food1, Pos.Drink)
@@ -336,7 +333,6 @@ Public Class CashierTests
         Assert.True(Finished(id))
     End Sub
 
-    ' J36
     <Fact>
     Public Sub JoinsAnotherOpenBill()
         Dim other = Pos.OpenTable(f, Table2, "CASHIER OTHER")

@@ -1,6 +1,6 @@
 Imports VelteVan
 
-' The order jobs, table map to kitchen (J05-J23), through FormPenjualan's own handlers. Tables 91 and 92 and
+' The order jobs, table map to kitchen, through FormPenjualan's own handlers. Tables 91 and 92 and
 ' the items come from tests/Pos.vb.
 <Collection("db")>
 Public Class OrderTests
@@ -54,8 +54,8 @@ Public Class OrderTests
         Return Directory.GetFiles(folder).OrderBy(Function(x) File.GetLastWriteTime(x)).Select(Function(x) File.ReadAllText(x)).ToArray()
     End Function
 
-    ' J05: a free table, guest name, phone and address typed on the on-screen keyboard, pax on the numpad.
-    ' Delete and ESC act on the field being typed (G17).
+    ' A free table, guest name, phone and address typed on the on-screen keyboard, pax on the numpad.
+    ' Delete and ESC act on the field being typed.
     <Fact>
     Public Sub NewOrderOnFreeTableKeepsGuestInfo()
         Pos.Login(f)
@@ -82,7 +82,7 @@ Public Class OrderTests
         Assert.Equal({"ANI", "081", "JL MAWAR", "3", "1", "B-991"}, {t("Name"), t("Phone"), t("Address"), t("JumlahOrang").ToString, t("StatusDineIn").ToString, t("Meja_ID")})
     End Sub
 
-    ' J06: take away, no table; the order screen opens on the new table-less order.
+    ' Take away, no table; the order screen opens on the new table-less order.
     <Fact>
     Public Sub TakeAwayOrderHasNoTable()
         Pos.Login(f)
@@ -94,7 +94,7 @@ Public Class OrderTests
         Assert.Equal({"", "0", "BUDI TA"}, {t(0).ToString, t(1).ToString, t(2).ToString})
     End Sub
 
-    ' J07 and J23: close the order screen (logs out), then the occupied table resumes the same order.
+    ' Close the order screen (logs out), then the occupied table resumes the same order.
     <Fact>
     Public Sub OccupiedTableResumesItsOrder()
         Dim tid = Pos.OpenTable(f, Pos.Table1, "CICI")
@@ -112,7 +112,7 @@ Public Class OrderTests
         Assert.Equal(1, CType(f.DataGridTransaksi.DataSource, DataSet).Tables(0).Rows.Count)
     End Sub
 
-    ' J08: the info strip edits the guest and moves the order to table 92, which must be free.
+    ' The info strip edits the guest and moves the order to table 92, which must be free.
     <Fact>
     Public Sub OrderMovesToAFreeTable()
         Pos.OpenTable(f, Pos.Table2, "OTHER")
@@ -134,7 +134,7 @@ Public Class OrderTests
         Assert.True(f.PanelLevel.Visible)
     End Sub
 
-    ' J08 on the same table: only the open order takes the new guest info, not the settled ones before it.
+    ' The info strip on the same table: only the open order takes the new guest info, not the settled ones before it.
     <Fact>
     Public Sub GuestEditLeavesSettledOrdersAlone()
         Dim settled = Pos.OpenTable(f, Pos.Table1, "OLD")
@@ -151,7 +151,7 @@ Public Class OrderTests
         Assert.Equal("OLD", Pos.Rows("SELECT Name FROM Transaksi WHERE Transaksi_ID = @p1", settled).Rows(0)(0))
     End Sub
 
-    ' J09: an unprinted order is deleted with its lines; once a line is printed it is refused.
+    ' An unprinted order is deleted with its lines; once a line is printed it is refused.
     <Fact>
     Public Sub OnlyAnUnprintedOrderIsDeleted()
         Dim tid = Pos.OpenTable(f, Pos.Table1, "EKO")
@@ -174,7 +174,7 @@ Public Class OrderTests
         Assert.Equal(1, Lines(tid).Rows.Count)
     End Sub
 
-    ' J10: paging the category bar shows groups on every page until it comes back to the first.
+    ' Paging the category bar shows groups on every page until it comes back to the first.
     <Fact>
     Public Sub EveryCategoryPageShowsGroups()
         Pos.OpenTable(f, Pos.Table1, "PAGE")
@@ -188,7 +188,7 @@ Public Class OrderTests
         Assert.Equal(first, f.ButtonKategori1.Text)
     End Sub
 
-    ' J10, J11: a category shows only its items; a search by name finds one item across categories.
+    ' A category shows only its items; a search by name finds one item across categories.
     <Fact>
     Public Sub MenuShowsACategoryOrASearch()
         Pos.OpenTable(f, Pos.Table1, "FINA")
@@ -204,7 +204,7 @@ Public Class OrderTests
         Assert.Equal(Pos.Food2, f.ButtonFood1.Text)
     End Sub
 
-    ' J13-J16: an item goes in at its price, a two-digit quantity, then a note; a unit of the item (*JUG)
+    ' An item goes in at its price, a two-digit quantity, then a note; a unit of the item (*JUG)
     ' goes in at the unit's price, under a master of its own that Barang makes for the unit.
     <Fact>
     Public Sub LineTakesQuantityAndNote()
@@ -227,7 +227,7 @@ Public Class OrderTests
         Assert.True(f.PanelNumpad.Visible)
     End Sub
 
-    ' J17: a package line opens the package panel with its components; the main dish is swapped for
+    ' A package line opens the package panel with its components; the main dish is swapped for
     ' another of its group.
     <Fact>
     Public Sub PackageMainDishIsSwapped()
@@ -245,7 +245,7 @@ Public Class OrderTests
         Assert.True(f.PanelNotes.Visible)
     End Sub
 
-    ' J18: the guest's name on the order screen is typed anew.
+    ' The guest's name on the order screen is typed anew.
     <Fact>
     Public Sub GuestIsRenamed()
         Dim tid = Pos.OpenTable(f, Pos.Table1, "IKA")
@@ -255,7 +255,7 @@ Public Class OrderTests
         Assert.Equal("IKA NUR", Pos.Rows("SELECT Name FROM Transaksi WHERE Transaksi_ID = @p1", tid).Rows(0)(0))
     End Sub
 
-    ' J22 and J19: printing sends food to the kitchen ticket, drinks to the label printer, the captain
+    ' Printing sends food to the kitchen ticket, drinks to the label printer, the captain
     ' order to the default printer, and books the stock; an unprinted line is voided, a printed one refunded.
     <Fact>
     Public Sub PrintGoesToKitchenAndBarThenRefunds()
@@ -291,7 +291,7 @@ Public Class OrderTests
         Assert.Equal(food, Stock("B-901"))
     End Sub
 
-    ' J20: free of charge needs a supervisor's PIN; a wrong PIN leaves the line charged.
+    ' Free of charge needs a supervisor's PIN; a wrong PIN leaves the line charged.
     <Fact>
     Public Sub FreeOfChargeNeedsSupervisor()
         Dim tid = Pos.OpenTable(f, Pos.Table1, "KIKI")
@@ -310,7 +310,7 @@ Public Class OrderTests
         Assert.Equal(1, CInt(Lines(tid).Rows(0)("StatusFOC")))
     End Sub
 
-    ' J21: clear drops the selection; refresh reloads the order's lines.
+    ' Clear drops the selection; refresh reloads the order's lines.
     <Fact>
     Public Sub ClearAndRefresh()
         Dim tid = Pos.OpenTable(f, Pos.Table1, "LALA")

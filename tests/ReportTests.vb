@@ -1,6 +1,6 @@
 Imports VelteVan
 
-' The cashier menu and the end of the day (J37, J39-J43): X, Y and Z reports, the stock count and the
+' The cashier menu and the end of the day: X, Y and Z reports, the stock count and the
 ' end-of-day mail, through FormPenjualan's own handlers, after sales made on the order and cashier screens
 ' (tests/Pos.vb). A report shows in the viewer; the viewer's print button puts its rendering in
 ' printers/default. Thunderbird is the stand-in of stubs/Thunderbird (thunderbird.txt).
@@ -78,7 +78,7 @@ Public Class ReportTests
         Ui.Click(f, "ButtonKasirMenu")
     End Sub
 
-    ' J37: the cashier menu opens only for a known PIN, and closes back to the table map.
+    ' The cashier menu opens only for a known PIN, and closes back to the table map.
     <Fact>
     Public Sub CashierMenuOpensForAKnownPinAndClosesToTheTableMap()
         Ui.Click(f, "ButtonLBatal")
@@ -95,7 +95,7 @@ Public Class ReportTests
         Assert.True(f.PanelLevel.Visible)
     End Sub
 
-    ' J39 and J43: mid-shift, the X report adds a new finished sale to the unposted figures and posts
+    ' Mid-shift, the X report adds a new finished sale to the unposted figures and posts
     ' nothing; closing the report panel goes back to the cashier menu.
     <Fact>
     Public Sub XReportAddsTheNewSaleAndPostsNothing()
@@ -117,7 +117,7 @@ Public Class ReportTests
         Assert.True(f.PanelKasirMenu.Visible)
     End Sub
 
-    ' J40: the Y report asks first (no: nothing happens), then reports what X showed and posts the
+    ' The Y report asks first (no: nothing happens), then reports what X showed and posts the
     ' finished sales, so the next X starts from nothing.
     <Fact>
     Public Sub YReportClosesTheShiftAndPostsTheFinishedSales()
@@ -139,7 +139,7 @@ Public Class ReportTests
         Assert.Equal("0", Report("ButtonX")("ItemSales"))
     End Sub
 
-    ' J41: the Z report first takes the stock count of the counted items (typed on the numpad), books
+    ' The Z report first takes the stock count of the counted items (typed on the numpad), books
     ' the difference, then reports today's posted sales with the stock variance flag.
     <Fact>
     Public Sub ZReportBooksTheStockCountAndReportsTodaysPostedSales()
@@ -188,7 +188,7 @@ Public Class ReportTests
         Return {CDbl(rows(0)(0)), CDbl(rows(0)(1))}
     End Function
 
-    ' J42: after the Z report the day goes by mail: Branch.Info3's addresses, the day's figures in the
+    ' After the Z report the day goes by mail: Branch.Info3's addresses, the day's figures in the
     ' body, d-m-yyyy.xls with the day's sales and UnSold.pdf attached, the run logged as SYNCHRON.
     <Fact>
     Public Sub EndOfDayMailSendsTheDaysFiguresWorkbookAndUnsoldList()
@@ -222,7 +222,7 @@ Public Class ReportTests
         Assert.NotNull(Value("SELECT Modul FROM [LOG] WHERE Modul = 'SYNCHRON' AND Activity = @p1", CStr(Now.Date)))
     End Sub
 
-    ' J42's early exits: with no recipients in Branch.Info3 nothing is asked; when the cashier declines,
+    ' The mail's early exits: with no recipients in Branch.Info3 nothing is asked; when the cashier declines,
     ' no workbook is written and nothing goes to Thunderbird.
     <Fact>
     Public Sub EndOfDayMailStopsWithoutRecipientsOrWhenDeclined()

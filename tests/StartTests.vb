@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports VelteVan
 
-' The programs' starts: VelteVan's table map, PIN, levels and Exit (J01-J04), NorroRel's login, FormMain's
+' The programs' starts: VelteVan's table map, PIN, levels and Exit, NorroRel's login, FormMain's
 ' load and menu. Exit and Cancel end the whole program (End, Application.Exit), so those two run the program
 ' from its own entry point in a child process (Mono's csharp shell calling Child below) and watch it end.
 ' Level 97 and its tables B-961/B-962 are this file's own and are removed again.

@@ -1,7 +1,7 @@
 Imports System.Net.Sockets
 Imports System.Reflection
 
-' J46, the automatic update check: FormPenjualan.CheckForUpdates -> FormProgress.Cek_Application asks the
+' The automatic update check: FormPenjualan.CheckForUpdates -> FormProgress.Cek_Application asks the
 ' update site (setting UpdateSite, here the stand-in stubs/UpdateSite) for Permission.txt. The store's GID
 ' is not on that list, so the check stops there: no Version.txt, no download, FormProgress stays hidden.
 <Collection("db")>
