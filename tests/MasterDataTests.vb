@@ -457,6 +457,13 @@ Public Class MasterDataTests
             Dim rice = Pos.Rows("SELECT d.StatusMain, d.StatusVisible, d.StatusChange, d.Unit FROM PAKETDETAIL d, MASTERBARANG t WHERE d.MasterBarang_ID = t.MasterBarang_ID AND t.Nama = @p1", Tag & " Nasi").Rows(0)
             Assert.Equal({"1", "1", "SAME GROUP", "PORSI"}, Enumerable.Range(0, 4).Select(Function(i) CStr(rice(i))).ToArray())
 
+            ' picked again in the list and erased: the bundle is gone
+            Pick(p, p.DataGridPaketLihat, "NAME", Tag & " Paket")
+            Run(p, "DataGridPaketLihat_Click", p, EventArgs.Empty)
+            Dim bundle = p.TextPOID.Text
+            Assert.Equal({"Erase?", "Erased."}, Said(Sub() Ui.Click(p, "ButtonDeleteEstimasi")))
+            Assert.Equal(0, CInt(Value("SELECT COUNT(*) FROM PAKET WHERE Paket_ID = @p1", bundle)))
+
             ' a recipe: the mixed rice uses 0.2 KG of rice; its first row opens the item search, answered with Enter
             r = New NorroRel.FormResep(main)
             r.Show()
@@ -484,6 +491,14 @@ Public Class MasterDataTests
             r.tCust.Rows(0)("Jumlah") = "0.25"
             Assert.Equal({"Recipe successfully updated"}, Said(Sub() Ui.Click(r, "ButtonUbahProgram")))
             Assert.Equal(1, CInt(Value("SELECT COUNT(*) FROM RESEP k, MASTERBARANG m WHERE k.MasterBarang_ID = m.MasterBarang_ID AND m.Nama = @p1", Tag & " Campur")))
+
+            ' an edit naming an item that does not exist is refused whole: the recipe keeps its line
+            Pick(r, r.DataGridResepLihat, "NAME", Tag & " Campur")
+            Run(r, "DataGridResepLihat_Click", r, EventArgs.Empty)
+            Ui.Click(r, "ButtonEdit")
+            r.tCust.Rows(0)("Barang") = Tag & " none"
+            Assert.StartsWith("Error while editing. ", Said(Sub() Ui.Click(r, "ButtonUbahProgram")).Single())
+            Assert.Equal(1, CInt(Value("SELECT COUNT(*) FROM RESEPDETAIL d, RESEP k, MASTERBARANG m WHERE d.Resep_ID = k.Resep_ID AND k.MasterBarang_ID = m.MasterBarang_ID AND m.Nama = @p1", Tag & " Campur")))
 
             ' the point of sale's own stock routine: selling 2 mixed rice takes 0.5 KG of rice
             Dim campur As New VelteVan.Barang(Tag & " Campur", conn, False)
