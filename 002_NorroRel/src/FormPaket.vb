@@ -266,16 +266,16 @@ Public Class FormPaket
                 ' The search dialog starts from whatever text is in the cell. Its choice replaces
                 ' the cell only when something was returned.
                 Using FormBarang As FormCariBarang = New FormCariBarang(formMain, IP(row.Item("Barang").ToString), 1)
-                FormBarang.LabelJudul.Text = "Bundle Item"
-                FormBarang.TextBarang.Text = IP(dv.Item(cm.Position).Row("Barang").ToString)
-                FormBarang.ShowDialog()
-                StatusBuka = 1
-                If FormBarang.returnBarang <> "" Then
-                    row.Item("Barang") = FormBarang.returnBarang
-                    query = "SELECT MASTERBARANG_ID, NAMA, NAMALAIN, grup, SUBGRUP, BARCODE, " & _
-                    "SATUAN, STATUSPAKET, STATUSINVENTORY, STATUSOPENITEM, STATUSRESEP FROM MASTERBARANG WHERE STATUSAKTIF = 1"
-                    SQLCommand(conn, rs1, query)
-                End If
+                    FormBarang.LabelJudul.Text = "Bundle Item"
+                    FormBarang.TextBarang.Text = IP(dv.Item(cm.Position).Row("Barang").ToString)
+                    FormBarang.ShowDialog()
+                    StatusBuka = 1
+                    If FormBarang.returnBarang <> "" Then
+                        row.Item("Barang") = FormBarang.returnBarang
+                        query = "SELECT MASTERBARANG_ID, NAMA, NAMALAIN, grup, SUBGRUP, BARCODE, " & _
+                        "SATUAN, STATUSPAKET, STATUSINVENTORY, STATUSOPENITEM, STATUSRESEP FROM MASTERBARANG WHERE STATUSAKTIF = 1"
+                        SQLCommand(conn, rs1, query)
+                    End If
                 End Using
             End If
 
