@@ -255,7 +255,8 @@ Public Class CashierTests
         Assert.Equal(0, f.BindingContext(f.DataGridPembayaran.DataSource, f.DataGridPembayaran.DataMember).Count)
     End Sub
 
-    ' FOC of the whole bill with a supervisor's PIN; when the supervisor declines, cash is chosen again.
+    ' FOC of the whole bill with a supervisor's PIN; when the supervisor declines, cash is chosen again. The X
+    ' report counts the FOC type's bill at its lines' value after their discount (10% off the food: 22,500 + 8,000).
     <Fact>
     Public Sub PaysTheWholeBillFreeOfCharge()
         Dim id = Order(Table1, Pos.Food1, Pos.Drink)
@@ -263,10 +264,17 @@ Public Class CashierTests
         Assert.False(Finished(id))
         Assert.Equal("CASH", f.TextPayPilih.Text)
         Assert.True(f.PanelDenomination.Visible)
+        Pos.Press(Pos.Button(f, "ButtonPromo", 6, Promo))
         PayType(Foc)
         Assert.True(Finished(id))
         Assert.Equal(0.0, CDbl(Value("SELECT Total FROM Transaksi WHERE Transaksi_ID = @p1", id)))
         Assert.Equal(2, CInt(Value("SELECT COUNT(*) FROM TransaksiDetail WHERE Transaksi_ID = @p1 AND StatusFOC = 1", id)))
+        Pos.Login(f)
+        Ui.Click(f, "ButtonKasirMenu")
+        Ui.Click(f, "ButtonX")
+        Dim query As New ADODB.Command With {.ActiveConnection = f.conn_temp, .CommandText = "SELECT Field16 FROM Print WHERE Field20 = 1 AND Field01 = ?"}
+        query.Parameters.Append(query.CreateParameter(Value:=Foc))
+        Assert.Equal(30500.0, CDbl(query.Execute().Fields(0).Value))
     End Sub
 
     ' A company FOC takes a note and pays only what is still open.
