@@ -188,7 +188,7 @@ Public Class PrintTests
         Assert.Contains({Voucher, "1", "5000"}, Rows("PRINT").Where(Function(r) r(19) = "1").Select(Function(r) {r(0), r(14), r(15)}))
     End Sub
 
-    ' The open-item pass of the Z report (FormPrint.3.vb:835-1030): an open item sold as a package option
+    ' The open-item pass of the Z report (FormPrint.ZReport.vb:835-1030): an open item sold as a package option
     ' is looked up for its size while the list of sold open items is still being read, in the paid
     ' (NET SIZE) pass as well; both passes count it under its parent's size.
     <Fact>

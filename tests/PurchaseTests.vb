@@ -25,7 +25,7 @@ Public Class PurchaseTests
         main.conn_temp = temp
         main.userLevel.SetNama("1", "PURCHASE TESTER", "ADMIN")
         main.frmPrint = New NorroRel.FormPrint(main)
-        ' VelteVan's first start adds PODetail.Unit (FormPenjualan.8.vb:92); a fresh database lacks it.
+        ' VelteVan's first start adds PODetail.Unit (FormPenjualan.LoadAndLogin.vb:92); a fresh database lacks it.
         Try
             conn.Execute("ALTER TABLE PODetail ADD Unit varchar(255)")
         Catch ex As Exception

@@ -1,6 +1,6 @@
 ' Typed report class for the item sales in detail, whose .rpt layout is not in the tree. The Crystal stand-in
 ' (stubs/CrystalDecisions) renders it as plain text: its parameter fields and text objects come
-' into being when the caller names them (FormPrint.6.vb: parameters ID, TIPE; text object Text1).
+' into being when the caller names them (FormPrint.SalesDetailVoucher.vb: parameters ID, TIPE; text object Text1).
 Public Class Report_ItemSalesDetail
     Inherits CrystalDecisions.CrystalReports.Engine.ReportClass
 End Class

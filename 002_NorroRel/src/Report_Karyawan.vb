@@ -1,6 +1,6 @@
 ' Typed report class for the sales per employee, whose .rpt layout is not in the tree. The Crystal stand-in
 ' (stubs/CrystalDecisions) renders it as plain text: its parameter fields and text objects come
-' into being when the caller names them (FormPrint.2.vb: text object TextTanggal).
+' into being when the caller names them (FormPrint.TurnoverMenuStaff.vb: text object TextTanggal).
 Public Class Report_Karyawan
     Inherits CrystalDecisions.CrystalReports.Engine.ReportClass
 End Class
