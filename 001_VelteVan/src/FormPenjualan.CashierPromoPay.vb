@@ -280,8 +280,8 @@ Partial Public Class FormPenjualan
 
         query = "select count(distinct program) from programdiscount where program <> '' and tanggalmulai <= '" & Format_Date(Now.Date) & "' and tanggalselesai >= '" & Format_Date(Now.Date) & "' "
         SQLCommand(conn, rs, query)
-        ' Wraps to the first page once the next offset would pass the number of programs. Example
-        ' with 14 programs: offset 6 moves to 12 (ranks 13 and 14), then 12 + 6 = 18 > 14 resets
+        ' Wraps to the first page once the next offset would reach the number of programs. Example
+        ' with 14 programs: offset 6 moves to 12 (ranks 13 and 14), then 12 + 6 = 18 >= 14 resets
         ' it to 0.
         If IA(TextPromo.Text) + 6 >= rs.Fields(0).Value Then
             TextPromo.Text = "0"

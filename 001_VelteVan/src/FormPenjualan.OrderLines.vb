@@ -13,8 +13,8 @@ Partial Public Class FormPenjualan
             PanelDigit.Visible = False
             PanelNotes.Visible = True
             PanelKey.Visible = True
-            ' Loads the stored note of the selected line for editing. This assumes the line still
-            ' exists.
+            ' Loads the stored note of the selected line for editing; with no such line the box is
+            ' left as it is.
             query = "select catatan from transaksidetail where transaksidetail_id = '" & Replace(IP(TextID.Text), "'", "''") & "' "
             SQLCommand(conn, rs, query)
             If Not rs.EOF Then

@@ -1347,8 +1347,8 @@ Public Class FormPengeluaran
             Exit Sub
         End If
 
-        ' cc keeps the report so ButtonP_Click can print it, which means Print must have run
-        ' first.
+        ' cc keeps the report so ButtonP_Click can print it; until Print has run, that button says
+        ' "Please select data".
         cc = New ReportTransferAkt
 
         param.Value = id
