@@ -182,7 +182,6 @@ Partial Public Class FormCariPO
         Dim nC As Integer
         Dim r As DataRow
         nC = CType(Me.BindingContext(DataGridPO.DataSource, DataGridPO.DataMember), CurrencyManager).Position
-        If nC < 0 Then Exit Sub
         r = CType(CType(BindingContext(DataGridPO.DataSource, DataGridPO.DataMember), CurrencyManager).List, DataView).Item(nC).Row
 
         Fill_DataGrid(r(0).ToString)
