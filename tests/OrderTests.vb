@@ -92,6 +92,23 @@ Public Class OrderTests
         Assert.True(f.PanelMenu.Visible)
         Dim t = Pos.Rows("SELECT Meja_ID, StatusDineIn, Name FROM Transaksi WHERE Transaksi_ID = @p1", f.TextIDC.Text).Rows(0)
         Assert.Equal({"", "0", "BUDI TA"}, {t(0).ToString, t(1).ToString, t(2).ToString})
+
+        ' A member's phone typed as the name opens the order under the member's name. The next day
+        ' number is held by another terminal's open take-away of yesterday: the fifth try clears
+        ' that one, and today's open take-away of that terminal stays.
+        Pos.Exec("DELETE FROM Member WHERE Member_ID = 'M-TA'")
+        Pos.Exec("INSERT INTO Member (Member_ID, Nama, HP, StatusAktif) VALUES ('M-TA', 'DEWI MEMBER', '0899', 1)")
+        Dim n = CInt(Pos.Rows("SELECT MAX(IDHari) FROM Transaksi WHERE CONVERT(VARCHAR(10), TanggalIn, 20) = @p1", Now.ToString("yyyy-MM-dd")).Rows(0)(0)) + 1
+        Pos.Exec("INSERT INTO Transaksi (Transaksi_ID, IDHari, NoMesin, TanggalIn, Meja_ID, Name) VALUES ('TA-TODAY', @p1, 'OTHER', @p2, '', 'TODAY')", n, Now.ToString("yyyy-MM-dd HH:mm:ss"))
+        Pos.Exec("INSERT INTO Transaksi (Transaksi_ID, IDHari, NoMesin, TanggalIn, Meja_ID, Name) VALUES ('TA-OLD', @p1, 'OTHER', @p2, '', 'OLD')", n + 1, Now.AddDays(-1).ToString("yyyy-MM-dd HH:mm:ss"))
+        Ui.Click(f, "ButtonClose")
+        Pos.Login(f)
+        Ui.Click(f, "ButtonTanpaMeja")
+        Keys("0899")
+        Ui.Click(f, "ButtonOKBaru")
+        Assert.Equal({"DEWI MEMBER", (n + 1).ToString}, {f.LabelNama.Text, f.LabelIDHariMeja.Text})
+        Assert.Equal({"TA-TODAY"}, Pos.Rows("SELECT Transaksi_ID FROM Transaksi WHERE NoMesin = 'OTHER'").Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString))
+        Pos.Exec("DELETE FROM Transaksi WHERE NoMesin = 'OTHER'")
     End Sub
 
     ' Close the order screen (logs out), then the occupied table resumes the same order.

@@ -99,7 +99,10 @@ Partial Public Class FormPenjualan
                 End If
 
                 If TLimit = 5 Then
-                    query = "delete from transaksi where isnull(tanggalout,'') = '' and meja_id = '' "
+                    ' The fifth repeat clears this terminal's own row and the open take-away rows
+                    ' of other terminals that hold the same day number.
+                    query = "delete from transaksi where idhari = " & IA(LabelID.Text) & " and statusselesai = 0 " & _
+                            "and (nomesin = '" & NoMesin & "' or (isnull(tanggalout,'') = '' and meja_id = '')) "
                     conn.Execute(query)
                     TLimit = 0
                 Else
@@ -168,7 +171,7 @@ Partial Public Class FormPenjualan
                 LabelMeja.Text = ""
                 TextID.Text = ""
                 query = "select transaksi_id, IDHari, Name, TanggalIn tgl from transaksi " & _
-                        "where meja_id = '' and name = '" & Replace(TextNamaBaru.Text, "'", "''") & "' " & _
+                        "where meja_id = '' and name = '" & Replace(NamaPelanggan, "'", "''") & "' " & _
                         "and statusselesai = 0 and IDHari = '" & LabelID.Text & "' "
                 SQLCommand(conn, M1, query)
                 If M1.EOF = False Then
