@@ -347,12 +347,13 @@ Public Class PurchaseTests
 
     <Fact>
     Public Sub DamagedStockTakesStockPrintsNoteAndPeriodReport()
+        ' The category holds a quote, which the view and the period report must still match.
         Dim master = Item()
         Receive(master, 10)
         Dim f As New NorroRel.FormStokRusak(main)
         f.Show()
         Dim lines = Grid(f.DataGridStokRusak)
-        f.ComboKategori.Text = "BROKEN " & Tag
+        f.ComboKategori.Text = "BROKEN'S " & Tag
         lines.Rows.Add("", "ITEM " & Tag, "4", "PCS")
         ' an item that has never been in stock is refused
         lines.Rows.Add("", "NO SUCH " & Tag, "1", "PCS")
@@ -362,7 +363,7 @@ Public Class PurchaseTests
         Assert.Equal(10.0, Stock(master))
         lines.Rows.RemoveAt(1)
         Ui.Answering(Sub() Ui.Click(f, "ButtonMasuk"))
-        Dim note = CStr(Value("SELECT StokRusak_ID FROM StokRusak WHERE Keterangan = @p1", "BROKEN " & Tag))
+        Dim note = CStr(Value("SELECT StokRusak_ID FROM StokRusak WHERE Keterangan = @p1", "BROKEN'S " & Tag))
         Assert.NotNull(note)
         Assert.Equal(6.0, Stock(master))
         Assert.Equal(4.0, Saldo(master, "Penjualan"))
@@ -371,7 +372,7 @@ Public Class PurchaseTests
         Ui.Click(f, "ButtonLihatTab")
         f.DateDari.Value = Date.Today
         f.DateSampai.Value = Date.Today
-        f.ComboKategoriLihat.Text = "BROKEN " & Tag
+        f.ComboKategoriLihat.Text = "BROKEN'S " & Tag
         Ui.Click(f, "ButtonFilter")
         Pick(f.DataGridLihat, note)
         Assert.Equal(note, f.TextStokRusakID.Text)
@@ -389,12 +390,12 @@ Public Class PurchaseTests
         Dim pages = Printed(Sub() Ui.Print(main.frmPrint.CrystalReportViewer))
         Assert.Contains("ReportStokRusak", pages(0))
         Assert.Contains("Lokasi = OUTLET", pages(0))
-        Assert.Contains("Keterangan = BROKEN " & Tag, pages(0))
-        f.ComboKategoriLihat.Text = "BROKEN " & Tag
+        Assert.Contains("Keterangan = BROKEN`S " & Tag, pages(0))
+        f.ComboKategoriLihat.Text = "BROKEN'S " & Tag
         Ui.Click(f, "ButtonPrint")
         pages = Printed(Sub() Ui.Print(main.frmPrint.CrystalReportViewer))
         Assert.Contains("ReportHasilStokRusak", pages(0))
-        Assert.Contains("TextParam: [OUTLET] BROKEN " & Tag, pages(0))
+        Assert.Contains("TextParam: [OUTLET] BROKEN'S " & Tag, pages(0))
         Dim report As ADODB.Recordset = Nothing
         SQLCommand(main.conn_temp, report, "SELECT Field01, Field05 FROM Print")
         Assert.Equal("ITEM " & Tag, report.Fields(0).Value)

@@ -632,23 +632,24 @@ Public Class FormStokRusak
                 "FROM StokRusak AS P LEFT JOIN Gudang AS G ON P.Gudang_ID = G.Gudang_ID " & _
                 "WHERE DATE(Tanggal) >= DATE('" & Format_Date(DateDari.Value) & "') " & _
                 "AND DATE(Tanggal) <= DATE('" & Format_Date(DateSampai.Value) & "') " & _
-                "AND G.Gudang = '" & IP(ComboLokasi.Text) & "' "
+                "AND G.Gudang = @lokasi "
 
         If ComboKategoriLihat.Text <> "" Then
             query = query & _
-                    "AND Keterangan = '" & IP(ComboKategoriLihat.Text) & "' "
+                    "AND Keterangan = @kategori "
         End If
 
         query = query & _
                 "ORDER BY TANGGAL DESC, StokRusak_ID DESC"
 
-        Display_DataGrid()
+        Display_DataGrid(New SqlParameter("@lokasi", ComboLokasi.Text), New SqlParameter("@kategori", ComboKategoriLihat.Text))
 
     End Sub
 
-    Private Sub Display_DataGrid()
+    Private Sub Display_DataGrid(ByVal ParamArray values() As SqlParameter)
 
         adap = New SqlDataAdapter(query, myConn)
+        adap.SelectCommand.Parameters.AddRange(values)
         adap.Fill(ds, "Detailummary")
 
         DataGridLihat.DataMember = "Detailummary"
@@ -791,7 +792,7 @@ Public Class FormStokRusak
 
         TextNoStokRusak.Text = rs.Fields("StokRusak_ID").Value
         DateTimeTanggal.Value = rs.Fields("Tanggal").Value
-        ComboKategori.Text = IP(rs.Fields("Keterangan").Value)
+        ComboKategori.Text = rs.Fields("Keterangan").Value & ""
 
         'Gudang
         query = "SELECT GUDANG FROM GUDANG WHERE Gudang_ID = '" & rs.Fields("Gudang_ID").Value & "'"
@@ -864,11 +865,13 @@ Public Class FormStokRusak
     Private Sub Update_StokRusak()
 
         Dim modul As String
+        Dim inTrans As Boolean = False
 
         Try
             If Check_Value() = False Then Exit Sub
 
             modul = "Mengubah Stok Rusak"
+            conn.BeginTrans() : inTrans = True
 
             'PENGEMBALIAN stok barang'
             Barang_Adjustment()
@@ -891,6 +894,7 @@ Public Class FormStokRusak
 
             Save_Value()
             Insert_Log(conn, modul, formMain.userLevel.nama, "Stok Rusak", TextNoStokRusak.Text)
+            conn.CommitTrans() : inTrans = False
 
             ShowMsgBox("Stok Rusak berhasil diubah")
 
@@ -900,6 +904,7 @@ Public Class FormStokRusak
             Filter()
 
         Catch ex As Exception
+            If inTrans Then conn.RollbackTrans()
             ShowMsgBox("Error pada saat memasukkan StokRusak. " & Err.Description)
         End Try
 
@@ -987,18 +992,18 @@ Public Class FormStokRusak
                 "LEFT JOIN Gudang G ON S.Gudang_ID = G.Gudang_ID " & _
                 "WHERE DATE(TANGGAL) >= DATE('" & Format_Date(DateDari.Value) & "') " & _
                 "AND DATE(TANGGAL) <= DATE('" & Format_Date(DateSampai.Value) & "') " & _
-                "AND G.Gudang = '" & IP(ComboLokasi.Text) & "' "
+                "AND G.Gudang = ? "
 
         If ComboKategoriLihat.Text <> "" Then
             query = query & _
-                    "AND Keterangan = '" & IP(ComboKategoriLihat.Text) & "' "
+                    "AND Keterangan = ? "
         End If
 
         query = query & _
                 "GROUP BY SD.StokRusak_ID, Tanggal, Barcode, M.Nama, HargaBeli, HargaJual " & _
                 "HAVING SUM(SD.Jumlah) <> 0 " & _
                 "ORDER BY TANGGAL, StokRusakDetail_ID "
-        SQLCommand(conn, rs, query)
+        Open_Query(rs, query, If(ComboKategoriLihat.Text <> "", {ComboLokasi.Text, ComboKategoriLihat.Text}, {ComboLokasi.Text}))
 
         Do While rs.EOF = False
 
