@@ -342,6 +342,12 @@ Public Class MasterDataTests
             f.CBOp.Text = "YES"
             Assert.Equal({Tag & " Kopi Open"}, list.Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString()).ToArray())
             f.CBOp.Text = ""
+            ' a double-click on a search that found nothing reads no row
+            f.TextNama.Text = Tag & " None"
+            Run(f, "TextNama_KeyDown", f.TextNama, New KeyEventArgs(Keys.Enter))
+            Run(f, "DataGridStok_DoubleClick", f, EventArgs.Empty)
+            f.TextNama.Text = Tag
+            Run(f, "TextNama_KeyDown", f.TextNama, New KeyEventArgs(Keys.Enter))
 
             ' edited: a new price, its jug conversion kept
             Pick(f, f.DataGridStok, "ITEM_NAME", Tag & " Kopi")

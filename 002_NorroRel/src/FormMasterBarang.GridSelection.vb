@@ -40,7 +40,8 @@ Partial Public Class FormMasterBarang
         Dim dr As DataRow
         Dim drv As DataView = CType(cm.List, DataView)
         ' The current position is the row picked in DataGridStok_MouseUp. An empty view leaves
-        ' Position at -1, and reading that index throws.
+        ' Position at -1, and there is no row to read.
+        If cm.Position = -1 Then Exit Sub
         dr = drv.Item(cm.Position).Row
 
         ' Columns are read by position, from 0 to 20 and then 23 and 24, so the grid's source must
