@@ -973,13 +973,15 @@ Partial Public Class FormPO
 
     Private Sub ButtonUbah_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonUbah.Click
         If Check_Value() Then
+            Dim inTrans As Boolean = False
             Try
                 Dim action As String = "Editing PO"
                 query = "select PO_id from po where po_id = ? "
                 rs = Open_Query(conn, query, TextNomorPO.Text)
                 ' An edit replaces the PO rather than updating it. The header and all detail lines
                 ' are deleted, then Insert_Value writes them again under the same number held in
-                ' TextNomorPO.
+                ' TextNomorPO, in one transaction.
+                conn.BeginTrans() : inTrans = True
                 query = "DELETE FROM PO WHERE PO_ID = ? "
                 Execute_Query(conn, query, TextNomorPO.Text)
 
@@ -987,6 +989,7 @@ Partial Public Class FormPO
                 Execute_Query(conn, query, TextNomorPO.Text)
 
                 Insert_Value()
+                conn.CommitTrans() : inTrans = False
 
                 Insert_Log(conn, action, FormMain.userLevel.nama, "PO", TextNomorPO.Text)
 
@@ -995,6 +998,7 @@ Partial Public Class FormPO
 
                 ShowMsgBox("PO is successfully updated")
             Catch ex As Exception
+                If inTrans Then conn.RollbackTrans()
                 WarningMsgBox("Error when updating PO data. " + ex.Message)
             End Try
         End If
