@@ -466,6 +466,7 @@ Partial Public Class FormStokOpname
             Exit Sub
         End If
         Try
+            conn.Execute("BEGIN")
             'hapus data yang lama
             'DELETE DATA
             query = "delete from stokopnametemp where stokopnametemp_id = " & IA(TextTempID.Text)
@@ -479,6 +480,7 @@ Partial Public Class FormStokOpname
 
             'masukkan data menggunakan datagrid
             Call Input_Temp()
+            conn.Execute("COMMIT")
 
             ShowMsgBox("Stok Opname berhasil diubah")
 
