@@ -247,13 +247,13 @@ Partial Public Class FormStokOpname
         End If
 
         ' The next temp ID is the highest existing one plus 1, or 1 when the temp table is empty.
-        query = "select stokopnametemp_id from stokopnametemp order by stokopnametemp_id desc limit 1"
+        query = "select top 1 stokopnametemp_id from stokopnametemp order by stokopnametemp_id desc"
         Call SQLCommand(conn, rs, query)
         If Not rs.EOF Then
             id = IA(rs.Fields(0).Value) + 1
         End If
 
-        query = "SELECT *, DATE(TANGGAL) TGL, CONCAT(HOUR(TANGGAL),':',MINUTE(TANGGAL),':',SECOND(TANGGAL)) WKT FROM STOKOPNAME WHERE STOKOPNAME_ID = '" & SqlQuote(TextPOID.Text) & "' "
+        query = "SELECT *, CONVERT(VARCHAR(10),TANGGAL,20) TGL, CONVERT(VARCHAR(8),TANGGAL,108) WKT FROM STOKOPNAME WHERE STOKOPNAME_ID = '" & SqlQuote(TextPOID.Text) & "' "
         Call SQLCommand(conn, rs, query)
         ' The temp header is written only if the count still exists. Its value order must match
         ' the STOKOPNAMETEMP column order.
