@@ -194,6 +194,7 @@ Partial Public Class FormPenjualan
         Col_Jumlah = New DataColumn("Jumlah") : tCustPembayaran.Columns.Add(Col_Jumlah)
         dsPembayaran.Tables.Add(tCustPembayaran)
 
+        DataGridPembayaran.TableStyles.Clear()
         DataGridPembayaran.SetDataBinding(dsPembayaran, "Pembayaran")
         Dim gridPembayaran As New DataGridTableStyle()
         gridPembayaran.MappingName = "Pembayaran"
