@@ -174,6 +174,24 @@ Public Class CashierTests
         Act("ButtonKeyEnter")
         Assert.Equal(PromoSpv & " [MANAGER OK]", Value("SELECT Keterangan FROM Transaksi WHERE Transaksi_ID = @p1", id))
         Assert.Equal("B-962", Value("SELECT ProgramDiscount_ID FROM Transaksi WHERE Transaksi_ID = @p1", id))
+
+        ' A category rule at cost prices a jug at four glasses' last cost: (28000 - 4 x 2000) / 28000.
+        Pos.Exec("UPDATE MasterBarang SET HargaBeliTerakhir = 2000 WHERE MasterBarang_ID = 'B-903'")
+        Pos.Exec("INSERT INTO ProgramDiscount VALUES ('B-965', 'CASHIER CAPITAL', '2020-01-01', '2099-12-31', 0, 0)")
+        Pos.Exec("INSERT INTO ProgramDiscountDetail VALUES ('B-965', 'Category Capital', @p1, 0)", Pos.DrinkGroup)
+        Try
+            Act("ButtonBack")
+            Ui.Click(f, "ButtonClose")
+            Dim jug = Pos.OpenTable(f, Table2, "CASHIER GUEST")
+            Pos.AddItem(f, Pos.DrinkJug)
+            Ui.Click(f, "ButtonKasir")
+            Pos.Press(Pos.Button(f, "ButtonPromo", 6, "CASHIER CAPITAL"))
+            Assert.Equal(71.43, Math.Round(CDbl(Value("SELECT Diskon FROM TransaksiDetail WHERE Transaksi_ID = @p1", jug)), 2))
+        Finally
+            Pos.Exec("DELETE FROM ProgramDiscountDetail WHERE ProgramDiscount_ID = 'B-965'")
+            Pos.Exec("DELETE FROM ProgramDiscount WHERE ProgramDiscount_ID = 'B-965'")
+            Pos.Exec("UPDATE MasterBarang SET HargaBeliTerakhir = 0 WHERE MasterBarang_ID = 'B-903'")
+        End Try
     End Sub
 
     ' Card opens the numpad, cash the notes, a voucher with a charge pays itself.

@@ -137,13 +137,25 @@ Partial Public Class FormPenjualan
                             "and ProgramDiscount_ID = '" & pid & "' "
                         SQLCommand(conn, rs2, query)
                         If Not rs2.EOF Then
-                            query = "select HargaBeliTerakhir from MasterBarang where nama = '" & Replace(rs.Fields("nama").Value & "", "'", "''") & "' "
+                            ' As for Name Capital, a unit line takes its base item's cost times
+                            ' the unit's conversion.
+                            query = "select HargaBeliTerakhir from MasterBarang where nama = '" & sName & "' "
                             SQLCommand(conn, rs2, query)
                             If IA(rs2.Fields("HargaBeliTerakhir").Value) > 0 Then
-                                iDiscount = (IA(rs.Fields("harga").Value) - IA(rs2.Fields("HargaBeliTerakhir").Value)) / IA(rs.Fields("harga").Value) * 100
-                                query = "update transaksidetail set diskon = " & iDiscount.ToString(System.Globalization.CultureInfo.InvariantCulture) & " " & _
-                                    "where transaksidetail_id = '" & rs.Fields("transaksidetail_id").Value & "' "
-                                ExecuteQuery(conn, query)
+                                If bPackageItemSpecial = True Then
+                                    query = "select (c.jumlah2 / c.jumlah1) from masterbarang " & _
+                                        "left join conversibarang c on masterbarang.masterbarang_id = c.masterbarang_id and unit1 = '" & sPackageItemSpecialUnit & "' " & _
+                                        "where nama = '" & sName & "' "
+                                    SQLCommand(conn, rs4, query)
+                                    iDiscount = (IA(rs.Fields("harga").Value) - (IA(rs2.Fields("HargaBeliTerakhir").Value) * IA(rs4.Fields(0).Value))) / IA(rs.Fields("harga").Value) * 100
+                                Else
+                                    iDiscount = (IA(rs.Fields("harga").Value) - IA(rs2.Fields("HargaBeliTerakhir").Value)) / IA(rs.Fields("harga").Value) * 100
+                                End If
+                                If Not bPackageItemSpecial OrElse Not IsDBNull(rs4.Fields(0).Value) Then
+                                    query = "update transaksidetail set diskon = " & iDiscount.ToString(System.Globalization.CultureInfo.InvariantCulture) & " " & _
+                                        "where transaksidetail_id = '" & rs.Fields("transaksidetail_id").Value & "' "
+                                    ExecuteQuery(conn, query)
+                                End If
                             End If
                         End If
                     End If
