@@ -219,6 +219,21 @@ Public Class OrderTests
         Assert.True(f.ButtonFood1.Visible)
         Assert.False(f.ButtonFood2.Visible)
         Assert.Equal(Pos.Food2, f.ButtonFood1.Text)
+
+        ' 28 names, three of them also sold by the box, make 31 entries: the paging shows, and Next
+        ' brings the last one.
+        If Pos.Rows("SELECT Grup FROM Grup WHERE Grup = 'POS MENU'").Rows.Count = 0 Then
+            Pos.Exec("INSERT INTO GRUP VALUES ('POS MENU', '200;120;40', 0)")
+            For i = 1 To 28
+                Pos.Exec("INSERT INTO MasterBarang VALUES (@p1, @p2, '', 'POS MENU', '', '', 'PCS', 0, 0, 0, 0, 0, 0, 1000, '200;120;40', 0, 1, 0, 0, 0, 1, 0, 0)", "B-8" & i.ToString("00"), "Pos Menu " & i.ToString("00"))
+                If i <= 3 Then Pos.Exec("INSERT INTO CONVERSIBARANG VALUES (@p1, '1', 'BOX', '10', 'PCS', '9000', '1')", "B-8" & i.ToString("00"))
+            Next
+        End If
+        f.TextCari.Text = ""
+        Ui.Click(f, Pos.Category(f, "POS MENU").Name)
+        Assert.True(f.ButtonNextFood.Visible)
+        Ui.Click(f, "ButtonNextFood")
+        Assert.Equal({"Pos Menu 28"}, Enumerable.Range(1, 30).Select(Function(i) CType(Ui.Part(f, "ButtonFood" & i), Button)).Where(Function(b) b.Visible).Select(Function(b) b.Text))
     End Sub
 
     ' An item goes in at its price, a two-digit quantity, then a note; a unit of the item (*JUG)

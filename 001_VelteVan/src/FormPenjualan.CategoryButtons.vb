@@ -275,7 +275,7 @@ Partial Public Class FormPenjualan
     ''' <summary>
     ''' Rebuilds the item list from offset 0 under the current search or category filter. It then
     ''' preselects the item when exactly one name matches and shows the paging buttons when more
-    ''' than 30 match.
+    ''' than 30 names and unit variants match.
     ''' </summary>
     Private Sub Set_InitialFood()
         Dim RSHitung As New ADODB.Recordset
@@ -285,9 +285,11 @@ Partial Public Class FormPenjualan
 
         Display_Food(False)
 
-        ' This counts distinct MasterBarang names only. It does not count the unit variants that
-        ' Display_Food adds from conversibarang.
-        query = "select count(distinct nama) from MasterBarang where statusaktif = 1 and statusjual = 1 and statusopenitem = 0 "
+        ' The first count is of distinct MasterBarang names. The second also counts the unit
+        ' variants that Display_Food adds from conversibarang, so it decides the paging.
+        query = "select count(distinct nama), count(distinct entry) from (select nama entry, nama, grup, statusaktif, statusjual, statusopenitem from MasterBarang UNION ALL " & _
+                "select m.nama + ' *' + c.unit1, m.nama, m.grup, m.statusaktif, c.statusjual * m.statusjual, m.statusopenitem from conversibarang c left join masterbarang m on c.masterbarang_id = m.masterbarang_id) MasterBarang " & _
+                "where statusaktif = 1 and statusjual = 1 and statusopenitem = 0 "
         ' Only one filter applies. Search text wins, and the category is used only when the search
         ' box is empty.
         If TextCari.Text <> "" Then
@@ -312,7 +314,7 @@ Partial Public Class FormPenjualan
                 TextFoodPilih.Text = RSHitung.Fields(0).Value
             End If
 
-        ElseIf IA(RSHitung.Fields(0).Value) > 30 Then
+        ElseIf IA(RSHitung.Fields(1).Value) > 30 Then
             ButtonPrevFood.Visible = True
             ButtonNextFood.Visible = True
         End If

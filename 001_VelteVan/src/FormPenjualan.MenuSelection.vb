@@ -14,10 +14,11 @@ Partial Public Class FormPenjualan
         Dim Rst As ADODB.Recordset = New ADODB.Recordset
 
         ' With the list at the first page, Previous does not step back but jumps to an offset
-        ' taken from the count of distinct active names divided by 900 with integer division. For
-        ' example, 1850 names give 2, and fewer than 900 give 0.
+        ' taken from the count of distinct active names and unit variants divided by 900 with
+        ' integer division. For example, 1850 give 2, and fewer than 900 give 0.
         If IA(TextFood.Text) = 0 Then
-            query = "select count(distinct nama) from masterbarang where statusaktif = 1 "
+            query = "select count(distinct entry) from (select nama entry, nama, grup, statusaktif, statusjual, statusopenitem from masterbarang UNION ALL " & _
+                    "select m.nama + ' *' + c.unit1, m.nama, m.grup, m.statusaktif, c.statusjual * m.statusjual, m.statusopenitem from conversibarang c left join masterbarang m on c.masterbarang_id = m.masterbarang_id) masterbarang where statusaktif = 1 "
 
             ' The search term takes precedence over the category, so only one filter is applied.
             ' ButtonNextFood_Click builds the same count query, and the two must stay identical or
@@ -45,7 +46,9 @@ Partial Public Class FormPenjualan
     Private Sub ButtonNextFood_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonNextFood.Click
         Dim Rst As ADODB.Recordset = New ADODB.Recordset
 
-        query = "select count(distinct nama) from masterbarang where statusaktif = 1 "
+        ' Unit variants count as entries, as Display_Food lists them.
+        query = "select count(distinct entry) from (select nama entry, nama, grup, statusaktif, statusjual, statusopenitem from masterbarang UNION ALL " & _
+                "select m.nama + ' *' + c.unit1, m.nama, m.grup, m.statusaktif, c.statusjual * m.statusjual, m.statusopenitem from conversibarang c left join masterbarang m on c.masterbarang_id = m.masterbarang_id) masterbarang where statusaktif = 1 "
 
         If TextCari.Text <> "" Then
             query = query + "and nama like '%" + TextCari.Text.Replace("'", "''") + "%' "
@@ -57,7 +60,7 @@ Partial Public Class FormPenjualan
         SQLCommand(conn, Rst, query)
 
         ' The offset wraps to 0 when the next page would start at or beyond the count. For example,
-        ' with 65 names, offset 30 moves to 60 and offset 60 wraps to 0; with 60 names, offset 30
+        ' with 65 entries, offset 30 moves to 60 and offset 60 wraps to 0; with 60 entries, offset 30
         ' wraps to 0.
         If IA(TextFood.Text) + 30 >= Rst.Fields(0).Value Then
             TextFood.Text = "0"
