@@ -121,6 +121,14 @@ Public Class StokOpnameTests
             Assert.Equal(8.0, Stock(id))
             Assert.Equal(2.0, Sold(id))
             Assert.Equal(0, f.tCust.Rows.Count)
+
+            ' a line whose code is no item's saves nothing of the count
+            Dim counts = Value("SELECT COUNT(*) FROM StokOpname")
+            f.tCust.Rows.Add("5", "BC" & Tag, "ITEM " & Tag)
+            f.tCust.Rows.Add("1", "NO " & Tag, "ITEM " & Tag)
+            Ui.Answering(Sub() Ui.Click(f, "ButtonMasuk"))
+            Assert.Equal(counts, Value("SELECT COUNT(*) FROM StokOpname"))
+            Assert.Equal(8.0, Stock(id))
         End Using
     End Sub
 
@@ -191,6 +199,11 @@ Public Class StokOpnameTests
             Assert.True(f.LabelEditMode.Visible)
             Assert.Equal("GRP " & Tag, f.ComboKategori.Text)
             Assert.Equal("8", CStr(f.tCust.Rows(0)("Jumlah")))
+            ' a line whose code is no item's fails the update whole, and the temporary count stays
+            f.tCust.Rows(0)("Kode") = "NO " & Tag
+            Ui.Answering(Sub() Ui.Click(f, "ButtonUpdate"))
+            Assert.NotNull(Value("SELECT StokOpnameTemp_ID FROM StokOpnameTemp WHERE StokOpnameTemp_ID = @p1", temp))
+            f.tCust.Rows(0)("Kode") = "BC" & Tag
             f.tCust.Rows(0)("Jumlah") = "6"
             Ui.Answering(Sub() Ui.Click(f, "ButtonUpdate"))
             Assert.Null(Value("SELECT StokOpnameTemp_ID FROM StokOpnameTemp WHERE StokOpnameTemp_ID = @p1", temp))

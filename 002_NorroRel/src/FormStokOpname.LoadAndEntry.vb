@@ -518,7 +518,15 @@ Partial Public Class FormStokOpname
         ' Rows go to the pending list only after every row passes. The form is cleared after the
         ' save.
         If Check_Value() Then
-            Input_Temp()
+            Try
+                conn.Execute("BEGIN")
+                Input_Temp()
+                conn.Execute("COMMIT")
+            Catch ex As Exception
+                conn.Execute("ROLLBACK")
+                WarningMsgBox("Error ditemukan pada saat menyimpan StokOpname. " & ex.Message)
+                Exit Sub
+            End Try
             ShowMsgBox("Stok Opname berhasil dimasukkan")
             Clear_Data()
         End If
