@@ -175,7 +175,7 @@ Partial Public Class FormStokOpname
         dsTempDetail.Clear()
 
 
-        query = "SELECT DISTINCT S.StokOpnameTemp_ID As ID, Grup Kategori, Date(Tanggal) Tanggal, Time(Tanggal) Jam, Lokasi " &
+        query = "SELECT DISTINCT S.StokOpnameTemp_ID As ID, Grup Kategori, CONVERT(VARCHAR(10),Tanggal,20) Tanggal, CONVERT(VARCHAR(8),Tanggal,108) Jam, Lokasi " &
             "FROM StokOpnameTempDetail SD LEFT JOIN StokOpnameTemp S ON SD.StokOpnameTemp_ID = S.StokOpnameTemp_ID " &
             "LEFT JOIN Lokasi G ON S.Lokasi_ID = G.Lokasi_ID  LEFT JOIN Barang ON SD.Barang_ID = Barang.Barang_ID " &
             "LEFT JOIN MasterBarang ON Barang.MasterBarang_ID = MasterBarang.MasterBarang_ID " &

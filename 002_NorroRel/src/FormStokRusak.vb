@@ -607,7 +607,7 @@ Public Class FormStokRusak
         DataGridLihat.DataSource = ds
         DataGridDetail.DataSource = dsDetail
 
-        query = "SELECT DISTINCT StokRusak_ID AS ID, DATE(Tanggal) Tanggal, TIME(Tanggal) Jam, G.Gudang Lokasi, Keterangan " & _
+        query = "SELECT DISTINCT StokRusak_ID AS ID, CONVERT(VARCHAR(10),Tanggal,20) Tanggal, CONVERT(VARCHAR(8),Tanggal,108) Jam, G.Gudang Lokasi, Keterangan " & _
                 "FROM StokRusak AS P LEFT JOIN Gudang AS G ON P.Gudang_ID = G.Gudang_ID " & _
                 "WHERE StokRusak_ID='???????????'"
         Display_DataGrid()
@@ -628,10 +628,10 @@ Public Class FormStokRusak
         DataGridDetail.DataSource.Clear()
         DataGridDetail.TableStyles.Clear()
 
-        query = "SELECT DISTINCT StokRusak_ID AS ID, DATE(Tanggal) Tanggal, TIME(Tanggal) Jam, G.Gudang Lokasi, Keterangan " & _
+        query = "SELECT DISTINCT StokRusak_ID AS ID, CONVERT(VARCHAR(10),Tanggal,20) Tanggal, CONVERT(VARCHAR(8),Tanggal,108) Jam, G.Gudang Lokasi, Keterangan " & _
                 "FROM StokRusak AS P LEFT JOIN Gudang AS G ON P.Gudang_ID = G.Gudang_ID " & _
-                "WHERE DATE(Tanggal) >= DATE('" & Format_Date(DateDari.Value) & "') " & _
-                "AND DATE(Tanggal) <= DATE('" & Format_Date(DateSampai.Value) & "') " & _
+                "WHERE CONVERT(VARCHAR(10),Tanggal,20) >= '" & Format_Date(DateDari.Value) & "' " & _
+                "AND CONVERT(VARCHAR(10),Tanggal,20) <= '" & Format_Date(DateSampai.Value) & "' " & _
                 "AND G.Gudang = @lokasi "
 
         If ComboKategoriLihat.Text <> "" Then
@@ -990,8 +990,8 @@ Public Class FormStokRusak
                 "FROM StokRusakDetail SD LEFT JOIN Barang B ON SD.Barang_ID = B.Barang_ID LEFT JOIN MasterBarang M ON B.MasterBarang_ID = M.MasterBarang_ID " & _
                 "LEFT JOIN StokRusak S ON SD.StokRusak_ID = S.StokRusak_ID " & _
                 "LEFT JOIN Gudang G ON S.Gudang_ID = G.Gudang_ID " & _
-                "WHERE DATE(TANGGAL) >= DATE('" & Format_Date(DateDari.Value) & "') " & _
-                "AND DATE(TANGGAL) <= DATE('" & Format_Date(DateSampai.Value) & "') " & _
+                "WHERE CONVERT(VARCHAR(10),TANGGAL,20) >= '" & Format_Date(DateDari.Value) & "' " & _
+                "AND CONVERT(VARCHAR(10),TANGGAL,20) <= '" & Format_Date(DateSampai.Value) & "' " & _
                 "AND G.Gudang = ? "
 
         If ComboKategoriLihat.Text <> "" Then
