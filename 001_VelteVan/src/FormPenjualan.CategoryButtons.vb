@@ -277,6 +277,11 @@ Partial Public Class FormPenjualan
     ''' preselects the item when exactly one name matches and shows the paging buttons when more
     ''' than 30 names and unit variants match.
     ''' </summary>
+    ' The master names and the unit variants that Display_Food lists beside them ("Item *Unit"),
+    ' as one table for the counts that decide the paging.
+    Private Const MenuEntries As String = "(select nama entry, nama, grup, statusaktif, statusjual, statusopenitem from MasterBarang UNION ALL " & _
+        "select m.nama + ' *' + c.unit1, m.nama, m.grup, m.statusaktif, c.statusjual * m.statusjual, m.statusopenitem from conversibarang c left join masterbarang m on c.masterbarang_id = m.masterbarang_id) MasterBarang "
+
     Private Sub Set_InitialFood()
         Dim RSHitung As New ADODB.Recordset
 
@@ -287,9 +292,7 @@ Partial Public Class FormPenjualan
 
         ' The first count is of distinct MasterBarang names. The second also counts the unit
         ' variants that Display_Food adds from conversibarang, so it decides the paging.
-        query = "select count(distinct nama), count(distinct entry) from (select nama entry, nama, grup, statusaktif, statusjual, statusopenitem from MasterBarang UNION ALL " & _
-                "select m.nama + ' *' + c.unit1, m.nama, m.grup, m.statusaktif, c.statusjual * m.statusjual, m.statusopenitem from conversibarang c left join masterbarang m on c.masterbarang_id = m.masterbarang_id) MasterBarang " & _
-                "where statusaktif = 1 and statusjual = 1 and statusopenitem = 0 "
+        query = "select count(distinct nama), count(distinct entry) from " & MenuEntries & "where statusaktif = 1 and statusjual = 1 and statusopenitem = 0 "
         ' Only one filter applies. Search text wins, and the category is used only when the search
         ' box is empty.
         If TextCari.Text <> "" Then

@@ -503,9 +503,7 @@ Partial Public Class FormPenjualan
         End If
 
         ' The second count also counts the unit variants that Display_Food lists.
-        query = "select count(distinct nama), count(distinct entry) from (select nama entry, nama, grup, statusaktif, statusjual, statusopenitem from MasterBarang UNION ALL " & _
-                "select m.nama + ' *' + c.unit1, m.nama, m.grup, m.statusaktif, c.statusjual * m.statusjual, m.statusopenitem from conversibarang c left join masterbarang m on c.masterbarang_id = m.masterbarang_id) MasterBarang " & _
-                "where statusaktif = 1 and statusjual = 1 and statusopenitem = 0 "
+        query = "select count(distinct nama), count(distinct entry) from " & MenuEntries & "where statusaktif = 1 and statusjual = 1 and statusopenitem = 0 "
         Call SQLCommand(conn, rs, query)
 
         ' A single item name is selected at once, the same way as a single group.

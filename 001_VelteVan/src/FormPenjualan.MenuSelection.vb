@@ -17,8 +17,7 @@ Partial Public Class FormPenjualan
         ' taken from the count of distinct active names and unit variants divided by 900 with
         ' integer division. For example, 1850 give 2, and fewer than 900 give 0.
         If IA(TextFood.Text) = 0 Then
-            query = "select count(distinct entry) from (select nama entry, nama, grup, statusaktif, statusjual, statusopenitem from masterbarang UNION ALL " & _
-                    "select m.nama + ' *' + c.unit1, m.nama, m.grup, m.statusaktif, c.statusjual * m.statusjual, m.statusopenitem from conversibarang c left join masterbarang m on c.masterbarang_id = m.masterbarang_id) masterbarang where statusaktif = 1 "
+            query = "select count(distinct entry) from " & MenuEntries & "where statusaktif = 1 "
 
             ' The search term takes precedence over the category, so only one filter is applied.
             ' ButtonNextFood_Click builds the same count query, and the two must stay identical or
@@ -47,8 +46,7 @@ Partial Public Class FormPenjualan
         Dim Rst As ADODB.Recordset = New ADODB.Recordset
 
         ' Unit variants count as entries, as Display_Food lists them.
-        query = "select count(distinct entry) from (select nama entry, nama, grup, statusaktif, statusjual, statusopenitem from masterbarang UNION ALL " & _
-                "select m.nama + ' *' + c.unit1, m.nama, m.grup, m.statusaktif, c.statusjual * m.statusjual, m.statusopenitem from conversibarang c left join masterbarang m on c.masterbarang_id = m.masterbarang_id) masterbarang where statusaktif = 1 "
+        query = "select count(distinct entry) from " & MenuEntries & "where statusaktif = 1 "
 
         If TextCari.Text <> "" Then
             query = query + "and nama like '%" + TextCari.Text.Replace("'", "''") + "%' "
