@@ -211,6 +211,10 @@ Public Class ReportTests
         Dim mail = SyncData.WaitForLine("thunderbird.txt", "rep-boss@example.com;rep-owner@example.com")
         Assert.StartsWith("to=rep-boss@example.com;rep-owner@example.com" & vbTab & "subject=Report " & Now.Date & " ", mail)
         Assert.Contains("\nItem Sales : [Qty = " & z("ItemSales") & ", Amount = ", mail)
+        ' covers are the day's guests, and the average per guest divides the day's bills by them
+        Assert.Contains("\nTOTAL COVER : [Qty = " & z("TotalCovers") & "]", mail)
+        Dim day = Pos.Rows("SELECT SUM(Total), SUM(JumlahOrang) FROM Transaksi WHERE StatusSelesai = 1 AND StatusPosting = 1 AND CONVERT(VARCHAR(10), TanggalOut, 20) = @p1", Now.ToString("yyyy-MM-dd")).Rows(0)
+        Assert.Contains("\nAVG BILL : [Amount = " & Module1.Angka(CInt(CDbl(day(0)) / CDbl(day(1)))) & "]", mail)
         Assert.Contains("\nCASH : [Amount = ", mail)
         Assert.Contains("\nTOTAL COLLECTION - FOC : [Amount = " & Module1.Angka(z("TotalCollection")) & "]", mail)
         Assert.Contains("\n---Controlled Stock---\n", mail)

@@ -905,7 +905,7 @@ Partial Public Class FormPenjualan
         f = f & "Take Away : [Qty = " & ToGoAmount & "]" & vbNewLine
         f = f & vbNewLine
         f = f & "TOTAL BILL : [Qty = " & DineInAmount + ToGoAmount & "]" & vbNewLine
-        f = f & "TOTAL COVER : [Qty = " & Item & "]" & vbNewLine
+        f = f & "TOTAL COVER : [Qty = " & j & "]" & vbNewLine
 
         'AverageBill
         If DineInAmount + ToGoAmount = 0 Then
@@ -917,13 +917,13 @@ Partial Public Class FormPenjualan
             f = f & "AVG BILL : [Amount = " & Angka(CInt((NetGuest + ToGoTotal) / (DineInAmount + ToGoAmount))) & "]" & vbNewLine
         End If
         'AverageGuest
-        If Item = 0 Then
+        If j = 0 Then
             f = f & "AVG BILL : [Amount = 0]" & vbNewLine
         Else
-            ' This average divides by the item quantity instead of the bill count, for example
+            ' This average divides by the cover count instead of the bill count, for example
             ' 1500000 / 300 = 5000. Without the zero guard, the Double division would give
             ' Infinity or NaN and CInt would throw.
-            f = f & "AVG BILL : [Amount = " & Angka(CInt((NetGuest + ToGoTotal) / Item)) & "]" & vbNewLine
+            f = f & "AVG BILL : [Amount = " & Angka(CInt((NetGuest + ToGoTotal) / j)) & "]" & vbNewLine
         End If
 
         'MTD 
