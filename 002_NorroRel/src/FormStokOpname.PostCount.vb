@@ -23,10 +23,9 @@ Partial Public Class FormStokOpname
             query = "select * from stokopnametemp where stokopnametemp_id = " & IA(TextTempID.Text)
             SQLCommand(conn, rs, query)
             DateTimeTanggal.Value = rs("tanggal").Value
-            ' The count's date-time text is split at its first space into a date part and a time
-            ' part. With no space, IndexOf gives -1, Substring throws, and the Catch rolls
-            ' everything back.
-            Dim th As String = DateTimeTanggal.Value
+            ' The count's general date-time text is split at its first space into a date part and a
+            ' time part. That text has the time also at midnight, where the plain string drops it.
+            Dim th As String = Format(DateTimeTanggal.Value, "G")
             Dim th_pos As Integer = th.IndexOf(" ")
             Dim tanggal As String = Format_Date(th.Substring(0, th_pos))
             Dim jam As String = th.Substring(th_pos + 1)
@@ -47,7 +46,7 @@ Partial Public Class FormStokOpname
                         "AND JUMLAH <> 0 "
                 SQLCommand(conn, rs2, query)
                 While Not rs2.EOF
-                    query = "SELECT * FROM StokOpnameTempDetail WHERE BARANG_ID = '" & SqlText(rs2("BARANG_ID").Value) & "' "
+                    query = "SELECT * FROM StokOpnameTempDetail WHERE BARANG_ID = '" & SqlText(rs2("BARANG_ID").Value) & "' AND StokOpnameTemp_ID = " & IA(TextTempID.Text)
                     SQLCommand(conn, rs3, query)
                     If rs3.EOF Then
                         query = "INSERT INTO StokOpnameTempDetail (" & AN(conn, "StokOpnameTempDetail") & ") VALUES ('" & _
