@@ -44,9 +44,9 @@ Partial Public Class FormStokOpname
         Dim id_lokasi, id_barang, id_stokopname As String
         Dim j, k As Integer
 
-        ' The count's date and time come from the picker's text, split at the first space. If the
-        ' text has no space, IndexOf returns -1 and Substring throws.
-        cari_data = CStr(DateTimeTanggal.Value)
+        ' The count's date and time come from the picker's general text, split at the first space.
+        ' That text has the time also at midnight, where CStr drops it.
+        cari_data = Format(DateTimeTanggal.Value, "G")
         index = cari_data.IndexOf(" ")
         del_tanggal = Format_Date(cari_data.Substring(0, index))
         waktu = cari_data.Substring(index + 1)
@@ -85,12 +85,12 @@ Partial Public Class FormStokOpname
             query = "SELECT * FROM STOKOPNAMEDETAIL WHERE STOKOPNAME_ID = '" + nomor_baru + "' AND BARANG_ID = '" + id_barang + "' "
             SQLCommand(conn, rs, query)
             ' Two grid rows for the same item are merged into one detail row by adding their
-            ' quantities.
+            ' quantities. A row's count is its three location quantities together.
             If rs.EOF Then
-                query = "INSERT INTO STOKOPNAMEDETAIL VALUES (" & Generate_DetailID(conn, "STOKOPNAMEDETAIL") & ",'" & id_barang & "'," & IA(jml_detail) & ",0,'" & nomor_baru & "')"
+                query = "INSERT INTO STOKOPNAMEDETAIL VALUES (" & Generate_DetailID(conn, "STOKOPNAMEDETAIL") & ",'" & id_barang & "'," & IA(jml_detail + nilai2 + nilai3) & ",0,'" & nomor_baru & "')"
                 conn.Execute(query)
             Else
-                query = "UPDATE STOKOPNAMEDETAIL SET JUMLAH = JUMLAH + " & IA(jml_detail) & " " & "WHERE STOKOPNAMEDETAIL_ID = " & rs.Fields("STOKOPNAMEDETAIL_ID").Value & " "
+                query = "UPDATE STOKOPNAMEDETAIL SET JUMLAH = JUMLAH + " & IA(jml_detail + nilai2 + nilai3) & " " & "WHERE STOKOPNAMEDETAIL_ID = " & rs.Fields("STOKOPNAMEDETAIL_ID").Value & " "
                 conn.Execute(query)
             End If
 
@@ -341,7 +341,7 @@ Partial Public Class FormStokOpname
             ' Stock for the report is taken as of now, truncated to the minute, not as of the
             ' draft's date.
             tanggal = CDate(Now.Date & ", " & Now.Hour & ":" & Now.Minute)
-            cari_data = CStr(tanggal)
+            cari_data = Format(tanggal, "G")
             index = cari_data.IndexOf(" ")
             del_tanggal = Format_Date(cari_data.Substring(0, index))
             waktu = cari_data.Substring(index + 1)
