@@ -645,10 +645,13 @@ Partial Public Class FormPenjualan
                     ' Package detail lines are scaled by the ratio of new to old quantity. In VB,
                     ' "/" is floating-point division, so the ratio can be fractional. For example,
                     ' going from 2 to 6 gives 3, so a package line of 4 becomes 12. Going from 2
-                    ' to 3 gives 1.5.
-                    query = "update transaksipaketdetail set jumlah = jumlah * (" & Jumlah / IA(Rst.Fields("jumlah").Value) & ") " & _
-                            "where transaksidetail_id = '" & TextID.Text.Replace("'", "''") & "' "
-                    ExecuteQuery(conn, query)
+                    ' to 3 gives 1.5, written with a point whatever the machine's culture. From 0
+                    ' there is no ratio, and the lines, already 0, are left.
+                    If IA(Rst.Fields("jumlah").Value) <> 0 Then
+                        query = "update transaksipaketdetail set jumlah = jumlah * (" & CDbl(Jumlah / IA(Rst.Fields("jumlah").Value)).ToString(System.Globalization.CultureInfo.InvariantCulture) & ") " & _
+                                "where transaksidetail_id = '" & TextID.Text.Replace("'", "''") & "' "
+                        ExecuteQuery(conn, query)
+                    End If
 
                     ' The grid is reloaded only after both updates, so it shows the new quantity
                     ' together with the scaled package lines.
