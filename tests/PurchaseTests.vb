@@ -98,8 +98,11 @@ Public Class PurchaseTests
         Dim master = Item()
         Dim f As New NorroRel.FormPO(main)
         f.Show()
+        ' ordered at midnight
+        f.DateTanggal.Value = Date.Today
         Dim po = NewPo(f)
         Assert.NotNull(po)
+        Assert.Equal(Date.Today, CDate(Value("SELECT Tanggal FROM PO WHERE PO_ID = @p1", po)))
         Assert.Equal(1500.0, IA(Value("SELECT Harga FROM PODetail WHERE PO_ID = @p1 AND BarangMaster_ID = @p2", po, master)))
 
         ' view by date and supplier
@@ -113,7 +116,8 @@ Public Class PurchaseTests
         Assert.Equal(po, f.TextPOID.Text)
         Assert.Equal("ITEM " & Tag, Grid(f.DataGridPODetail).Rows(0)("Item_Name"))
 
-        ' edit: 10 -> 12
+        ' edit: 10 -> 12; a line begun for a new PO is not taken into it
+        f.tCust.Rows.Add("", "ITEM " & Tag, "", "5", "PCS", "1500")
         Ui.Answering(Sub() Ui.Click(f, "ButtonEdit"))
         Assert.Equal(1, f.tCust.Rows.Count)
         f.tCust.Rows(0)("Jumlah") = "12"
@@ -198,6 +202,8 @@ Public Class PurchaseTests
         f.TextPPN.Text = "10"
         Assert.Equal(15400.0, IA(f.TextTotal.Text))
 
+        ' received at midnight
+        f.DateTimeTanggal.Value = Date.Today
         Ui.Answering(Sub() Ui.Click(f, "ButtonMasuk"))
         Dim receipt = CStr(Value("SELECT P.Penerimaan_ID FROM Penerimaan P WHERE P.PO_ID = @p1", po & " "))
         Assert.NotNull(receipt)
@@ -304,6 +310,8 @@ Public Class PurchaseTests
         ' step on to the new row adds no line
         f.DataGridPO.CurrentCell = New DataGridCell(0, 4)
         f.ButtonMasuk.Select()
+        ' sent at midnight
+        f.DateTimeTanggal.Value = Date.Today
         Ui.Answering(Sub() Ui.Click(f, "ButtonMasuk"))
         Dim transfer = CStr(Value("SELECT Pengeluaran_ID FROM Pengeluaran WHERE Gudang_ID = @p1", "KITCHEN " & Tag))
         Assert.NotNull(transfer)
@@ -354,6 +362,8 @@ Public Class PurchaseTests
         f.Show()
         Dim lines = Grid(f.DataGridStokRusak)
         f.ComboKategori.Text = "BROKEN'S " & Tag
+        ' noted at midnight
+        f.DateTimeTanggal.Value = Date.Today
         lines.Rows.Add("", "ITEM " & Tag, "4", "PCS")
         ' an item that has never been in stock is refused
         lines.Rows.Add("", "NO SUCH " & Tag, "1", "PCS")

@@ -114,7 +114,8 @@ Public Class StokOpnameTests
     Public Sub Count_books_the_difference_from_stock_at_count_time()
         Dim id = Item()
         Using f = Open()
-            Dim so = Count(f, 8)
+            ' counted at midnight
+            Dim so = Count(f, 8, Date.Today)
             Assert.Equal("B", Value("SELECT Gudang_ID FROM StokOpname WHERE StokOpname_ID = @p1", so))
             Assert.Equal(8.0, IA(Value("SELECT Jumlah FROM StokOpnameDetail WHERE StokOpname_ID = @p1", so)))
             Assert.Equal(-2.0, IA(Value("SELECT Beda FROM StokOpnameDetail WHERE StokOpname_ID = @p1", so)))
@@ -204,7 +205,9 @@ Public Class StokOpnameTests
             Ui.Answering(Sub() Ui.Click(f, "ButtonUpdate"))
             Assert.NotNull(Value("SELECT StokOpnameTemp_ID FROM StokOpnameTemp WHERE StokOpnameTemp_ID = @p1", temp))
             f.tCust.Rows(0)("Kode") = "BC" & Tag
-            f.tCust.Rows(0)("Jumlah") = "6"
+            ' 4 here and 2 in the second location column make 6
+            f.tCust.Rows(0)("Jumlah") = "4"
+            f.tCust.Rows(0)("Jumlah2") = "2"
             Ui.Answering(Sub() Ui.Click(f, "ButtonUpdate"))
             Assert.Null(Value("SELECT StokOpnameTemp_ID FROM StokOpnameTemp WHERE StokOpnameTemp_ID = @p1", temp))
             Assert.Equal(6.0, Stock(id))
@@ -229,12 +232,22 @@ Public Class StokOpnameTests
         Dim other As New NorroRel.Barang(conn, "OTHER " & Tag, "", "OTHER " & Tag, "", "OB" & Tag, "PCS", 0, 0, 0, 0, 2000, "", 0, 1, 1, 0, 0, 1, 0, 0)
         Dim otherStock As New NorroRel.Barang(conn, "OTHER " & Tag, "OTHER " & Tag, "PCS", 0)
         Pos.Exec("UPDATE Barang SET Jumlah = 10 WHERE MasterBarang_ID = @p1", other.MasterBarang_ID)
+        ' an item of the counted group in stock, listed only in another temporary count: it is counted empty
+        Dim second As New NorroRel.Barang(conn, "SECOND " & Tag, "", "GRP " & Tag, "", "SB" & Tag, "PCS", 0, 0, 0, 0, 2000, "", 0, 1, 1, 0, 0, 1, 0, 0)
+        Dim secondStock As New NorroRel.Barang(conn, "SECOND " & Tag, "GRP " & Tag, "PCS", 0)
+        Dim secondId = CStr(Value("SELECT Barang_ID FROM Barang WHERE MasterBarang_ID = @p1", second.MasterBarang_ID))
+        Pos.Exec("UPDATE Barang SET Jumlah = 10 WHERE Barang_ID = @p1", secondId)
         Using f = Open()
-            Dim temp = BackToTemp(f, Count(f, 9))
+            ' counted at midnight, and confirmed at that time
+            Dim temp = BackToTemp(f, Count(f, 9, Date.Today))
+            Dim otherTemp = CInt(Value("SELECT MAX(StokOpnameTemp_ID) FROM StokOpnameTemp")) + 1
+            Pos.Exec("INSERT INTO StokOpnameTemp VALUES (@p1, @p2, 'B')", otherTemp, Date.Now)
+            Pos.Exec("INSERT INTO StokOpnameTempDetail (Barang_ID, Jumlah, Jumlah2, Jumlah3, StokOpnameTemp_ID) VALUES (@p1, 3, 0, 0, @p2)", secondId, otherTemp)
             Ui.Answering(Sub() Ui.Click(f, "ButtonTemp"))
             Pick(f, f.DataGridTempLihat, "DataGridTempLihat", temp)
             Ui.Answering(Sub() Ui.Click(f, "ButtonSave"))
             Dim so = Latest()
+            Assert.Equal("0", Value("SELECT Jumlah FROM StokOpnameDetail WHERE StokOpname_ID = @p1 AND Barang_ID = @p2", so, secondId)?.ToString())
             Assert.Equal("B", Value("SELECT Gudang_ID FROM StokOpname WHERE StokOpname_ID = @p1", so))
             Assert.Equal(-1.0, IA(Value("SELECT Beda FROM StokOpnameDetail WHERE StokOpname_ID = @p1", so)))
             Assert.Null(Value("SELECT StokOpnameTemp_ID FROM StokOpnameTemp WHERE StokOpnameTemp_ID = @p1", temp))

@@ -626,9 +626,9 @@ Partial Public Class FormPO
         Dim drRet As DataRow
         Dim masterbarang_id As String
 
-        temp_tanggal = DateTanggal.Value
-        ' This relies on the date value's string form having the date, a space, then the time.
-        ' Format_Date gets only the part before the first space.
+        temp_tanggal = Format(DateTanggal.Value, "G")
+        ' The general form has the date, a space, then the time, also at midnight, where the
+        ' plain string form drops the time. Format_Date gets only the part before the first space.
         idx = temp_tanggal.IndexOf(" ")
         tanggal = Format_Date(temp_tanggal.Substring(0, idx))
         time = temp_tanggal.Substring(idx + 1)
@@ -929,6 +929,8 @@ Partial Public Class FormPO
                 WarningMsgBox("PO " + TextPOID.Text + " cannot be changed, because item is(are) already received")
             Else
                 ButtonBuat_Click(sender, e)
+                ' Lines left in the entry grid for a new PO would be saved into this one.
+                Clear_Data()
                 ButtonUbah.Visible = True
                 ButtonBatal.Visible = True
                 ' LabelEdit must be visible before the grid is filled. DataGridPO_Enter only

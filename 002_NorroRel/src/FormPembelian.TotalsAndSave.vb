@@ -293,7 +293,7 @@ Partial Public Class FormPembelian
         Dim rs2 As New ADODB.Recordset
         Dim Barang As Barang
 
-        tglJam = DateTimeTanggal.Value
+        tglJam = Format(DateTimeTanggal.Value, "G")
         pos = tglJam.IndexOf(" ")
         tgl = Format_Date(tglJam.Substring(0, pos))
         jam = tglJam.Substring(pos + 1)

@@ -876,10 +876,10 @@ Public Class FormPengeluaran
         Dim IP_Address As String
         Dim tempid, gudang, idbarang, jatuhtempo As String
 
-        ' The value's string form is split on its first space. Format_Date reformats only the date
-        ' part, and the time part is appended back unchanged. A string with no space makes IndexOf
-        ' return -1 and Substring throw, which ButtonMasuk_Click shows as a save error.
-        tanggal = DateTimeTanggal.Value
+        ' The value's general string form is split on its first space. Format_Date reformats only
+        ' the date part, and the time part is appended back unchanged. The general form has the time
+        ' also at midnight, where the plain string form drops it.
+        tanggal = Format(DateTimeTanggal.Value, "G")
         idx = tanggal.IndexOf(" ")
         jatuhtempo = Format_Date(tanggal.Substring(0, idx))
         waktu = tanggal.Substring(idx + 1)

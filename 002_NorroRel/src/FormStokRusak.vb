@@ -467,7 +467,7 @@ Public Class FormStokRusak
 
         TextNoStokRusak.Text = Generate_Nomor(conn, DateTimeTanggal.Value, "StokRusak", "K")
 
-        savetime = CType(DateTimeTanggal.Value, String)
+        savetime = Format(DateTimeTanggal.Value, "G")
         Dim n As Integer = savetime.IndexOf(" ")
         savedate = Format_Date(savetime.Substring(0, n))
         savetime = savetime.Substring(n + 1)
@@ -490,7 +490,7 @@ Public Class FormStokRusak
         Dim nRow As Integer
         Dim noGudang, savetime, savedate As String
 
-        Dim xx As String = CType(DateTimeTanggal.Value, String)
+        Dim xx As String = Format(DateTimeTanggal.Value, "G")
         Dim n As Integer = xx.IndexOf(" ")
         savedate = Format_Date(xx.Substring(0, n))
         savetime = xx.Substring(n + 1)
