@@ -268,21 +268,22 @@ Public Class OrderTests
         Assert.True(f.PanelPaket.Visible)
         Dim parts = Pos.Rows("SELECT Barang_ID, StatusMain, Jumlah FROM TransaksiPaketDetail WHERE Transaksi_ID = @p1 ORDER BY StatusMain DESC", tid)
         Assert.Equal({"B-901", "B-903"}, parts.Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString))
-        ' the package's quantity scales its components, 1 to 2 to 3 on a comma-decimal machine; from 0 the line still takes its quantity
+        Dim other = {f.ButtonUtama1, f.ButtonUtama2}.First(Function(b) b.Visible AndAlso b.Text = Pos.Food2)
+        Ui.Click(f, other.Name)
+        Assert.Equal("B-902", Pos.Rows("SELECT Barang_ID FROM TransaksiPaketDetail WHERE Transaksi_ID = @p1 AND StatusMain = 1", tid).Rows(0)(0))
+        ' the package's quantity scales its components, 1 to 2 to 3 on a comma-decimal machine, and from 0 to 2
         Dim culture = Threading.Thread.CurrentThread.CurrentCulture
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("id-ID")
         Try
+            Ui.Click(f, "ButtonAmountPaket")
             For Each n In {"2", "3", "0", "2"}
                 Ui.Click(f, "ButtonNum" & n)
-                If n = "3" Then Assert.Equal(3 * CDbl(parts.Rows(0)("Jumlah")), CDbl(Pos.Rows("SELECT Jumlah FROM TransaksiPaketDetail WHERE Transaksi_ID = @p1 AND StatusMain = 1", tid).Rows(0)(0)))
+                Dim scaled = Pos.Rows("SELECT Jumlah FROM TransaksiPaketDetail WHERE Transaksi_ID = @p1 ORDER BY StatusMain DESC", tid).Rows
+                Assert.Equal({CInt(n) * CDbl(parts.Rows(0)("Jumlah")), CInt(n) * CDbl(parts.Rows(1)("Jumlah"))}, {CDbl(scaled(0)(0)), CDbl(scaled(1)(0))})
             Next
         Finally
             Threading.Thread.CurrentThread.CurrentCulture = culture
         End Try
-        Assert.Equal("2", Pos.Rows("SELECT Jumlah FROM TransaksiDetail WHERE Transaksi_ID = @p1", tid).Rows(0)(0).ToString)
-        Dim other = {f.ButtonUtama1, f.ButtonUtama2}.First(Function(b) b.Visible AndAlso b.Text = Pos.Food2)
-        Ui.Click(f, other.Name)
-        Assert.Equal("B-902", Pos.Rows("SELECT Barang_ID FROM TransaksiPaketDetail WHERE Transaksi_ID = @p1 AND StatusMain = 1", tid).Rows(0)(0))
         ' the notes panel also opens on a component's line
         SelectLine(Pos.Rows("SELECT TransaksiPaketDetail_ID FROM TransaksiPaketDetail WHERE Transaksi_ID = @p1 AND StatusMain = 0", tid).Rows(0)(0).ToString)
         Ui.Click(f, "ButtonNotes")

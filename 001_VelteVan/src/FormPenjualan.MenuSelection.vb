@@ -646,12 +646,17 @@ Partial Public Class FormPenjualan
                     ' "/" is floating-point division, so the ratio can be fractional. For example,
                     ' going from 2 to 6 gives 3, so a package line of 4 becomes 12. Going from 2
                     ' to 3 gives 1.5, written with a point whatever the machine's culture. From 0
-                    ' there is no ratio, and the lines, already 0, are left.
+                    ' there is no ratio, so each line is set from its quantity in the package, the
+                    ' main dish from the package's main row.
                     If IA(Rst.Fields("jumlah").Value) <> 0 Then
                         query = "update transaksipaketdetail set jumlah = jumlah * (" & CDbl(Jumlah / IA(Rst.Fields("jumlah").Value)).ToString(System.Globalization.CultureInfo.InvariantCulture) & ") " & _
                                 "where transaksidetail_id = '" & TextID.Text.Replace("'", "''") & "' "
-                        ExecuteQuery(conn, query)
+                    Else
+                        query = "update transaksipaketdetail set jumlah = " & Jumlah & " * (select max(pd.jumlah) from paketdetail pd, barang b " & _
+                                "where b.barang_id = transaksipaketdetail.barang_id and pd.paket_id = transaksipaketdetail.paket_id and pd.statusmain = transaksipaketdetail.statusmain " & _
+                                "and (pd.statusmain = 1 or pd.masterbarang_id = b.masterbarang_id)) where transaksidetail_id = '" & TextID.Text.Replace("'", "''") & "' "
                     End If
+                    ExecuteQuery(conn, query)
 
                     ' The grid is reloaded only after both updates, so it shows the new quantity
                     ' together with the scaled package lines.
